@@ -1,0 +1,59 @@
+Partial Class FormAdmin
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TbxEmail19 As System.Windows.Forms.TextBox
+    Friend WithEvents TbxEmail18 As System.Windows.Forms.TextBox
+    Friend WithEvents BtnDeletePostausgang As System.Windows.Forms.Button
+    Friend WithEvents TbxCustBasisEmail As System.Windows.Forms.TextBox
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents TbxKontaktEmail As System.Windows.Forms.TextBox
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents Gbx7 As System.Windows.Forms.GroupBox
+    Friend WithEvents BtngbxDel7 As System.Windows.Forms.Button
+    Friend WithEvents BtngbxSave6 As System.Windows.Forms.Button
+    Friend WithEvents DgvMassnahmen As System.Windows.Forms.DataGridView
+    Friend WithEvents RdbtnSabotage As System.Windows.Forms.RadioButton
+    Friend WithEvents RdbtnEinbruch As System.Windows.Forms.RadioButton
+    Friend WithEvents RdbtnFeuer As System.Windows.Forms.RadioButton
+    Friend WithEvents RdbtnAlle As System.Windows.Forms.RadioButton
+    Friend WithEvents Gbx5 As System.Windows.Forms.GroupBox
+    Friend WithEvents BtngbxSave4 As System.Windows.Forms.Button
+    Friend WithEvents BtngbxDel5 As System.Windows.Forms.Button
+    Friend WithEvents LbxObjInfos As System.Windows.Forms.ListBox
+    Friend WithEvents BtnbxObjInfosNeu As System.Windows.Forms.Button
+    Friend WithEvents Gbx2 As System.Windows.Forms.GroupBox
+    Friend WithEvents TbxCustBasisZusatzemails As System.Windows.Forms.TextBox
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents BtngbxDel2 As System.Windows.Forms.Button
+    Friend WithEvents LbxEmail As System.Windows.Forms.ListBox
+    Friend WithEvents Button27 As System.Windows.Forms.Button
+    Friend WithEvents BtnSaveZusatzEmail As System.Windows.Forms.Button
+    Friend WithEvents GroupBox17 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button28 As System.Windows.Forms.Button
+    Friend WithEvents TSMIBackup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Button29 As System.Windows.Forms.Button
+    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label65 As System.Windows.Forms.Label
+    Friend WithEvents DatenimportTSMI As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VerbindungHerstellenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DatenimportToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DatensätzeAuslagernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Button30 As System.Windows.Forms.Button
+    Friend WithEvents TbxAlarmVerf As System.Windows.Forms.TextBox
+    Friend WithEvents TbxAlarmID As System.Windows.Forms.TextBox
+    Friend WithEvents Label66 As System.Windows.Forms.Label
+    Friend WithEvents Label67 As System.Windows.Forms.Label
+    Friend WithEvents Gbx4 As System.Windows.Forms.GroupBox
+    Friend WithEvents BtngbxDel4 As System.Windows.Forms.Button
+    Friend WithEvents LbxAdmittance As System.Windows.Forms.ListBox
+    Friend WithEvents BtnSonderzutrittNeu As System.Windows.Forms.Button
+    Friend WithEvents TxtAdmittanceName As System.Windows.Forms.TextBox
+    Friend WithEvents TxtAdmittancePw As System.Windows.Forms.TextBox
+    Friend WithEvents TxtAdmittanceVorname As System.Windows.Forms.TextBox
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents Label68 As System.Windows.Forms.Label
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+
+End Class

@@ -1,0 +1,54 @@
+Partial Class FormAdmin
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TabControl As System.Windows.Forms.TabControl
+    Friend WithEvents TabRechte As TabPage
+    Friend WithEvents Gbx1 As GroupBox
+    Friend WithEvents Button12 As Button
+    Friend WithEvents BtnKwSpeichern As Button
+    Friend WithEvents TbxKw As TextBox
+    Friend WithEvents CbxKw As ComboBox
+    Friend WithEvents GbxNutzerrechte As GroupBox
+    Friend WithEvents LblWarnung As Label
+    Friend WithEvents GbxKennwortÄnderung As GroupBox
+    Friend WithEvents BtnKwÄndern As Button
+    Friend WithEvents TbxAltesKw As TextBox
+    Friend WithEvents TbxNeuesKw2 As TextBox
+    Friend WithEvents Label40 As Label
+    Friend WithEvents TbxNeuesKw1 As TextBox
+    Friend WithEvents Label39 As Label
+    Friend WithEvents Label38 As Label
+    Friend WithEvents BtnNutzerLöschen As Button
+    Friend WithEvents GbxRechte As GroupBox
+    Friend WithEvents ChLBxNutzerrechte As CheckedListBox
+    Friend WithEvents BtnNutzerAktualisieren As Button
+    Friend WithEvents GroupBox3 As GroupBox
+    Friend WithEvents LbxNutzer As ListBox
+    Friend WithEvents GbxNeuerNutzer As GroupBox
+    Friend WithEvents TbxNutzerKennwort2 As TextBox
+    Friend WithEvents Label37 As Label
+    Friend WithEvents BtnNutzerAnlegen As Button
+    Friend WithEvents TbxNutzerKennwort1 As TextBox
+    Friend WithEvents Label36 As Label
+    Friend WithEvents TbxNutzer As TextBox
+    Friend WithEvents Label30 As Label
+    Friend WithEvents TabEinstellungen As TabPage
+    Friend WithEvents MStrp As MenuStrip
+    Friend WithEvents SchliessenTSMI As ToolStripMenuItem
+    Friend WithEvents PictureBox2 As PictureBox
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents Label2 As Label
+    Friend WithEvents TbxMail As TextBox
+    Friend WithEvents Label1 As Label
+    Friend WithEvents EntwicklerTSMI As ToolStripMenuItem
+    Friend WithEvents GroupBox1 As GroupBox
+    Friend WithEvents ChbxAlarmton1_Aus As CheckBox
+    Friend WithEvents BtnSoundtest1 As Button
+    Friend WithEvents ChbxAlarmton1_3 As CheckBox
+    Friend WithEvents ChbxAlarmton1_2 As CheckBox
+    Friend WithEvents ChbxAlarmton1_1 As CheckBox
+    Friend WithEvents BtnSound1 As Button
+    Friend WithEvents GroupBox2 As GroupBox
+    Friend WithEvents BtnSound2 As Button
+    Friend WithEvents ChbxAlarmton2_Aus As CheckBox
+End Class

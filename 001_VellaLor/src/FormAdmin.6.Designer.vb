@@ -1,0 +1,56 @@
+Partial Class FormAdmin
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents BtnSoundtest2 As System.Windows.Forms.Button
+    Friend WithEvents ChbxAlarmton2_3 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChbxAlarmton2_2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChbxAlarmton2_1 As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents BtnSound3 As System.Windows.Forms.Button
+    Friend WithEvents ChbxAlarmton3_Aus As System.Windows.Forms.CheckBox
+    Friend WithEvents BtnSoundtest3 As System.Windows.Forms.Button
+    Friend WithEvents ChbxAlarmton3_3 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChbxAlarmton3_2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChbxAlarmton3_1 As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents TbxPasswort As System.Windows.Forms.TextBox
+    Friend WithEvents TbxSeriennummer As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents BtnSMSCreator As System.Windows.Forms.Button
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents BtnE_Mail As System.Windows.Forms.Button
+    Friend WithEvents TbxMailPasswort As System.Windows.Forms.TextBox
+    Friend WithEvents TbxMailNutzer As System.Windows.Forms.TextBox
+    Friend WithEvents TbxServer As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents BtnVerbTestServer As System.Windows.Forms.Button
+    Friend WithEvents BtnVerbTestKonto As System.Windows.Forms.Button
+    Friend WithEvents GbxSprachausgabe As System.Windows.Forms.GroupBox
+    Friend WithEvents TbxAlarmtext As System.Windows.Forms.TextBox
+    Friend WithEvents BtnAlarmtext As System.Windows.Forms.Button
+    Friend WithEvents BtnSprachtest As System.Windows.Forms.Button
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents BtnSound4 As System.Windows.Forms.Button
+    Friend WithEvents ChbxAlarmton4_Aus As System.Windows.Forms.CheckBox
+    Friend WithEvents BtnSoundtest4 As System.Windows.Forms.Button
+    Friend WithEvents ChbxAlarmton4_3 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChbxAlarmton4_2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChbxAlarmton4_1 As System.Windows.Forms.CheckBox
+    Friend WithEvents GbxSuchziel As System.Windows.Forms.GroupBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents BtnSuchziel As System.Windows.Forms.Button
+    Friend WithEvents ChBxText As System.Windows.Forms.CheckBox
+    Friend WithEvents ChBxBetreff As System.Windows.Forms.CheckBox
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Label9 As Windows.Forms.Label
+    Friend WithEvents TabTelefon As Windows.Forms.TabPage
+    Friend WithEvents Label96 As Windows.Forms.Label
+    Friend WithEvents TbxFax As Windows.Forms.TextBox
+    Friend WithEvents TbxEmail As Windows.Forms.TextBox
+    Friend WithEvents Label90 As Windows.Forms.Label
+    Friend WithEvents Label91 As Windows.Forms.Label
+    Friend WithEvents BtnTelefonFelderLeeren As Windows.Forms.Button
+End Class

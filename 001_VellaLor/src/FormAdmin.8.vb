@@ -1,0 +1,385 @@
+Option Compare Text
+Imports FirebirdSql.Data.FirebirdClient
+Partial Public Class FormAdmin
+    Inherits Form
+
+
+    Private Sub BtnNeuerMA_Click(sender As Object, e As EventArgs) Handles BtnNeuerMA.Click
+        Txt_reset(TabMA)
+        DgvMA.ClearSelection()
+
+        TbxNameMA.Text = strPflichteingabeDefault
+        TbxNameMA.ForeColor = Color.FromArgb(117, 117, 116)
+        TbxOrtMA.Text = strPflichteingabeDefault
+        TbxOrtMA.ForeColor = Color.FromArgb(117, 117, 116)
+        TbxFunktionMA.Text = strPflichteingabeDefault
+        TbxFunktionMA.ForeColor = Color.FromArgb(117, 117, 116)
+        TbxTel1MA.Text = strPflichteingabeDefault
+        TbxTel1MA.ForeColor = Color.FromArgb(117, 117, 116)
+        TbxNameMA.Focus()
+        TbxNameMA.Select()
+    End Sub
+
+    Private Sub BtnHinzuMA_Click(sender As Object, e As EventArgs) Handles BtnHinzuMA.Click
+        Me.Cursor = Cursors.AppStarting
+        With TbxNameMA
+            If .Text.Length = 0 Or .Text = strPflichteingabeDefault Then
+                Me.Cursor = Cursors.Default
+                MsgBox("Der Name ist eine Pflichteingabe !")
+                .Select()
+                .Focus()
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
+        End With
+
+        Dim ID As Integer = 0
+
+        If TbxVornameMA.Text.Length > 0 Then
+            sql = "SELECT ID FROM STAFF WHERE NAME LIKE '%" & TbxNameMA.Text.ToString.Trim.Replace("'", "''") & "%' AND  PRENAME LIKE '%" & TbxVornameMA.Text.ToString.Trim.Replace("'", "''") & "%' AND ACCOUNT_ACTIV = 1"
+        Else
+            sql = "SELECT ID FROM STAFF WHERE NAME = '" & TbxNameMA.Text.ToString.Trim.Replace("'", "''") & "' AND ACCOUNT_ACTIV = 1"
+        End If
+
+        Fbcmd = New FbCommand(sql, FbCn)
+        Try
+            ID = Fbcmd.ExecuteScalar()
+        Catch ex As Exception
+
+        End Try
+        If ID > 0 Then
+            If MessageBox.Show("Vorsicht, ein namensgleicher Mitarbeiter ist bereits vorhanden" & vbCrLf & vbCrLf &
+                               "Wollen Sie trotzdem fortfahren?", "Möglicher Namenskonflikt", MessageBoxButtons.YesNo,
+                               MessageBoxIcon.Question, MessageBoxDefaultButton.Button1,
+                               MessageBoxOptions.DefaultDesktopOnly, False) = Windows.Forms.DialogResult.No Then
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
+        End If
+        With TbxFunktionMA
+            If .Text.Length = 0 Or .Text = strPflichteingabeDefault Then
+                Me.Cursor = Cursors.Default
+                MsgBox("Die Funktion ist eine Pflichteingabe !")
+                .Select()
+                .Focus()
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
+        End With
+
+        With TbxOrtMA
+            If .Text.Length = 0 Or .Text = strPflichteingabeDefault Then
+                Me.Cursor = Cursors.Default
+                MsgBox("Der Ort ist eine Pflichteingabe !")
+                .Select()
+                .Focus()
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
+        End With
+
+        If TbxTel1MA.Text.Length = 0 And TbxTel2MA.Text.Length = 0 And TbxTel3MA.Text.Length = 0 Then
+            Me.Cursor = Cursors.Default
+            MsgBox("Mindestens eine Telefonnummer ist Pflichteingabe !")
+            Me.Cursor = Cursors.Default
+
+            If TbxTel1MA.Text.Length = 0 Then
+                TbxTel1MA.Select()
+                TbxTel1MA.Focus()
+                Exit Sub
+            ElseIf TbxTel2MA.Text.ToString.Trim = "" Then
+                TbxTel2MA.Select()
+                TbxTel2MA.Focus()
+                Exit Sub
+            ElseIf TbxTel3MA.Text.ToString.Trim = "" Then
+                TbxTel3MA.Select()
+                TbxTel3MA.Focus()
+                Exit Sub
+            End If
+        End If
+
+        strDtpGeburtstagMA = "'" & DtpGeburtstagMA.Text.ToString.Trim & "'"
+
+        If strTbxPLZMA.ToString.Trim.Length = 4 Then
+            strTbxPLZMA = "0" & strTbxPLZMA
+        End If
+
+        sql = "INSERT INTO STAFF (NAME,PRENAME,GEB_TAG,ZIPCODE,RESIDENCE,STREET,TEL1,TEL2,TEL3,E_MAIL,FUNC_TION," _
+            & "PROCESSED_BY,PROCESSED_AT,ACCOUNT_ACTIV) VALUES ('" & TbxNameMA.Text.ToString.Trim.Replace("'", "''") & " '," & strTbxVornameMA & "," & strDtpGeburtstagMA & "," & strTbxPLZMA & "," &
+            strTbxOrtMA & "," & strTbxStrasseMA & "," & strTbxTel1MA & "," & strTbxTel2MA & "," & strTbxTel3MA & "," & strTbxEMailMA &
+            "," & strTbxFunktionMA & ",'" & strAngemeldeterNutzer & "','" & Now.ToString("dd.MM.yyyy HH:mm") & "',1)"
+
+        Fbcmd = New FbCommand(sql, FbCn)
+
+        Try
+            Fbcmd.ExecuteNonQuery()
+            MA_Aktualisieren()
+        Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End Try
+        TbxNameMA.Focus()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub DgvMA_SelectionChanged(sender As Object, e As EventArgs) Handles DgvMA.SelectionChanged
+        Txt_reset(TabMA)
+        Dim strNAME As String = "NAME"
+        Dim strPrename As String = "PRENAME"
+        Dim strDtpGeburtstagMA = "GEB_TAG"
+        Dim strTbxPLZMA As String = "ZIPCODE"
+        Dim strTbxOrtMA As String = "RESIDENCE"
+        Dim strTbxStrasseMA As String = "STREET"
+        Dim strTbxTel1MA As String = "TEL1"
+        Dim strTbxTel2MA As String = "TEL2"
+        Dim strTbxTel3MA As String = "TEL3"
+        Dim strTbxEMailMA As String = "E_MAIL"
+        Dim strTbxFunktionMA As String = "FUNC_TION"
+
+        If DgvMA.SelectedRows.Count = 0 Then
+            BtnÄndernMA.Hide()
+            Exit Sub
+        End If
+
+        DgvMA.Enabled = False
+
+        Try
+            Txt_reset(TabMA)
+
+            foundrows = tblMA.Select("ID = '" & DgvMA.CurrentRow.Cells(0).Value.ToString & "'")
+            Dim datensatz As DataRow = foundrows(0)
+            TbxNameMA.Text = datensatz(strNAME).ToString.Trim()
+            TbxVornameMA.Text = datensatz(strPrename).ToString.Trim()
+            DtpGeburtstagMA.Text = datensatz(strDtpGeburtstagMA).ToString.Trim()
+            TbxPLZMA.Text = datensatz(strTbxPLZMA).ToString.Trim()
+            TbxOrtMA.Text = datensatz(strTbxOrtMA).ToString.Trim()
+            TbxStrasseMA.Text = datensatz(strTbxStrasseMA).ToString.Trim()
+            If datensatz(strTbxTel1MA).ToString.Trim() = "" Then
+                TbxTel1MA.Text = strPflichteingabeDefault
+                TbxTel1MA.ForeColor = Color.FromArgb(117, 117, 116)
+            Else
+                TbxTel1MA.Text = datensatz(strTbxTel1MA).ToString.Trim()
+            End If
+            TbxTel2MA.Text = datensatz(strTbxTel2MA).ToString.Trim()
+            TbxTel3MA.Text = datensatz(strTbxTel3MA).ToString.Trim()
+            TbxEMailMA.Text = datensatz(strTbxEMailMA).ToString.Trim()
+            TbxFunktionMA.Text = datensatz(strTbxFunktionMA).ToString.Trim()
+        Catch ex As Exception
+
+        End Try
+        BtnÄndernMA.Show()
+        DgvMA.Enabled = True
+
+    End Sub
+
+    Private Sub TSBtnLöschenMA_Click(sender As Object, e As EventArgs) Handles TSBtnLöschenMA.Click
+        Me.Cursor = Cursors.WaitCursor
+        If DgvMA.SelectedRows.Count = 0 Then
+            MsgBox("Es ist kein Eintrag zum Löschen ausgewählt")
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
+
+        If MessageBox.Show("Soll der ausgewählte Mitarbeitereintrag wirklich gelöscht werden?", "Warnung", MessageBoxButtons.YesNo,
+           MessageBoxIcon.Hand, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
+            sql = "UPDATE STAFF SET PROCESSED_BY = '" & strAngemeldeterNutzer & "', PROCESSED_AT = '" & Now.ToString("dd.MM.yyyy HH:mm") & "', ACCOUNT_ACTIV = 0 WHERE ID = " & tblMA.Rows(DgvMA.CurrentCell.RowIndex).Item(0) & ""
+            Fbcmd = New FbCommand(sql, FbCn)
+            Try
+                Fbcmd.ExecuteNonQuery()
+            Catch ex As Exception
+                MsgBox(ex.Message)
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End Try
+        Else
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
+
+        MA_Aktualisieren()
+        Me.Cursor = Cursors.Default
+
+    End Sub
+
+    Private Sub BtnÄndernMA_Click(sender As Object, e As EventArgs) Handles BtnÄndernMA.Click
+        Me.Cursor = Cursors.AppStarting
+        If DgvMA.SelectedRows.Count = 0 Then
+            MsgBox("Es ist kein Eintrag zum Ändern ausgewählt")
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
+
+        Dim strTbxNameMA
+        With TbxNameMA
+            If .Text.Length = 0 Or .Text = strPflichteingabeDefault Then
+                MsgBox("Der Name ist eine Pflichteingabe und kann nur geändert werden")
+                .Focus()
+                .Select()
+                Me.Cursor = Cursors.Default
+                .Text = tblMA.Rows(DgvMA.CurrentCell.RowIndex)("NAME").ToString
+                Exit Sub
+            End If
+            strTbxNameMA = "'" & .Text.ToString.Trim.Replace("'", "''") & "'"
+        End With
+
+        With TbxFunktionMA
+            If .Text.Length = 0 Or .Text = strPflichteingabeDefault Then
+                Me.Cursor = Cursors.Default
+                MsgBox("Die Funktion ist eine Pflichteingabe !")
+                .Select()
+                .Focus()
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
+        End With
+
+        With TbxOrtMA
+            If .Text.Length = 0 Or .Text = strPflichteingabeDefault Then
+                Me.Cursor = Cursors.Default
+                MsgBox("Der Ort ist eine Pflichteingabe !")
+                .Select()
+                .Focus()
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
+        End With
+
+        strDtpGeburtstagMA = "'" & DtpGeburtstagMA.Text.ToString.Trim & "'"
+        sql = "UPDATE STAFF SET NAME = " & strTbxNameMA & " , PRENAME = " & strTbxVornameMA & " , GEB_TAG = " & strDtpGeburtstagMA &
+            " , ZIPCODE = " & strTbxPLZMA & " , RESIDENCE = " & strTbxOrtMA & " , STREET = " & strTbxStrasseMA &
+            " , TEL1 = " & strTbxTel1MA & " , TEL2 = " & strTbxTel2MA & " , TEL3= " & strTbxTel3MA & " , E_MAIL = " & strTbxEMailMA &
+            " , FUNC_TION = " & strTbxFunktionMA & " , PROCESSED_BY = '" & strAngemeldeterNutzer & "', PROCESSED_AT  = '" & Now.ToString("dd.MM.yyyy HH:mm") & "' " &
+            " WHERE ID = " & tblMA.Rows(DgvMA.CurrentCell.RowIndex).Item(0) & ""
+
+        Fbcmd = New FbCommand(sql, FbCn)
+        Try
+            Fbcmd.ExecuteNonQuery()
+        Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End Try
+        MA_Aktualisieren()
+        Me.Cursor = Cursors.Default
+
+    End Sub
+
+    Private Sub BtnNeuerTextbaustein_Click(sender As Object, e As EventArgs) Handles BtnNeuerTextbaustein.Click
+        DgvTextbausteine.ClearSelection()
+        TbxTextSucheWPF.Text = ""
+        TbxTextWPF.Text = ""
+        TbxTextSucheWPF.Focus()
+        TbxTextSucheWPF.SelectAll()
+        hostTbxTextSuche.Visible = True
+        TbxTextSucheWPF.IsReadOnly = False
+    End Sub
+
+    Private Sub DgvTage_initialisieren()
+        sql = "SELECT ID,DAY_OF_WEEK,TO_DO_WHAT FROM APPOINTM_DAILY WHERE ACTIV = 1 ORDER BY DAY_OF_WEEK ASC"
+        tblTempToDoListeRechts = New DataTable
+        FbDa = New FbDataAdapter(sql, FbCn)
+
+        Try
+            FbDa.Fill(tblTempToDoListeRechts)
+        Catch ex As Exception
+        End Try
+
+        Dim view As New DataView(tblTempToDoListeRechts)
+
+        With DgvTage
+            .DataSource = view
+            .BorderStyle = BorderStyle.Fixed3D
+            .AllowUserToAddRows = False
+            .AllowUserToDeleteRows = False
+            .AllowUserToOrderColumns = False
+            .RowsDefaultCellStyle.BackColor = Color.Bisque
+            .AlternatingRowsDefaultCellStyle.BackColor = Color.Beige
+            .RowsDefaultCellStyle.SelectionBackColor = Color.Red
+            .RowsDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
+            .ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
+            .SelectionMode = DataGridViewSelectionMode.FullRowSelect
+            .MultiSelect = False
+            .RowHeadersVisible = False
+            .DefaultCellStyle.WrapMode = DataGridViewTriState.True
+            .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
+            .AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.AllCells
+
+
+            .CellBorderStyle = DataGridViewCellBorderStyle.Sunken
+            Try
+                .Columns(0).Visible = False
+                .Columns(1).Visible = True
+                .Columns(1).HeaderText = "Tag"
+                .Columns(1).Width = .Width / 4
+                .Columns(2).Visible = True
+                .Columns(2).HeaderText = "Auftrag"
+                .Columns(2).Width = (.Width / 4) * 3
+            Catch ex As Exception
+
+            End Try
+
+            .ClearSelection()
+        End With
+    End Sub
+
+    Private Sub BtnTextbausteinSpeichern_Click(sender As Object, e As EventArgs) Handles BtnTextbausteinSpeichern.Click
+        strTextTag = TbxTextWPF.Text.ToString.Trim()
+        If TbxTextSucheWPF.Text.Length = 0 Then
+            MsgBox("Der Suchbegriff ist eine Pflichteingabe")
+            TbxTextSucheWPF.Focus()
+            TbxTextSucheWPF.SelectAll()
+            Exit Sub
+        End If
+
+        If TbxTextWPF.Text.Length = 0 Then
+            MsgBox("Der Text ist eine Pflichteingabe")
+            TbxTextWPF.Focus()
+            TbxTextWPF.SelectAll()
+            Exit Sub
+        End If
+
+        Dim strSuchname As String = TbxTextSucheWPF.Text.ToString.Trim
+
+        If DgvTextbausteine.SelectedRows.Count = 0 Then
+            Dim ID As Integer = -1
+
+            sql = "SELECT ID FROM TEXT_BLOCKS WHERE SEARCH_NAME = '" & strSuchname.Replace("'", "''") & "'"
+            Fbcmd = New FbCommand(sql, FbCn)
+            Try
+                ID = Fbcmd.ExecuteScalar()
+            Catch ex As Exception
+
+            End Try
+            If ID > 0 Then
+                MsgBox("Dieser Suchbegriff ist bereits vorhanden. Bitte ändern!")
+                TbxTextSucheWPF.Focus()
+                TbxTextSucheWPF.SelectAll()
+                Exit Sub
+            End If
+
+            If RadioButton2.Checked = True Then
+                strSuchname = "SE-" & TbxTextSucheWPF.Text.ToString.Trim
+            Else
+                Try
+                    strSuchname = TbxTextSucheWPF.Text.ToString.Trim.Replace("SE-", "")
+                Catch ex As Exception
+                    strSuchname = TbxTextSucheWPF.Text.ToString.Trim()
+                End Try
+            End If
+            sql = "INSERT INTO TEXT_BLOCKS (SEARCH_NAME,TEXT) VALUES ('" & strSuchname.Replace("'", "''") & "','" & TbxTextWPF.Text.ToString().Trim().Replace("'", "''") & "')"
+            Executenonquery_ausführen(sql)
+        Else
+            sql = "UPDATE TEXT_BLOCKS SET SEARCH_NAME = '" & strSuchname.Replace("'", "''") & "',TEXT = '" & TbxTextWPF.Text.ToString.Trim.Replace("'", "''") & "' WHERE (SEARCH_NAME = '" & Replace(CStr(TbxTextSucheWPF.Tag), "'", "''") & "') AND (TEXT = '" & Replace(CStr(TbxTextWPF.Tag), "'", "''") & "')"
+            Executenonquery_ausführen(sql)
+        End If
+
+        If RdbtnWachdienst.Checked = True Then
+            DgvTextbausteine_initialisieren()
+        Else
+            DgvTextbausteine_SE_initialisieren()
+        End If
+
+        BtnNeuerTextbaustein.PerformClick()
+    End Sub
+
+
+End Class
