@@ -9,6 +9,10 @@ Public Class ClsAufloesung
     ''' run before AddHashTable.
     ''' </summary>
     Dim meClientSize As New Size
+    ''' <summary>
+    ''' The design bounds of each recorded control, by Name.
+    ''' </summary>
+    Private htControls As New Hashtable
 
     ''' <summary>
     ''' Sets every covered control's bounds to its recorded rectangle scaled by current size over

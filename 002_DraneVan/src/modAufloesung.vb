@@ -10,6 +10,10 @@ Public Class clsAufloesung
     ''' are zero, the first assignment throws and the Catch leaves every control untouched.
     ''' </summary>
     Private meClientSize As New Drawing.Size
+    ''' <summary>
+    ''' The design bounds of each recorded control, by Name.
+    ''' </summary>
+    Private htControls As New Hashtable
 
     '##############################################################################################
     '##############################################################################################

@@ -849,7 +849,7 @@ JumpToTelefonbuch:
         ''' CARDAS_PROTECT folder are offered.
         ''' </summary>
         Private Sub CARDAS_Starten()
-            Dim USB_Sticks As String() = USB_Sticks_auflisten()
+            Dim USB_Sticks As List(Of String) = USB_Sticks_auflisten()
             If USB_Sticks Is Nothing = False Then
                 For Each Wechselplatte As IO.DriveInfo In IO.DriveInfo.GetDrives
                     If Wechselplatte.DriveType = IO.DriveType.Removable Then

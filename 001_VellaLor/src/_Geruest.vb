@@ -1,0 +1,234 @@
+' TEMPORARY SCAFFOLD, NOT PART OF THE PROGRAM. Each section is replaced by the real code of its
+' issue and then deleted; the file goes when it is empty.
+
+' ==== Schema (issue 3) ====
+Module GeruestSchema
+    Sub Generator_erstellen(t As Object) : End Sub
+    Sub FbCREATE_Trigger(t As Object) : End Sub
+    Sub Generator_Startwert_Setzen(t As Object, s As Integer) : End Sub
+    Sub FbCREATE_AFTER_INSERT_KUNDEN_TRIGGER() : End Sub
+    Sub FbCREATE_AFTER_INSERT_WACHBUCH_TRIGGER() : End Sub
+    Function FBCreate_Table_AUSRÜSTUNG() As Boolean
+        Return True
+    End Function
+    Function FBCreate_Table_KOMFORT_BUTTON() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_ALARMMASSNAHMEN() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_ALARMWÄCHTER_LOGIN() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_APPOINTMENTS() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_APPOINTMENTS_Wochentage() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_CARDAS() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_CUSTOMERS() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_CUSTOMERS_EMAIL() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_CUSTOMER_Eintragungen() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_CUSTOMER_ObjBesucher() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_CUSTOMER_ObjLieferanten() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_CUST_ALARM_SYSTEMS() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_CUST_CONTACT_PERSON() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_CUST_SONDERZUTRITT_PERSON() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_EINSATZLEITER() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_EINSATZ_FZ() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_EINSATZ_MELDUNGEN() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_EINSATZ_PARAMETER() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_GUARD_BOOK() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_INPUT_LIEFERANTEN() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_KD_Bausteine() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_LOGIN() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_MA_SE() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_MELDUNGSWEGE() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_Mail_ATTACHMENTS() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_Mail_IMAP() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_Notice() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_Obj_Infos() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_PHONE_BOOK() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_PW_FORGOTTEN() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_Patienten() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_SMS_TEXT() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_STAFF() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_STATUS_MESSAGES() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_Settings() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_TEXT_BLOCKS() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_URL() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_USER_RIGHTS() As Boolean
+        Return True
+    End Function
+    Function FbCreate_Table_WORK_STATION_DEF() As Boolean
+        Return True
+    End Function
+End Module
+' ==== end Schema ====
+
+' ==== Connection (issue 3) ====
+Module GeruestVerbindung
+    Function NetCn_auslesen() As Boolean
+        Return False
+    End Function
+    Function FB_Conn_herstellen() As Boolean
+        Return False
+    End Function
+    Sub FB_Connstring_erstellen(p As String) : End Sub
+    Function FB_Connstring_auslesen() As String
+        Return ""
+    End Function
+    Sub DB_erstellen() : End Sub
+End Module
+Public Class ConnStringTool
+    Inherits Form
+End Class
+Public Class clsNetworkConnectionsCynetor
+    Public Shared Function CheckInternetConnectionIsAvailable() As Boolean
+        Return False
+    End Function
+End Class
+' ==== end Connection ====
+
+' ==== FormStart (issue 4) ====
+Public Class FormStart
+    Inherits Form
+    Friend LblHwPasswort As New Label, LblAlarmwFarbe As New Label, LblAlarmwText As New Label
+    Public Sub Alarmwächter_starten(b As Boolean) : End Sub
+End Class
+' ==== end FormStart ====
+
+' ==== Vendor services (issue 9) ====
+Public Class FrmPLZ_Migrieren
+    Inherits Form
+    Friend Label1 As New Label, Label2 As New Label, Pgbar As New ProgressBar
+End Class
+Public Class WindowsApi
+    Public Structure STARTUPINFOW : Public cb As UInteger : End Structure
+    Public Structure PROCESS_INFORMATION : Public hProcess As IntPtr : End Structure
+    Public Shared Function WTSGetActiveConsoleSessionId() As Integer
+        Return 0
+    End Function
+    Public Shared Function WTSQueryUserToken(a As Integer, ByRef b As IntPtr) As Boolean
+        Return False
+    End Function
+    Public Shared Function CreateProcessAsUser(a As IntPtr, b As String, c As String, d As IntPtr, e As IntPtr, f As Boolean, g As UInteger, h As IntPtr, i As String, ByRef j As STARTUPINFOW, ByRef k As PROCESS_INFORMATION) As Boolean
+        Return False
+    End Function
+    Public Shared Function CloseHandle(a As IntPtr) As Boolean
+        Return False
+    End Function
+End Class
+Public Class Sftp
+    Public Sub New(h As String, u As String, p As String, port As Integer) : End Sub
+    Public Function DownloadFile(r As String, l As String) As Boolean
+        Return False
+    End Function
+End Class
+Public Class Sftp_Download_File
+    Inherits Sftp
+    Public Sub New(h As String, u As String, p As String, port As Integer)
+        MyBase.New(h, u, p, port)
+    End Sub
+End Class
+Module GeruestAnbieter
+    Public sftp_host1und1 As String = ""
+End Module
+' ==== end Vendor services ====
+
+' ==== Wachbuch (issue 5) ====
+Public Class FormWebbrowser
+    Inherits Form
+End Class
+Module GeruestWachbuch
+    Public frmWebbrowser As FormWebbrowser
+End Module
+' ==== end Wachbuch ====
+
+' ==== Sondereinsatz (issue 8) ====
+Public Class GeruestSondereinsatz
+    Inherits Form
+    Friend txtEinsatzleiter As New TextBox
+    Public Sub Text_hinzufügen(t As String) : End Sub
+End Class
+Module GeruestSE
+    Public frmSondereinsatz As GeruestSondereinsatz
+End Module
+Public Class DruckOptionen
+    Inherits Form
+    Public Sub New(l As List(Of String)) : End Sub
+    Public PrintTitle As String, PrintAllRows As Boolean, FitToPageWidth As Boolean
+    Public Function GetSelectedColumns() As List(Of String)
+        Return Nothing
+    End Function
+End Class
+Public Class Auswertung_DGV
+    Inherits Form
+    Public Sub New(d As DataGridView, e As Integer, q As String, m As Integer) : End Sub
+End Class
+' ==== end Sondereinsatz ====
