@@ -113,6 +113,7 @@ Public Module ModuleDefinitions
     ' ---- Rapport (issue 7) ----
 
     ' ---- Sondereinsatz (issue 8) ----
+    Public frmSondereinsatz As SE_Sondereinsatz
 
     ' ---- Anbieter-Dienste (issue 9) ----
 

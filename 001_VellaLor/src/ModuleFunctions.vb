@@ -1604,7 +1604,7 @@ Module ModuleFunctions
         tblSE_Einsatzleiter = New DataTable
 
         sql = "SELECT * " &
-              "FROM EINSATZLEITER WHERE MISSION_NR = '" & ENR & "' AND ID = (SELECT MAX(ID) FROM EINSATZLEITER) "
+              "FROM EINSATZLEITER WHERE MISSION_NR = '" & einsatznummer & "' AND ID = (SELECT MAX(ID) FROM EINSATZLEITER WHERE MISSION_NR = '" & einsatznummer & "') "
         FbDa = New FbDataAdapter(sql, FbCn)
         Try
             FbDa.Fill(tblSE_Einsatzleiter)
