@@ -2259,7 +2259,7 @@ Trystart:
         backup.BackupFiles.Add(New FbBackupFile(backupPath, 4096))
         backup.Verbose = True
         backup.Options = FbBackupFlags.IgnoreLimbo
-        backup.ConnectionString = Verbindungsstring_feststellen()
+        backup.ConnectionString = FB_Connstring_auslesen()
         Try
             backup.Execute()
             MsgBox("Die Datenbanksicherung wurde erfolgreich abgeschlossen")
@@ -2269,7 +2269,7 @@ Trystart:
         backup = Nothing
     End Sub
 
-    Private Function Verbindungsstring_feststellen() As String
+    Function FB_Connstring_auslesen() As String
         Dim strConn As String = ""
         Try
             BasisKey = My.Computer.Registry.CurrentUser.OpenSubKey(strCurrentUserKey) 'HKEY_CURRENT_USER\Software\Cynetor

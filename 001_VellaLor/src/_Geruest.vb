@@ -131,29 +131,6 @@ Module GeruestSchema
 End Module
 ' ==== end Schema ====
 
-' ==== Connection (issue 3) ====
-Module GeruestVerbindung
-    Function NetCn_auslesen() As Boolean
-        Return False
-    End Function
-    Function FB_Conn_herstellen() As Boolean
-        Return False
-    End Function
-    Sub FB_Connstring_erstellen(p As String) : End Sub
-    Function FB_Connstring_auslesen() As String
-        Return ""
-    End Function
-    Sub DB_erstellen() : End Sub
-End Module
-Public Class ConnStringTool
-    Inherits Form
-End Class
-Public Class clsNetworkConnectionsCynetor
-    Public Shared Function CheckInternetConnectionIsAvailable() As Boolean
-        Return False
-    End Function
-End Class
-' ==== end Connection ====
 
 ' ==== FormStart (issue 4) ====
 Public Class FormStart

@@ -1,0 +1,36 @@
+Imports System.Reflection
+Imports VellaLor
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Eine neue Datenbank für einen Test, angelegt mit den Schritten, die Startup beim ersten Start
+''' geht. Die Tests teilen die globalen Variablen des Programms und laufen darum nacheinander.
+''' </summary>
+Friend Module TestDatenbank
+
+    Friend ReadOnly App As New VellaLor.My.MyApplication
+
+    ''' <summary>Ruft einen Schritt von MyApplication auf, wie Startup es tut.</summary>
+    Friend Sub Schritt(name As String)
+        GetType(VellaLor.My.MyApplication).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(App, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Legt in einem neuen Ordner die Datenbank mit allen Tabellen an, öffnet FbCn und lädt die
+    ''' Stammdaten. Gibt den Ordner zurück (mit "/" am Ende), der als strStammverzeichnis gilt.
+    ''' </summary>
+    Friend Function NeueDatenbank() As String
+        Dim ordner As String = IO.Path.Combine(IO.Path.GetTempPath(), "vellalor-" & Guid.NewGuid.ToString("N")) & "/"
+        IO.Directory.CreateDirectory(ordner & "resources")
+        strStammverzeichnis = ordner
+        strDBPath = ordner & "resources/"
+        FB_Connstring_erstellen(strDBPath & strDBName)
+        DB_erstellen()
+        FB_Conn_herstellen()
+        Schritt("Tabellen_erstellen")
+        Schritt("Nachinstallation")
+        Schritt("Tabellen_laden")
+        Return ordner
+    End Function
+End Module
