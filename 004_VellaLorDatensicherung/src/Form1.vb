@@ -17,7 +17,7 @@ Public Class Form1
     Dim key As String
 
     Private ReadOnly strCurrentUserKey As String = "Software\NORSANIA\VellaLor"
-    Private ReadOnly mySalt As String = "<ENCRYPTION-SALT>"
+    Private ReadOnly mySalt As String = "<ENCRYPTION_SALT>"
 
 
     Dim strDBPath As String = ""
@@ -108,7 +108,7 @@ Public Class Form1
         ' The file name is the folder, a fixed prefix, the date as yyyy_MM_dd, "_" and erg, for
         ' example "..._yyyy_MM_dd_Vor.fbk". It varies only by day and erg, so a second run on the
         ' same day targets the same two files.
-        backupPath = path + "\" + "VellaLor_" + Heute + "_" + erg + ".fbk"
+        backupPath = (path + "\" + "VellaLor_" + Heute + "_" + erg + ".fbk").Replace("\"c, IO.Path.DirectorySeparatorChar)
 
         Dim backupSvc As FbBackup
         backupSvc = New FbBackup
@@ -653,6 +653,8 @@ Public Class Form1
         Catch ex As Exception
             strBackupPath = Nothing
         End Try
+        ' VellaLor löscht die Werte bei jedem Start und legt die Ordner unter InstPath an.
+        If strBackupPath Is Nothing Then strBackupPath = strStammverzeichnis & "backups\"
         If strBackupPath Is Nothing Then
             MsgBox("Ein notwendiger Speicherpfad kann nicht ausgelesen werden (2)")
             End
@@ -677,6 +679,7 @@ Public Class Form1
         Catch ex As Exception
             strRestorePath = Nothing
         End Try
+        If strRestorePath Is Nothing Then strRestorePath = strStammverzeichnis & "resources\RestoreSource\"
         If strRestorePath Is Nothing Then
             MsgBox("Ein notwendiger Speicherpfad kann nicht ausgelesen werden (3)")
             End
@@ -699,6 +702,7 @@ Public Class Form1
         Catch ex As Exception
             strDBPath = Nothing
         End Try
+        If strDBPath Is Nothing Then strDBPath = strStammverzeichnis & "resources\"
         If strDBPath Is Nothing Then
             MsgBox("Ein notwendiger Speicherpfad kann nicht ausgelesen werden (4)")
             End
