@@ -32,6 +32,11 @@ Public Class Auswertung_DGV
             .DefaultCellStyle.WrapMode = DataGridViewTriState.True
             .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
             .AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.AllCells
+            ' Unter Mono erbt der Spaltenstil Schrift und Farbe des Rasters nicht; clsDruck druckt mit ihnen.
+            For Each spalte As DataGridViewColumn In .Columns
+                spalte.DefaultCellStyle.Font = .Font
+                spalte.DefaultCellStyle.ForeColor = .ForeColor
+            Next
             For i = 0 To Math.Min(.Columns.Count, _dgvQuelle.Columns.Count) - 1
                 .Columns(i).Visible = _dgvQuelle.Columns(i).Visible
                 .Columns(i).HeaderText = _dgvQuelle.Columns(i).HeaderText

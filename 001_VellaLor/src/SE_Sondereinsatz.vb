@@ -207,13 +207,14 @@ Public Class SE_Sondereinsatz
         Catch ex As Exception
         End Try
 
-        ' clsDruck liest die Spalten nach Position: 2 = Zeit (Datum und Uhrzeit), 3 = Meldungstext.
+        ' clsDruck liest die Spalten nach Position: 0 und 1 kurze Werte, 2 = Zeit (Datum und Uhrzeit),
+        ' 3 = Meldungstext, dann schmale Spalten.
         Dim tbl As New DataTable
-        For Each spalte In {"ID", "MISSION_NR", "Zeit", "Meldung", "Von", "An", "Über", "Disponent"}
+        For Each spalte In {"ENr", "Nr", "Zeit", "Meldung", "Von", "An", "Über", "Disponent"}
             tbl.Columns.Add(spalte, GetType(String))
         Next
         For Each row As DataRow In tblMeldungen.Rows
-            tbl.Rows.Add(row("ID").ToString, row("MISSION_NR").ToString, Zeit_Text(row("INPUT_DATE"), row("INPUT_TIME")),
+            tbl.Rows.Add(row("MISSION_NR").ToString, CStr(tbl.Rows.Count + 1), Zeit_Text(row("INPUT_DATE"), row("INPUT_TIME")),
                          row("INPUT_TXT").ToString, row("SENDER").ToString, row("RECEPIENT").ToString,
                          row("SEND_WAY").ToString, row("DISPONENT").ToString)
         Next
@@ -233,8 +234,13 @@ Public Class SE_Sondereinsatz
             .DefaultCellStyle.WrapMode = DataGridViewTriState.True
             .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
             .AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.AllCells
-            .Columns(0).Visible = False
-            .Columns(1).Visible = False
+            ' Unter Mono erbt der Spaltenstil Schrift und Farbe des Rasters nicht; clsDruck druckt mit ihnen.
+            For Each spalte As DataGridViewColumn In .Columns
+                spalte.DefaultCellStyle.Font = .Font
+                spalte.DefaultCellStyle.ForeColor = .ForeColor
+            Next
+            .Columns(0).FillWeight = 5
+            .Columns(1).FillWeight = 5
             .Columns(2).FillWeight = 15
             .Columns(3).FillWeight = 45
             If .Rows.Count > 0 Then .FirstDisplayedScrollingRowIndex = .Rows.Count - 1
@@ -247,6 +253,7 @@ Public Class SE_Sondereinsatz
     ''' </summary>
     Private Shared Function Zeit_Text(datum As Object, zeit As Object) As String
         Dim dt As Date
+        If IsDBNull(zeit) AndAlso Date.TryParse(datum.ToString, dt) Then Return dt.ToString("dd.MM.yyyy HH:mm")
         If Not IsDBNull(zeit) AndAlso Date.TryParse(zeit.ToString, dt) AndAlso dt.Date <> Date.MinValue.Date AndAlso zeit.ToString.Contains(".") Then
             Return dt.ToString("dd.MM.yyyy HH:mm")
         End If

@@ -100,7 +100,9 @@ Public Class clsDruck
             ' Printing only starts if the preview dialog returns OK.
             If printPreviewDialog.ShowDialog <> DialogResult.OK Then Return
 
-            ' Print document.
+            ' Print document. Mono's preview leaves its preview controller on the document, so the
+            ' printer's controller is set again here.
+            PrintDoc.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController())
             PrintDoc.Print()
         Catch ex As Exception
             ' Errors are only shown to the user and are not passed on to the caller.
@@ -120,6 +122,7 @@ Public Class clsDruck
             StrFormat.Alignment = StringAlignment.Near
             StrFormat.LineAlignment = StringAlignment.Center
             StrFormat.Trimming = StringTrimming.EllipsisCharacter
+            StrFormat.FormatFlags = StringFormatFlags.NoClip
 
             StrFormatComboBox = New StringFormat()
             StrFormatComboBox.LineAlignment = StringAlignment.Center
@@ -267,7 +270,7 @@ Public Class clsDruck
                 Dim colmWidth As Short
 
 
-                maxSize = e.Graphics.MeasureString(dgv.Rows(RowPos).Cells(3).ToString, dgv.Columns(3).InheritedStyle.Font).Width 'get width of longest string in column
+                maxSize = e.Graphics.MeasureString(dgv.Rows(RowPos).Cells(3).Value.ToString, dgv.Columns(3).InheritedStyle.Font).Width 'get width of longest string in column
 
                 Try
                     ' ColumnWidths(3) is the fourth laid-out column. If fewer columns were laid
@@ -282,7 +285,7 @@ Public Class clsDruck
                     ' The row height is scaled by how many times the measured text fits into the
                     ' column width. For example, cell height 22, maxSize 600 and colmWidth 300
                     ' give 44. With an empty _txt, 20 is subtracted.
-                    CellHeight = CShort((dgv.Rows(RowPos).Cells(3).Size.Height * maxSize) / colmWidth)
+                    CellHeight = CShort(dgv.Rows(RowPos).Cells(3).Size.Height * Math.Ceiling(maxSize / colmWidth))
                 Else
                     CellHeight = CShort((dgv.Rows(RowPos).Cells(3).Size.Height * maxSize) / colmWidth) - 20
                 End If

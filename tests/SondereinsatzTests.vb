@@ -1,0 +1,155 @@
+Imports FirebirdSql.Data.FirebirdClient
+Imports VellaLor
+
+''' <summary>
+''' Der Sondereinsatz, bedient wie ein Disponent: Einsatz beginnen, Meldungen und Einsatzleiter,
+''' Protokoll drucken, Einsatz beenden.
+''' </summary>
+Public Class SondereinsatzTests
+
+    ''' <summary>
+    ''' Führt aktion aus; ein Timer bedient dabei jedes modale Fenster, das aufgeht, mit bediene.
+    ''' </summary>
+    Private Shared Sub MitDialogen(aktion As Action, bediene As Action(Of Form))
+        Using tmr As New Timer With {.Interval = 300}
+            AddHandler tmr.Tick, Sub()
+                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                         If f.Modal AndAlso f.Visible Then bediene(f)
+                                     Next
+                                 End Sub
+            tmr.Start()
+            aktion()
+        End Using
+    End Sub
+
+    Private Shared Function Einsatz_starten(frm As SE_Sondereinsatz, stichwort As String) As Integer
+        frm.TbxStichwort.Text = stichwort
+        frm.TbxObjekt.Text = "Lager Nord"
+        frm.TbxStrasse.Text = "Hafenstraße 3"
+        frm.TbxOrt.Text = "Beispielstadt"
+        frm.BtnEinsatzStarten.PerformClick()
+        Return ENR
+    End Function
+
+    Private Shared Sub Meldung(frm As SE_Sondereinsatz, text As String)
+        frm.TbxMeldung.Text = text
+        frm.BtnMeldungSpeichern.PerformClick()
+    End Sub
+
+    Private Shared Function Werte(sql As String, nr As Integer) As List(Of String)
+        Dim lst As New List(Of String)
+        Using cmd As New FbCommand(sql, FbCn)
+            cmd.Parameters.AddWithValue("@NR", CStr(nr))
+            Using rd = cmd.ExecuteReader()
+                While rd.Read()
+                    lst.Add(rd(0).ToString)
+                End While
+            End Using
+        End Using
+        Return lst
+    End Function
+
+    Private Shared Function Neuer_Sondereinsatz() As SE_Sondereinsatz
+        DebugWatch.Start()
+        NeueDatenbank()
+        LokalesSchema()
+        strAngemeldeterNutzer = "Disponent"
+        frmSondereinsatz = New SE_Sondereinsatz
+        frmSondereinsatz.Show()
+        Return frmSondereinsatz
+    End Function
+
+    <Fact>
+    Public Sub Meldungen_und_Einsatzleiterwechsel_landen_beim_eigenen_Einsatz()
+        Dim frm = Neuer_Sondereinsatz()
+        Using cmd As New FbCommand("INSERT INTO TEXT_BLOCKS (SEARCH_NAME,TEXT) VALUES ('Lage','Lage unverändert')", FbCn)
+            cmd.ExecuteNonQuery()
+        End Using
+        Dim enrAnderer = Einsatz_starten(frm, "Brand")
+        Meldung(frm, "Meldung im anderen Einsatz")
+        Dim enr = Einsatz_starten(frm, "Unwetter")
+        Assert.NotEqual(enrAnderer, enr)
+
+        frm.CbxVon.Text = "Leitstelle"
+        frm.CbxUeber.Text = "Funk"
+        Meldung(frm, "Trupp 1 rückt aus")
+        frm.BtnTextbausteine.PerformClick()
+        frmTextbausteine_aufrufen.LbxTextbausteine.SelectedIndex = 0
+        frm.BtnMeldungSpeichern.PerformClick()
+        For Each leiter In {"Meier", "Schulz"}
+            frm.BtnEinsatzleiter.PerformClick()
+            frmEinsatzleiter.TextBox1.Text = leiter
+            frmEinsatzleiter.TextBox2.Text = Now.ToString("dd.MM.yyyy HH:mm")
+            frmEinsatzleiter.Button1.PerformClick()
+        Next
+        frm.Close()
+
+        Assert.Equal("Schulz", frm.txtEinsatzleiter.Text)
+        Dim texte = Werte("SELECT INPUT_TXT FROM MISSION WHERE MISSION_NR = @NR ORDER BY ID", enr)
+        Assert.Contains("Trupp 1 rückt aus", texte)
+        Assert.Contains("Lage unverändert", texte)
+        Assert.Equal(2, texte.Where(Function(t) t.StartsWith("EINSATZLEITERWECHSEL")).Count)
+        Assert.DoesNotContain("Meldung im anderen Einsatz", texte)
+        Assert.Equal({"Leitstelle"}, Werte("SELECT SENDER FROM MISSION WHERE MISSION_NR = @NR AND INPUT_TXT = 'Trupp 1 rückt aus'", enr))
+        ' Der Disponent einer Meldung ist der Einsatzleiter dieses Einsatzes.
+        Assert.Equal("Schulz", Werte("SELECT DISPONENT FROM MISSION WHERE MISSION_NR = @NR ORDER BY ID DESC", enr)(0))
+        Assert.Equal({"Meier", "Schulz"}, Werte("SELECT NA_ME FROM EINSATZLEITER WHERE MISSION_NR = @NR ORDER BY ID", enr))
+        Assert.Equal({"Meier"}, Werte("SELECT NA_ME FROM EINSATZLEITER WHERE MISSION_NR = @NR AND TIME_TO IS NOT NULL", enr))
+        Assert.Empty(Werte("SELECT NA_ME FROM EINSATZLEITER WHERE MISSION_NR = @NR", enrAnderer))
+        Assert.Equal(2, Werte("SELECT INPUT_TXT FROM MISSION WHERE MISSION_NR = @NR", enrAnderer).Count)
+    End Sub
+
+    <Fact>
+    Public Sub Protokoll_druckt_die_gewaehlten_Spalten_und_Einsatzende_setzt_EINSATZENDE()
+        Dim frm = Neuer_Sondereinsatz()
+        strAngemeldeterNutzer = "Krause"
+        Dim enr = Einsatz_starten(frm, "Großlage")
+        frm.CbxVon.Text = "Leitstelle Süd"
+        Meldung(frm, "Trupp 2 vor Ort")
+        IO.File.WriteAllText("/tmp/se/font.txt", String.Format("col {0} cell {1} grid {2} dcs {3}", frm.DgvEinsatz.Columns(3).InheritedStyle.Font, frm.DgvEinsatz.Rows(0).Cells(3).InheritedStyle.Font, frm.DgvEinsatz.Font, frm.DgvEinsatz.DefaultCellStyle.Font))
+        Dim pdfOrdner = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim beginn = Now.AddSeconds(-1)
+
+        Dim pd = CType(GetType(clsDruck).GetField("_PrintDoc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), Drawing.Printing.PrintDocument)
+        AddHandler pd.BeginPrint, Sub(s, e) IO.File.AppendAllText("/tmp/se/pd.txt", "begin " & pd.PrintController.GetType.Name & " " & pd.PrinterSettings.PrinterName & " valid=" & pd.PrinterSettings.IsValid & vbLf)
+        AddHandler pd.PrintPage, Sub(s, e) IO.File.AppendAllText("/tmp/se/pd.txt", "page more=" & e.HasMorePages & " unit=" & e.Graphics.PageUnit.ToString & " dpi=" & e.Graphics.DpiX & " scale=" & e.Graphics.PageScale & " m=" & e.Graphics.MeasureString("Trupp 2 vor Ort", frm.DgvEinsatz.Font).ToString & " margin=" & e.MarginBounds.ToString & vbLf)
+        AddHandler pd.EndPrint, Sub(s, e) IO.File.AppendAllText("/tmp/se/pd.txt", "end " & e.PrintAction.ToString & " " & Now.ToString("HH:mm:ss") & vbLf)
+        MitDialogen(Sub() frm.BtnDrucken.PerformClick(),
+                    Sub(f)
+                        If TypeOf f Is DruckOptionen Then
+                            Dim opt = CType(f, DruckOptionen)
+                            opt.ClbSpalten.SetItemChecked(opt.ClbSpalten.Items.IndexOf("Disponent"), False)
+                            opt.BtnOK.PerformClick()
+                        ElseIf TypeOf f Is PrintPreviewDialog Then
+                            f.DialogResult = DialogResult.OK
+                        End If
+                    End Sub)
+
+        Dim pdf As String = Nothing
+        For i = 1 To 60
+            pdf = If(IO.Directory.Exists(pdfOrdner), IO.Directory.GetFiles(pdfOrdner, "*.pdf").FirstOrDefault(Function(d) IO.File.GetLastWriteTime(d) >= beginn), Nothing)
+            If pdf IsNot Nothing AndAlso New IO.FileInfo(pdf).Length > 0 Then Exit For
+            Threading.Thread.Sleep(500)
+        Next
+        Assert.NotNull(pdf)
+        Threading.Thread.Sleep(1000)
+        Dim p = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.RedirectStandardOutput = True, .UseShellExecute = False, .StandardOutputEncoding = System.Text.Encoding.UTF8})
+        Dim text = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Assert.Contains("Trupp 2 vor Ort", text)
+        Assert.Contains("Großlage", text)
+        Assert.Contains("Leitstelle Süd", text)
+        Assert.DoesNotContain("Krause", text)
+
+        MitDialogen(Sub() frm.BtnEinsatzende.PerformClick(),
+                    Sub(f)
+                        For Each btn In f.Controls.OfType(Of Button)
+                            If btn.Text.Replace("&", "") = "Ja" OrElse btn.Text.Replace("&", "") = "Yes" Then btn.PerformClick()
+                        Next
+                    End Sub)
+        frm.Close()
+        Assert.Equal(0, ENR)
+        Assert.Equal({"1"}, Werte("SELECT DISTINCT EINSATZENDE FROM MISSION WHERE MISSION_NR = @NR", enr))
+        Assert.Empty(Werte("SELECT ID FROM MISSION WHERE MISSION_NR = @NR AND EINSATZENDE_TIME IS NULL", enr))
+    End Sub
+End Class
