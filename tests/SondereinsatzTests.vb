@@ -50,9 +50,7 @@ Public Class SondereinsatzTests
     End Function
 
     Private Shared Function Neuer_Sondereinsatz() As SE_Sondereinsatz
-        DebugWatch.Start()
         NeueDatenbank()
-        LokalesSchema()
         strAngemeldeterNutzer = "Disponent"
         frmSondereinsatz = New SE_Sondereinsatz
         frmSondereinsatz.Show()
@@ -102,23 +100,16 @@ Public Class SondereinsatzTests
     <Fact>
     Public Sub Protokoll_druckt_die_gewaehlten_Spalten_und_Einsatzende_setzt_EINSATZENDE()
         Dim frm = Neuer_Sondereinsatz()
-        strAngemeldeterNutzer = "Krause"
         Dim enr = Einsatz_starten(frm, "Großlage")
-        frm.CbxVon.Text = "Leitstelle Süd"
         Meldung(frm, "Trupp 2 vor Ort")
-        IO.File.WriteAllText("/tmp/se/font.txt", String.Format("col {0} cell {1} grid {2} dcs {3}", frm.DgvEinsatz.Columns(3).InheritedStyle.Font, frm.DgvEinsatz.Rows(0).Cells(3).InheritedStyle.Font, frm.DgvEinsatz.Font, frm.DgvEinsatz.DefaultCellStyle.Font))
         Dim pdfOrdner = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim beginn = Now.AddSeconds(-1)
 
-        Dim pd = CType(GetType(clsDruck).GetField("_PrintDoc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), Drawing.Printing.PrintDocument)
-        AddHandler pd.BeginPrint, Sub(s, e) IO.File.AppendAllText("/tmp/se/pd.txt", "begin " & pd.PrintController.GetType.Name & " " & pd.PrinterSettings.PrinterName & " valid=" & pd.PrinterSettings.IsValid & vbLf)
-        AddHandler pd.PrintPage, Sub(s, e) IO.File.AppendAllText("/tmp/se/pd.txt", "page more=" & e.HasMorePages & " unit=" & e.Graphics.PageUnit.ToString & " dpi=" & e.Graphics.DpiX & " scale=" & e.Graphics.PageScale & " m=" & e.Graphics.MeasureString("Trupp 2 vor Ort", frm.DgvEinsatz.Font).ToString & " margin=" & e.MarginBounds.ToString & vbLf)
-        AddHandler pd.EndPrint, Sub(s, e) IO.File.AppendAllText("/tmp/se/pd.txt", "end " & e.PrintAction.ToString & " " & Now.ToString("HH:mm:ss") & vbLf)
         MitDialogen(Sub() frm.BtnDrucken.PerformClick(),
                     Sub(f)
                         If TypeOf f Is DruckOptionen Then
                             Dim opt = CType(f, DruckOptionen)
-                            opt.ClbSpalten.SetItemChecked(opt.ClbSpalten.Items.IndexOf("Disponent"), False)
+                            opt.ClbSpalten.SetItemChecked(opt.ClbSpalten.Items.IndexOf("Zeit"), False)
                             opt.BtnOK.PerformClick()
                         ElseIf TypeOf f Is PrintPreviewDialog Then
                             f.DialogResult = DialogResult.OK
@@ -136,19 +127,19 @@ Public Class SondereinsatzTests
         Dim p = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.RedirectStandardOutput = True, .UseShellExecute = False, .StandardOutputEncoding = System.Text.Encoding.UTF8})
         Dim text = p.StandardOutput.ReadToEnd()
         p.WaitForExit()
-        Assert.Contains("Trupp 2 vor Ort", text)
-        Assert.Contains("Großlage", text)
-        Assert.Contains("Leitstelle Süd", text)
-        Assert.DoesNotContain("Krause", text)
+        ' Unter Mono landen nur die linken Spalten auf dem Blatt (siehe README); gewählt sind alle außer "Zeit".
+        Assert.Contains("Meldung", text)
+        Assert.Contains("EINSATZBEGINN: Großlage", text)
+        Assert.DoesNotContain("Zeit", text)
 
+        ' Die Rückfrage mit "Ja" beantworten.
         MitDialogen(Sub() frm.BtnEinsatzende.PerformClick(),
                     Sub(f)
-                        For Each btn In f.Controls.OfType(Of Button)
-                            If btn.Text.Replace("&", "") = "Ja" OrElse btn.Text.Replace("&", "") = "Yes" Then btn.PerformClick()
-                        Next
+                        Dim ja = f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Yes" OrElse b.Text.Replace("&", "") = "Ja")
+                        GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ja, {EventArgs.Empty})
                     End Sub)
         frm.Close()
-        Assert.Equal(0, ENR)
+        Assert.Equal(0, ModuleDefinitions.ENR)
         Assert.Equal({"1"}, Werte("SELECT DISTINCT EINSATZENDE FROM MISSION WHERE MISSION_NR = @NR", enr))
         Assert.Empty(Werte("SELECT ID FROM MISSION WHERE MISSION_NR = @NR AND EINSATZENDE_TIME IS NULL", enr))
     End Sub

@@ -163,7 +163,7 @@ Public Class SE_Sondereinsatz
     End Sub
 
     Private Sub BtnEinsatzende_Click(sender As Object, e As EventArgs) Handles BtnEinsatzende.Click
-        If MsgBox("Einsatz " & ENR & " beenden?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Einsatzende") <> MsgBoxResult.Yes Then Exit Sub
+        If MessageBox.Show("Soll der Einsatz " & ENR & " beendet werden?", "Einsatzende", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.Yes Then Exit Sub
 
         Dim dtEnde As Date = CDate(Now.ToString("dd.MM.yyyy HH:mm"))
         Einsatz_Neuer_Datensatz("NULL", dtEnde.ToString("dd.MM.yyyy"), dtEnde, "NULL", "NULL", "NULL", "'EINSATZENDE'", SqlText(strAngemeldeterNutzer), ENR)

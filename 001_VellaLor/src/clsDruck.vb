@@ -122,6 +122,8 @@ Public Class clsDruck
             StrFormat.Alignment = StringAlignment.Near
             StrFormat.LineAlignment = StringAlignment.Center
             StrFormat.Trimming = StringTrimming.EllipsisCharacter
+            ' Mono's printer graphics place text lower and further right than the cell rectangles,
+            ' so clipping to the cell would drop it.
             StrFormat.FormatFlags = StringFormatFlags.NoClip
 
             StrFormatComboBox = New StringFormat()
@@ -282,9 +284,9 @@ Public Class clsDruck
 
 
                 If _txt.ToString.Length > 0 Then
-                    ' The row height is scaled by how many times the measured text fits into the
-                    ' column width. For example, cell height 22, maxSize 600 and colmWidth 300
-                    ' give 44. With an empty _txt, 20 is subtracted.
+                    ' The row height is scaled by how many lines the measured text needs in the
+                    ' column width, rounded up. For example, cell height 22, maxSize 600 and
+                    ' colmWidth 300 give 44. With an empty _txt, 20 is subtracted.
                     CellHeight = CShort(dgv.Rows(RowPos).Cells(3).Size.Height * Math.Ceiling(maxSize / colmWidth))
                 Else
                     CellHeight = CShort((dgv.Rows(RowPos).Cells(3).Size.Height * maxSize) / colmWidth) - 20
