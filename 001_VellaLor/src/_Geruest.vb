@@ -155,14 +155,6 @@ Public Class clsNetworkConnectionsCynetor
 End Class
 ' ==== end Connection ====
 
-' ==== FormStart (issue 4) ====
-Public Class FormStart
-    Inherits Form
-    Friend LblHwPasswort As New Label, LblAlarmwFarbe As New Label, LblAlarmwText As New Label
-    Public Sub Alarmwächter_starten(b As Boolean) : End Sub
-End Class
-' ==== end FormStart ====
-
 ' ==== Vendor services (issue 9) ====
 Public Class FrmPLZ_Migrieren
     Inherits Form
