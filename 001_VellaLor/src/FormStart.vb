@@ -68,7 +68,6 @@ Public Class FormStart
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
-            MsgBox(ex.Message)
         End Try
 
         ' R1..R4 in der Reihenfolge von FormAdmins Rechteliste

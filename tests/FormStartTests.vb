@@ -1,0 +1,80 @@
+Imports FirebirdSql.Data.FirebirdClient
+Imports VellaLor
+
+Public Class FormStartTests
+
+    Private Function Anmelden(nutzer As String, kennwort As String) As FormStart
+        strAngemeldeterNutzer = ""
+        Dim frm As New FormStart
+        frm.Show()
+        frm.CbxNutzer.Text = nutzer
+        frm.TbxKennwort.Text = kennwort
+        frm.BtnAnmelden.PerformClick()
+        Return frm
+    End Function
+
+    Private Function Wert(sqlText As String) As Object
+        Using cmd As New FbCommand(sqlText, FbCn)
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub Anmeldung_schreibt_LOG_IN_und_Schliessen_setzt_LOGOUT()
+        NeueDatenbank()
+        Dim frm = Anmelden("Administrator", "Administrator")
+        Assert.Equal("Administrator", strAngemeldeterNutzer)
+        Assert.False(frm.GbxAnmeldung.Enabled)
+        Assert.Equal(1, CInt(Wert("SELECT COUNT(*) FROM LOG_IN WHERE US_ER = 'Administrator' AND LOGIN IS NOT NULL AND LOGOUT IS NULL")))
+        frm.Close()
+        Assert.Equal(1, CInt(Wert("SELECT COUNT(*) FROM LOG_IN WHERE US_ER = 'Administrator' AND LOGOUT IS NOT NULL")))
+    End Sub
+
+    <Fact>
+    Public Sub Falsches_Kennwort_wird_abgewiesen()
+        NeueDatenbank()
+        Using frm = Anmelden("Administrator", "falsch")
+            Assert.Equal("", strAngemeldeterNutzer)
+            Assert.True(frm.LblHwPasswort.Visible)
+            Assert.True(frm.GbxAnmeldung.Enabled)
+            Assert.False(frm.BtnAdministrator.Enabled)
+            Assert.Equal(0, CInt(Wert("SELECT COUNT(*) FROM LOG_IN")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Die_Knoepfe_folgen_den_Rechten()
+        NeueDatenbank()
+        Using cmd As New FbCommand("INSERT INTO USER_RIGHTS (NEW_USER,PW,R1,R2,R3,R4,ACCOUNT_ACTIV) VALUES ('Wache',@PW,0,0,1,0,1)", FbCn)
+            cmd.Parameters.AddWithValue("@PW", Encrypt("geheim"))
+            cmd.ExecuteNonQuery()
+        End Using
+        Using frm = Anmelden("Wache", "geheim")
+            Assert.Equal("Wache", strAngemeldeterNutzer)
+            Assert.True(frm.BtnWachbuch.Enabled)
+            Assert.False(frm.BtnAdministrator.Enabled)
+            Assert.False(frm.BtnAlarmwächter.Enabled)
+            Assert.False(frm.BtnSondereinsatz.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Alarmwaechter_starten_startet_ESK_Alarmwaechter_neben_VellaLor()
+        ' Der Build legt DraneVan als ESK_Alarmwächter.exe neben VellaLor.exe.
+        Dim konfiguration As String = IO.Path.GetFileName(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c))
+        strStammverzeichnis = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory,
+            "../../../001_VellaLor/src/bin", konfiguration)) & "/"
+        frmAlarmwächter = Nothing
+        Using frm As New FormStart
+            frm.Alarmwächter_starten(False)
+            Try
+                Assert.NotNull(frmAlarmwächter)
+                Threading.Thread.Sleep(3000)
+                Assert.False(frmAlarmwächter.HasExited)
+                Assert.Equal("gestartet", frm.LblAlarmwText.Text)
+            Finally
+                frmAlarmwächter.Kill()
+            End Try
+        End Using
+    End Sub
+End Class
