@@ -107,6 +107,32 @@ Public Module ModuleDefinitions
     ' ---- FormStart und Anmeldung (issue 4) ----
 
     ' ---- Wachbuch (issue 5) ----
+    Public Const mldgKeinNetzwerk As String = "Keine Netzwerkverbindung vorhanden"
+    ''' <summary>Die Adressen dieses Rechners; Addresslist(0) ist DEVICE_IP in WORK_STATION_DEF.</summary>
+    Public Addresslist As Net.IPAddress()
+    ''' <summary>1 oder 2 = Kunden dieses Arbeitsplatzes (CUSTOMERS.WORKING_STATION), 3 = alle.</summary>
+    Public intArbeitsplatz As Integer = 1
+    Public intKdNrWachbuch As Integer
+    ''' <summary>Ein neuer Sondereinsatz wird angelegt: nur ein Kundenbezug ist möglich.</summary>
+    Public blNeuerEinsatz As Boolean = False
+    Public frmWebbrowser As FormWebbrowser
+    Public _frmLagemldgAuswertung As frmWachbuchAuswertung
+    Public frmclsDruckLagemeldungen As clsDruckWachbuch
+    ''' <summary>Vorab gemessene Zeilenhöhen für den Druck des Wachbuchs.</summary>
+    Public cellHeights As List(Of Int16)
+    Public tmpFont As Font
+    Public strStandardDrucker As String = ""
+    Private _Alarmwächter As DraneVan.Alarmwächter
+    ''' <summary>
+    ''' Das Fenster des Alarmwächters (DraneVan) wie eine Standardinstanz: neu, solange keines
+    ''' offen ist.
+    ''' </summary>
+    Public ReadOnly Property Alarmwächter As DraneVan.Alarmwächter
+        Get
+            If _Alarmwächter Is Nothing OrElse _Alarmwächter.IsDisposed Then _Alarmwächter = New DraneVan.Alarmwächter
+            Return _Alarmwächter
+        End Get
+    End Property
 
     ' ---- FormAdmin (issue 6) ----
 

@@ -3,7 +3,7 @@ Imports System.Text
 Partial Class Wachbuch
     Inherits System.Windows.Forms.Form
 
-    Private Sub TSBGoogleMaps_Click(sender As Object, e As EventArgs)
+    Private Sub TSBGoogleMaps_Click(sender As Object, e As EventArgs) Handles TSBGoogleMaps.Click
 
         ' Without a network connection, the map is not opened at all.
         If Not Netzwerkverbindung() Then MsgBox(mldgKeinNetzwerk) : Exit Sub
@@ -52,11 +52,11 @@ Partial Class Wachbuch
 
     End Sub
 
-    Private Sub TSBAuftragslisteNeuLaden_Click(sender As Object, e As EventArgs)
+    Private Sub TSBAuftragslisteNeuLaden_Click(sender As Object, e As EventArgs) Handles TSBAuftragslisteNeuLaden.Click
         Call Liste_ToDo_initialisieren()
     End Sub
 
-    Private Sub ChBx1_Click(sender As Object, e As EventArgs)
+    Private Sub ChBx1_Click(sender As Object, e As EventArgs) Handles ChBx1.Click
         If sender.Checked = True Then
             ' Other boxes are unchecked only while enabled, so a disabled box keeps its state.
             If Me.ChBx2.Enabled = True Then Me.ChBx2.Checked = False
@@ -75,7 +75,7 @@ Partial Class Wachbuch
             End Try
         End If
     End Sub
-    Private Sub ChBx2_Click(sender As Object, e As EventArgs)
+    Private Sub ChBx2_Click(sender As Object, e As EventArgs) Handles ChBx2.Click
         If sender.Checked = True Then
             If Me.ChBx1.Enabled = True Then Me.ChBx1.Checked = False
             If Me.ChBx3.Enabled = True Then Me.ChBx3.Checked = False
@@ -90,7 +90,7 @@ Partial Class Wachbuch
             End Try
         End If
     End Sub
-    Private Sub ChBx3_Click(sender As Object, e As EventArgs)
+    Private Sub ChBx3_Click(sender As Object, e As EventArgs) Handles ChBx3.Click
         If sender.Checked = True Then
             Dim dtRows As New DataTable
             sql = "SELECT WORK_STAT_NB FROM WORK_STATION_DEF WHERE ENDE IS NULL"
@@ -138,7 +138,7 @@ Partial Class Wachbuch
     End Sub
 
 
-    Private Sub TSBDruck_Click(sender As Object, e As EventArgs)
+    Private Sub TSBDruck_Click(sender As Object, e As EventArgs) Handles TSBDruck.Click
         ' TopMost is dropped so that the modal report window can appear above this form.
         Me.TopMost = False
         _frmLagemldgAuswertung = New frmWachbuchAuswertung("Einsatzdokumentation")
@@ -150,7 +150,7 @@ Partial Class Wachbuch
     End Sub
 
 
-    Private Sub RdbtnKeinenKunden_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RdbtnKeinenKunden_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdbtnKeinenKunden.CheckedChanged
         ' CheckedChanged also fires for the button being unchecked, and that call is ignored here.
         If sender.checked = False Then Exit Sub
 
@@ -159,7 +159,7 @@ Partial Class Wachbuch
         GbxKundenBezug.Hide()
 
     End Sub
-    Private Sub RdbtnEinzelneKunden_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RdbtnEinzelneKunden_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdbtnEinzelneKunden.CheckedChanged
         If sender.checked = False Then Exit Sub
 
         Me.LbxObjInfos.Items.Clear()
@@ -227,7 +227,7 @@ Partial Class Wachbuch
         RdbtnZurücksetzen_Anzeige_prüfen()
 
     End Sub
-    Private Sub RdbtnAlleKunden_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RdbtnAlleKunden_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RdbtnAlleKunden.CheckedChanged
         ' Choosing all customers marks every row red and lists all cell 13 values.
         If sender.checked = False Then Exit Sub
 

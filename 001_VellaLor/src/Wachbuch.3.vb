@@ -228,7 +228,7 @@ Partial Friend Class Wachbuch
     ''' <summary>
     ''' The split containers and grids are set explicitly after the shared background call.
     ''' </summary>
-    Private Sub Wachbuch_Shown(sender As Object, e As EventArgs)
+    Private Sub Wachbuch_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         'Hintergrund anpassen
         Call HintergrundFarbe_anpassen(Me)
         SplitContainerEbene1.BackColor = colorBackground
@@ -241,7 +241,7 @@ Partial Friend Class Wachbuch
 
     End Sub
 
-    Private Sub RdbtnZurücksetzen_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RdbtnZurücksetzen_CheckedChanged(sender As Object, e As EventArgs) Handles RdbtnZurücksetzen.CheckedChanged
         If RdbtnZurücksetzen.Checked = True Then
             With DgvKundenBezug
                 'Datagridview 1 durchlaufen- ohne colorgrid
@@ -274,7 +274,7 @@ Partial Friend Class Wachbuch
 
     End Sub
 
-    Private Sub GbxAuswahlKundenBezug_VisibleChanged(sender As Object, e As EventArgs)
+    Private Sub GbxAuswahlKundenBezug_VisibleChanged(sender As Object, e As EventArgs) Handles GbxAuswahlKundenBezug.VisibleChanged
         ' sender is late bound. Only a control with Visible and Enabled works here.
         If sender.visible = True Then
             ' Unchecking on show lets the next click raise CheckedChanged again.
@@ -287,7 +287,7 @@ Partial Friend Class Wachbuch
         End If
     End Sub
 
-    Private Sub TbxKundenliste_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TbxKundenliste_TextChanged(sender As Object, e As EventArgs) Handles TbxKundenliste.TextChanged
         With TbxKundenliste
             'prüfen ob Kunde in Bearbeitung weil ein Kundenname eingegeben ist
             If CDbl(.Text.Length.ToString.Trim) > 0 Then
@@ -307,7 +307,7 @@ Partial Friend Class Wachbuch
         End With
     End Sub
 
-    Private Sub TbxTEXTNeu_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TbxTEXTNeu_TextChanged(sender As Object, e As EventArgs) Handles TbxTEXTNeu.TextChanged
 
         If sender.text.length > 0 Then
             'Text in "strText" speichern und Steuerelemente anzeigen
@@ -359,7 +359,7 @@ Partial Friend Class Wachbuch
         intRow = e.RowIndex
     End Sub
 
-    Private Sub ToolStripButton2_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton2_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
         ' A window that is already open is maximized instead of shown a second time.
         If Alarmwächter.Visible Then
             Alarmwächter.WindowState = FormWindowState.Maximized

@@ -201,15 +201,6 @@ Module GeruestAnbieter
 End Module
 ' ==== end Vendor services ====
 
-' ==== Wachbuch (issue 5) ====
-Public Class FormWebbrowser
-    Inherits Form
-End Class
-Module GeruestWachbuch
-    Public frmWebbrowser As FormWebbrowser
-End Module
-' ==== end Wachbuch ====
-
 ' ==== Sondereinsatz (issue 8) ====
 Public Class GeruestSondereinsatz
     Inherits Form
