@@ -118,11 +118,12 @@ Partial Friend Class Wachbuch
             nummer = Fbcmd.ExecuteScalar()
             If nummer Is Nothing OrElse IsDBNull(nummer) Then
                 nummer = 1
-                Fbcmd = New FbCommand("INSERT INTO WORK_STATION_DEF (DEVICE_IP, WORK_STAT_NB) VALUES (@DEVICE_IP, 1)", FbCn)
+                Fbcmd = New FbCommand("INSERT INTO WORK_STATION_DEF (DEVICE_IP, WORK_STAT_NB, BEGINN) VALUES (@DEVICE_IP, 1, @BEGINN)", FbCn)
             Else
-                Fbcmd = New FbCommand("UPDATE WORK_STATION_DEF SET ENDE = NULL WHERE DEVICE_IP = @DEVICE_IP", FbCn)
+                Fbcmd = New FbCommand("UPDATE WORK_STATION_DEF SET BEGINN = @BEGINN, ENDE = NULL WHERE DEVICE_IP = @DEVICE_IP", FbCn)
             End If
             Fbcmd.Parameters.AddWithValue("@DEVICE_IP", Addresslist(0).ToString)
+            Fbcmd.Parameters.AddWithValue("@BEGINN", Now)
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
             If nummer Is Nothing OrElse IsDBNull(nummer) Then nummer = 1
@@ -384,10 +385,10 @@ Partial Friend Class Wachbuch
     Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles BtnSave.Click
         Dim text As String = TbxTEXTNeu.Text.Trim
         If text.Length = 0 Then Exit Sub
-        Dim zeit As String = strDatetime.ToString(strZeitFormat)
+        Dim zeit As Date = strDatetime
         Dim kunden() As String = TbxKundenliste.Text.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries)
         Try
-            ' KD_RELATION nimmt eine Kundennummer auf; bei mehreren Kunden stehen sie in CUST_NOTES.
+            ' KD_RELATION nimmt eine Kundennummer auf (wie beim Rapport); mehrere Kunden stehen je in CUST_NOTES.
             sql = "INSERT INTO GUARD_BOOK (ZEIT,DISPONENT,TEXT,KD_RELATION,PROCESSED_BY,PROCESSED_AT) VALUES (@ZEIT,@DISPONENT,@TEXT,@KDNR,@PROCESSED_BY,@PROCESSED_AT)"
             Fbcmd = New FbCommand(sql, FbCn)
             Fbcmd.Parameters.AddWithValue("@ZEIT", zeit)
@@ -478,7 +479,7 @@ Partial Friend Class Wachbuch
         Try
             sql = "INSERT INTO GUARD_BOOK (ZEIT,DISPONENT,TEXT,PROCESSED_BY,PROCESSED_AT) VALUES (@ZEIT,@DISPONENT,@TEXT,@PROCESSED_BY,@PROCESSED_AT)"
             Fbcmd = New FbCommand(sql, FbCn)
-            Fbcmd.Parameters.AddWithValue("@ZEIT", Now.ToString(strZeitFormat))
+            Fbcmd.Parameters.AddWithValue("@ZEIT", Now)
             Fbcmd.Parameters.AddWithValue("@DISPONENT", strAngemeldeterNutzer)
             Fbcmd.Parameters.AddWithValue("@TEXT", "Dienstbeginn " & strAngemeldeterNutzer)
             Fbcmd.Parameters.AddWithValue("@PROCESSED_BY", strAngemeldeterNutzer)

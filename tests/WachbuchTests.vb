@@ -1,0 +1,95 @@
+Imports FirebirdSql.Data.FirebirdClient
+Imports VellaLor
+
+Public Class WachbuchTests
+
+    Private Shared Sub Ausführen(sql As String, ParamArray werte() As Object)
+        Using cmd As New FbCommand(sql, FbCn)
+            For i = 0 To werte.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, werte(i))
+            Next
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Private Shared Function Texte(tbl As DataTable) As List(Of String)
+        Return tbl.Rows.Cast(Of DataRow).Select(Function(r) r("TO_DO_WHAT").ToString).ToList
+    End Function
+
+    <Fact>
+    Public Sub Auftragslisten_liefern_die_Aufträge_von_heute_und_keine_anderen()
+        NeueDatenbank()
+        Dim spät As New TimeSpan(23, 59, 0)
+        Dim sql As String = "INSERT INTO APPOINTMENTS (TO_DO_WHAT,TO_DO_DATE,TO_DO_TIME,TO_DO_PERIOD,KIND_OF,ACTIV) VALUES (@p0,@p1,@p2,2,'EMZ',@p3)"
+        Ausführen(sql, "heute", Today, spät, 1)
+        Ausführen(sql, "morgen", Today.AddDays(1), spät, 1)
+        Ausführen(sql, "heute inaktiv", Today, spät, 0)
+        Ausführen(sql, "heute vorbei", Today, TimeSpan.Zero, 1)
+        Dim tage = New Globalization.CultureInfo("de-DE").DateTimeFormat
+        sql = "INSERT INTO APPOINTM_DAILY (TO_DO_WHAT,DAY_OF_WEEK,ACTIV) VALUES (@p0,@p1,@p2)"
+        Ausführen(sql, "wöchentlich heute", tage.GetDayName(Today.DayOfWeek), 1)
+        Ausführen(sql, "wöchentlich morgen", tage.GetDayName(Today.AddDays(1).DayOfWeek), 1)
+        Ausführen(sql, "wöchentlich inaktiv", tage.GetDayName(Today.DayOfWeek), 0)
+
+        Assert.Equal({"heute"}, Texte(To_Do_Liste_Links_laden()))
+        Assert.Equal({"wöchentlich heute"}, Texte(To_Do_Liste_Rechts_laden()))
+    End Sub
+
+    Private Shared Function Druckaufträge() As Integer
+        Dim p As Process = Process.Start(New ProcessStartInfo("lpstat", "-W completed -o") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim text As String = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Return text.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+    End Function
+
+    ''' <summary>
+    ''' Wie TSBDruck_Click: die Auswertung modal, darin Volltextfilter und Drucken; der modale
+    ''' Druckerdialog wird von einem Zeitgeber mit "mit Standarddrucker" bestätigt.
+    ''' </summary>
+    <Fact>
+    Public Sub Auswertung_filtert_das_Wachbuch_und_druckt_es()
+        NeueDatenbank()
+        Dim sql As String = "INSERT INTO GUARD_BOOK (ZEIT,DISPONENT,TEXT,PROCESSED_BY,PROCESSED_AT) VALUES (@p0,'Test',@p1,'Test',@p0)"
+        Ausführen(sql, Now, "Kontrollgang Halle 3 ohne Befund")
+        Ausführen(sql, Now, "Alarm Tor 1, Fehlalarm")
+        Ausführen(sql, Now.AddDays(-3), "Alter Eintrag Halle 3")
+        Dim vorher As Integer = Druckaufträge()
+
+        _frmLagemldgAuswertung = New frmWachbuchAuswertung("Einsatzdokumentation")
+        Dim frm As frmWachbuchAuswertung = _frmLagemldgAuswertung
+        Dim geladen As Integer = -1, gefiltert As Integer = -1
+        Dim tmrDrucker As New Timer With {.Interval = 300}
+        AddHandler tmrDrucker.Tick, Sub()
+                                        For Each f As Form In Application.OpenForms
+                                            If TypeOf f Is frmDrucker_auswählen AndAlso f.Visible Then
+                                                tmrDrucker.Stop()
+                                                CType(f, frmDrucker_auswählen).BtnDrucken.PerformClick()
+                                                Exit For
+                                            End If
+                                        Next
+                                    End Sub
+        Dim tmrAuswertung As New Timer With {.Interval = 300}
+        AddHandler tmrAuswertung.Tick, Sub()
+                                           tmrAuswertung.Stop()
+                                           geladen = frm.Dgv.Rows.Count
+                                           frm.RdbtnVolltext.Checked = True
+                                           frm.Lbx.SelectedIndex = 3
+                                           frm.TbxFreitext.Text = "Halle"
+                                           frm.Btn_Filtern.PerformClick()
+                                           gefiltert = frm.Dgv.Rows.Count
+                                           tmrDrucker.Start()
+                                           frm.BtnPrint.PerformClick()
+                                       End Sub
+        tmrAuswertung.Start()
+        frm.ShowDialog()
+
+        Assert.Equal(2, geladen)
+        Assert.Equal(1, gefiltert)
+        Dim bis As Date = Now.AddSeconds(60)
+        Do While Druckaufträge() = vorher AndAlso Now < bis
+            Threading.Thread.Sleep(500)
+        Loop
+        Assert.True(Druckaufträge() > vorher, "kein Druckauftrag bei CUPS angekommen")
+    End Sub
+End Class
