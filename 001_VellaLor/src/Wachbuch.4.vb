@@ -20,10 +20,6 @@ Partial Friend Class Wachbuch
         myMenuWachbuch = New ContextMenuStrip
         cls = New ClassHideTaskbar
         p_objSynth = New Speech.Synthesis.SpeechSynthesizer
-        lstSprachen = New List(Of String)
-        intSelRow = -1
-        intKdNr = 0
-        _intCurrentMailrowID = 0
 
         TbxTEXTNeu = New System.Windows.Controls.TextBox
         hostTbxTEXTNeu = New System.Windows.Forms.Integration.ElementHost With {
@@ -31,7 +27,7 @@ Partial Friend Class Wachbuch
             .Location = New Point(10, 62),
             .Size = New Size(400, 110),
             .Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right,
-            .TabIndex = 3
+            .TabIndex = 4
         }
         ElementHost_TbxTEXTNeu_hinzufügen()
 
@@ -84,7 +80,6 @@ Partial Friend Class Wachbuch
 
         TmrTageswechsel.Interval = 60000
         TmrAuftragsüberwachnung.Interval = 60000
-        TmrStart1.Interval = 100
         TmrStart1.Start()
     End Sub
 
@@ -363,6 +358,7 @@ Partial Friend Class Wachbuch
 
     Private Sub LbxStatus_MouseEnter(sender As Object, e As EventArgs) Handles LbxStatus.MouseEnter, LbxTextbausteine.MouseEnter
         lblPreview.Text = ""
+        intLetzterIndex = -1
         lblPreview.Show()
     End Sub
 
@@ -505,7 +501,7 @@ Partial Friend Class Wachbuch
 
     Private Sub TSBAuftragsliste_Click(sender As Object, e As EventArgs) Handles TSBAuftragsliste.Click
         blinkenderButton1 = Nothing
-        TSBAuftragsliste.BackColor = SystemColors.Control
+        TSBAuftragsliste.BackColor = Color.Empty
         If SplitContainerEbene4.Panel2Collapsed Then Liste_ToDo_initialisieren()
         SplitContainerEbene4.Panel2Collapsed = Not SplitContainerEbene4.Panel2Collapsed
     End Sub
@@ -556,7 +552,7 @@ Partial Friend Class Wachbuch
     Private Sub TmrUhr_Tick(sender As Object, e As EventArgs) Handles TmrUhr.Tick
         TSLZeit.Text = Now.ToString("dd.MM.yyyy HH:mm:ss")
         If blinkenderButton1 IsNot Nothing Then
-            blinkenderButton1.BackColor = If(blinkenderButton1.BackColor = Color.Red, SystemColors.Control, Color.Red)
+            blinkenderButton1.BackColor = If(blinkenderButton1.BackColor = Color.Red, Color.Empty, Color.Red)
         End If
     End Sub
 
