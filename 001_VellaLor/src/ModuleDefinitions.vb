@@ -68,7 +68,6 @@ Public Module ModuleDefinitions
     Public Bytes As Byte()
 
     ' Postleitzahlen und Anbieter-Server
-    Public intAnzahlPLZ_in_DB As Integer
     Public strFtpUser As String = ""
     Public strFtpPassword As String = ""
 
@@ -115,5 +114,9 @@ Public Module ModuleDefinitions
     ' ---- Sondereinsatz (issue 8) ----
 
     ' ---- Anbieter-Dienste (issue 9) ----
+    ''' <summary>SFTP-Server des Anbieters (Postleitzahlen, Programm-Updates)</summary>
+    Public sftp_host1und1 As String = "sftp.vendor-updates.example"
+    ''' <summary>Zeilen der ausgelieferten Postleitzahlen-Liste (PLZ.FDB); stimmt die Tabelle damit überein, ist nichts zu tun</summary>
+    Public intAnzahlPLZ_in_DB As Integer = 62
 
 End Module

@@ -259,6 +259,7 @@ Module ModuleFunctions
         Dim var As String = ""
 
 
+        myWebClient = New WebClient()
         Try
             strDaten = myWebClient.DownloadString(RootUri)
             strDaten = strDaten.Trim
@@ -1993,7 +1994,7 @@ Trystart:
         Dim cnsb As FirebirdSql.Data.FirebirdClient.FbConnectionStringBuilder = New FirebirdSql.Data.FirebirdClient.FbConnectionStringBuilder
         With cnsb
             ' Datenbank
-            .Database = StartupPath & "ResourcesPLZ\PLZ.FDB"
+            .Database = Serverpfad(StartupPath & "ResourcesPLZ\PLZ.FDB")
             ' FB Lokales System
             .DataSource = "localhost"
             .UserID = "SYSDBA"
