@@ -25,6 +25,33 @@ Namespace My
                 End Try
             End If
 
+            Try
+                ' Database creation and the full table set run only when the database file is
+                ' missing. On a new database, Nachinstallation then adds the tables not created in
+                ' Tabellen_erstellen.
+                If Not My.Computer.FileSystem.FileExists(strDBPath & strDBName) Then
+                    Datenbankverbindung_initialisieren()
+                    DB_erstellen()
+                    If Not FB_Conn_herstellen() Then
+                        MsgBox("Die Verbindung zur Datenbank konnte nicht hergestellt werden")
+                    Else
+                        Tabellen_erstellen()
+                    End If
+                End If
+            Catch ex As Exception
+
+            End Try
+
+            ' The connection is tried again in every case. On failure only the connection dialog
+            ' is shown, blDB_Conn is not set, and Nachinstallation and Tabellen_laden still run
+            ' afterwards.
+            If Not FB_Conn_herstellen() Then
+                MsgBox("Die Verbindung zur Datenbank konnte nicht hergestellt werden" & vbNewLine & vbNewLine & "Überprüfen Sie die Verbindungsparameter" & vbNewLine & "und/oder prüfen Sie, ob der Datenbankserver gestartet ist")
+                ConnStringTool.ShowDialog()
+            Else
+                blDB_Conn = True
+            End If
+
             ' The postal-code check runs only when a network connection is reported.
             If Netzwerkverbindung() Then
                 PLZ_auf_Vollständigkeit_prüfen()
@@ -54,33 +81,6 @@ Namespace My
             Catch ex As Exception
 
             End Try
-
-            Try
-                ' Database creation and the full table set run only when the database file is
-                ' missing. On a new database, Nachinstallation then adds the tables not created in
-                ' Tabellen_erstellen.
-                If Not My.Computer.FileSystem.FileExists(strDBPath & strDBName) Then
-                    Datenbankverbindung_initialisieren()
-                    DB_erstellen()
-                    If Not FB_Conn_herstellen() Then
-                        MsgBox("Die Verbindung zur Datenbank konnte nicht hergestellt werden")
-                    Else
-                        Tabellen_erstellen()
-                    End If
-                End If
-            Catch ex As Exception
-
-            End Try
-
-            ' The connection is tried again in every case. On failure only the connection dialog
-            ' is shown, blDB_Conn is not set, and Nachinstallation and Tabellen_laden still run
-            ' afterwards.
-            If Not FB_Conn_herstellen() Then
-                MsgBox("Die Verbindung zur Datenbank konnte nicht hergestellt werden" & vbNewLine & vbNewLine & "Überprüfen Sie die Verbindungsparameter" & vbNewLine & "und/oder prüfen Sie, ob der Datenbankserver gestartet ist")
-                ConnStringTool.ShowDialog()
-            Else
-                blDB_Conn = True
-            End If
 
             ' Upgrades run before the tables are loaded, so the loaders find the added tables and
             ' columns.
