@@ -84,7 +84,7 @@ Public Class AnbieterTests
             AddHandler t.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
                                        If f.GetType.Name = "MessageBoxForm" Then
-                                           meldung = String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text))
+                                           meldung = CStr(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f))
                                            f.Close()
                                        End If
                                    Next
