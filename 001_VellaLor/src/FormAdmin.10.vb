@@ -260,7 +260,7 @@ Partial Public Class FormAdmin
         BtnNutzerLöschen.Hide()
         HintergrundFarbe_anpassen(Me)
     End Sub
-    Private Sub ChbxSYNOLIX_CheckedChanged(sender As Object, e As EventArgs) Handles ChbxSYNOLIX.CheckedChanged
+    Private Sub ChbxSYNOLIX_CheckedChanged(sender As Object, e As EventArgs) Handles ChbxCARDAS.CheckedChanged
         If sender.CheckState = CheckState.Checked Then
             Dim lstSticks As List(Of String) = USB_Sticks_auflisten()
             If lstSticks Is Nothing Then

@@ -109,6 +109,16 @@ Public Module ModuleDefinitions
     ' ---- Wachbuch (issue 5) ----
 
     ' ---- FormAdmin (issue 6) ----
+    ''' <summary>Kennwort des Entwickler-Werkzeugs (Menü "Entwickler"); das echte liegt nicht im Quelltext vor.</summary>
+    Public strEntwicklerPw As String = "Entwickler"
+    Public Kennwort As String = ""
+    Public mldgKeinNetzwerk As String = "Es besteht keine Netzwerkverbindung"
+    Public strTextTag As String = ""
+    ''' <summary>1 oder 2: Arbeitsplatz des Kunden (CUSTOMERS.WORKING_STATION)</summary>
+    Public intArbeitsplatz As Integer = 1
+    Public foundrows As DataRow()
+    Public foundrowSonderzutritt As DataRow()
+    Public tblSMSTexte As DataTable
 
     ' ---- Rapport (issue 7) ----
 
