@@ -209,3 +209,10 @@ Public Class Auswertung_DGV
     Public Sub New(d As DataGridView, e As Integer, q As String, m As Integer) : End Sub
 End Class
 ' ==== end Sondereinsatz ====
+
+' ==== FormStart (issue 4): what FormAdmin (issue 6) needs from it ====
+Public Class KennwortDialog
+    Inherits Form
+    Public Kennwort As String = "", Abbruch As Boolean
+End Class
+' ==== end FormStart (issue 4): what FormAdmin (issue 6) needs from it ====

@@ -1,0 +1,3 @@
+Partial Class KomfortButtonEinrichten
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,2 @@
+Public Class KomfortButtonEinrichten
+End Class
