@@ -123,4 +123,20 @@ Public Class FormAdminTests
             Assert.Contains("Streife 22:00 ohne Befund", frm.DgvDaten.Rows(0).Cells("TEXT").Value.ToString)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub KomfortButtonEinrichten_speichert_je_Schalter_einen_Text()
+        NeueDatenbank()
+        Using frm As New KomfortButtonEinrichten
+            frm.Show()
+            frm.NudNummer.Value = 2
+            frm.TbxText.Text = "Patient übergeben an RTW"
+            frm.BtnSpeichern.PerformClick()
+            frm.NudNummer.Value = 2
+            frm.TbxText.Text = "Patient übergeben an NEF"
+            frm.BtnSpeichern.PerformClick()
+            Assert.Equal(1, frm.DgvSchalter.Rows.Count)
+        End Using
+        Assert.Equal("Patient übergeben an NEF", Wert("SELECT BTN_TEXT FROM BTN_SETTINGS WHERE BTN_NB = 2"))
+    End Sub
 End Class

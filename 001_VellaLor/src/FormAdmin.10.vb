@@ -251,7 +251,7 @@ Partial Public Class FormAdmin
         If blEntwickler Then
             EntwicklerTSMI.ShowDropDown()
             If intVersion = 0 Then
-                DatenimportTSMI.ShowDropDown()
+                DatenimportTSMI.Visible = True
             End If
         Else
             EntwicklerTSMI.HideDropDown()

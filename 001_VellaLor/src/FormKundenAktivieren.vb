@@ -41,7 +41,7 @@ Public Class FormKundenAktivieren
         For Each zeile As DataGridViewRow In DgvKunden.SelectedRows
             Fbcmd = New FbCommand(sql, FbCn)
             Fbcmd.Parameters.AddWithValue("@NUTZER", strAngemeldeterNutzer)
-            Fbcmd.Parameters.AddWithValue("@ZEIT", Now.ToString("dd.MM.yyyy HH:mm"))
+            Fbcmd.Parameters.AddWithValue("@ZEIT", Now)
             Fbcmd.Parameters.AddWithValue("@ID", zeile.Cells("ID").Value)
             Try
                 Fbcmd.ExecuteNonQuery()

@@ -14,10 +14,10 @@ Public Class Notice
         TblNOTIZEN_laden()
         DgvNotizen.DataSource = tblNOTICE
         For Each spalte As DataGridViewColumn In DgvNotizen.Columns
-            spalte.Visible = (spalte.Name = "DA_TUM" OrElse spalte.Name = "NOTIZ")
+            spalte.Visible = (spalte.Name = "DA_TUM" OrElse spalte.Name = "TXT")
         Next
         If DgvNotizen.Columns.Contains("DA_TUM") Then DgvNotizen.Columns("DA_TUM").HeaderText = "Datum"
-        If DgvNotizen.Columns.Contains("NOTIZ") Then DgvNotizen.Columns("NOTIZ").HeaderText = "Notiz"
+        If DgvNotizen.Columns.Contains("TXT") Then DgvNotizen.Columns("TXT").HeaderText = "Notiz"
         DgvNotizen.ClearSelection()
     End Sub
 
@@ -27,12 +27,12 @@ Public Class Notice
 
     Private Sub BtnAnlegen_Click(sender As Object, e As EventArgs) Handles BtnAnlegen.Click
         If TbxNotiz.Text.Trim.Length = 0 Then Exit Sub
-        sql = "INSERT INTO NOTICE (DA_TUM, NOTIZ, ACTIVE, PROCESSED_BY, PROCESSED_AT) VALUES (@DATUM, @NOTIZ, 1, @NUTZER, @ZEIT)"
+        sql = "INSERT INTO NOTICE (DA_TUM, TXT, ACTIVE, PROCESSED_BY, PROCESSED_AT) VALUES (@DATUM, @TXT, 1, @NUTZER, @ZEIT)"
         Fbcmd = New FbCommand(sql, FbCn)
-        Fbcmd.Parameters.AddWithValue("@DATUM", DtpDatum.Value.ToString("dd.MM.yyyy HH:mm"))
-        Fbcmd.Parameters.AddWithValue("@NOTIZ", TbxNotiz.Text.Trim)
+        Fbcmd.Parameters.AddWithValue("@DATUM", DtpDatum.Value)
+        Fbcmd.Parameters.AddWithValue("@TXT", TbxNotiz.Text.Trim)
         Fbcmd.Parameters.AddWithValue("@NUTZER", strAngemeldeterNutzer)
-        Fbcmd.Parameters.AddWithValue("@ZEIT", Now.ToString("dd.MM.yyyy HH:mm"))
+        Fbcmd.Parameters.AddWithValue("@ZEIT", Now)
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
@@ -53,7 +53,7 @@ Public Class Notice
         For Each zeile As DataGridViewRow In DgvNotizen.SelectedRows
             Fbcmd = New FbCommand(sql, FbCn)
             Fbcmd.Parameters.AddWithValue("@NUTZER", strAngemeldeterNutzer)
-            Fbcmd.Parameters.AddWithValue("@ZEIT", Now.ToString("dd.MM.yyyy HH:mm"))
+            Fbcmd.Parameters.AddWithValue("@ZEIT", Now)
             Fbcmd.Parameters.AddWithValue("@ID", zeile.Cells("ID").Value)
             Try
                 Fbcmd.ExecuteNonQuery()
