@@ -139,4 +139,28 @@ Public Class FormAdminTests
         End Using
         Assert.Equal("Patient übergeben an NEF", Wert("SELECT BTN_TEXT FROM BTN_SETTINGS WHERE BTN_NB = 2"))
     End Sub
+
+    <Fact>
+    Public Sub FormTaskScheduler_plant_die_tägliche_Datensicherung_über_schtasks()
+        Dim ordner As String = IO.Path.Combine(IO.Path.GetTempPath(), "schtasks-" & Guid.NewGuid.ToString("N"))
+        Environment.SetEnvironmentVariable("SCHTASKS_DIR", ordner)
+        strStammverzeichnis = "/opt/VellaLor/"
+        Try
+            Using frm As New FormTaskScheduler
+                frm.Show()
+                Assert.False(frm.BtnLöschen.Enabled)
+                frm.DtpZeit.Value = New Date(2000, 1, 1, 3, 30, 0)
+                frm.BtnPlanen.PerformClick()
+                Dim plan As String = IO.File.ReadAllText(IO.Path.Combine(ordner, "VellaLor Datensicherung.task"))
+                Assert.Contains("SC=DAILY", plan)
+                Assert.Contains("ST=03:30", plan)
+                Assert.Contains("TR=""/opt/VellaLor/VellaLorDatensicherung.exe""", plan)
+                Assert.True(frm.BtnLöschen.Enabled)
+                frm.BtnLöschen.PerformClick()
+                Assert.Empty(IO.Directory.GetFiles(ordner))
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("SCHTASKS_DIR", Nothing)
+        End Try
+    End Sub
 End Class
