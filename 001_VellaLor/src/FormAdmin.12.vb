@@ -107,6 +107,8 @@ Partial Public Class FormAdmin
         ' The length is taken untrimmed, while the save handler trims the text.
         If sender.text.length > 0 Then
             BtngbxSave5.Enabled = True
+            ' Der Host meldet keine Eingaben (HostTbx..._ChildChanged), darum zeigt das Feld den Schalter
+            BtngbxSave5.Show()
         Else
             BtngbxSave5.Enabled = False
         End If
@@ -403,6 +405,8 @@ Partial Public Class FormAdmin
         'Massnahmen
         If sender.text.length > 0 Then
             BtngbxSave6.Enabled = True
+            ' Der Host meldet keine Eingaben (HostTbx..._ChildChanged), darum zeigt das Feld den Schalter
+            BtngbxSave6.Show()
             ' The stored action keeps surrounding single quotes, so "Anruf " becomes 'Anruf'.
             ' Emptying the box leaves the previous value in place.
             strAlarmMassnahme = "'" & sender.text.ToString.Trim & "'"

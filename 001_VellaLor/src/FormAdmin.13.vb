@@ -152,6 +152,8 @@ Partial Public Class FormAdmin
     Private Sub TbxObjInfosWPF_TextChanged(sender As Object, e As EventArgs) Handles TbxObjInfosWPF.TextChanged
         If sender.text.length > 0 Then
             BtngbxSave4.Enabled = True
+            ' Der Host meldet keine Eingaben (HostTbx..._ChildChanged), darum zeigt das Feld den Schalter
+            BtngbxSave4.Show()
         Else
             BtngbxSave4.Enabled = False
         End If
