@@ -251,7 +251,7 @@ Partial Public Class FormAdmin
         If blEntwickler Then
             EntwicklerTSMI.ShowDropDown()
             If intVersion = 0 Then
-                DatenimportTSMI.ShowDropDown()
+                DatenimportTSMI.Visible = True
             End If
         Else
             EntwicklerTSMI.HideDropDown()
@@ -260,7 +260,7 @@ Partial Public Class FormAdmin
         BtnNutzerLöschen.Hide()
         HintergrundFarbe_anpassen(Me)
     End Sub
-    Private Sub ChbxSYNOLIX_CheckedChanged(sender As Object, e As EventArgs) Handles ChbxSYNOLIX.CheckedChanged
+    Private Sub ChbxSYNOLIX_CheckedChanged(sender As Object, e As EventArgs) Handles ChbxCARDAS.CheckedChanged
         If sender.CheckState = CheckState.Checked Then
             Dim lstSticks As List(Of String) = USB_Sticks_auflisten()
             If lstSticks Is Nothing Then
