@@ -325,7 +325,7 @@ Public Class SE_Sondereinsatz
     Private Sub Komfortbuttons_laden()
         FlpKomfort.Controls.Clear()
         Dim tbl As New DataTable
-        FbDa = New FbDataAdapter("SELECT * FROM BTN_SETTINGS ORDER BY ID", FbCn)
+        FbDa = New FbDataAdapter("SELECT BTN_NB, BTN_TEXT FROM BTN_SETTINGS ORDER BY BTN_NB ASC", FbCn)
         Try
             FbDa.Fill(tbl)
         Catch ex As Exception
@@ -333,8 +333,9 @@ Public Class SE_Sondereinsatz
         For Each row As DataRow In tbl.Rows
             Dim btn As New Button With {
                 .AutoSize = True,
+                .MaximumSize = New Size(FlpKomfort.Width - 25, 0),
                 .Text = row("BTN_TEXT").ToString,
-                .Tag = row("BTN_TXT").ToString,
+                .Name = "BtnKomfort" & row("BTN_NB").ToString,
                 .BackColor = Color.WhiteSmoke
             }
             AddHandler btn.Click, AddressOf Komfortbutton_Click
@@ -343,8 +344,8 @@ Public Class SE_Sondereinsatz
     End Sub
 
     Private Sub Komfortbutton_Click(sender As Object, e As EventArgs)
-        ' Ein Komfortschalter schreibt seinen Meldungstext sofort ins Protokoll.
-        Meldung_speichern(CType(sender, Button).Tag.ToString)
+        ' Ein Komfortschalter setzt seinen Text in die Meldung, wie ein Textbaustein.
+        Text_hinzufügen(CType(sender, Button).Text)
     End Sub
 
     ' ---------------------------------------------------------
