@@ -1,6 +1,4 @@
-' Die Knöpfe, die Formulare öffnen, die erst mit ihren eigenen Teilen übersetzt werden
-' (FormAdmin und Wachbuch enthalten WPF-Felder, der Sondereinsatz kommt mit seinem eigenen Teil).
-' Die Datei steht in VellaLor.vbproj unter Compile Remove, bis diese Formulare im Build sind.
+' Die Knöpfe, die FormAdmin, Wachbuch und den Sondereinsatz öffnen.
 Partial Public Class FormStart
 
     Private Sub BtnAdministrator_Click(sender As Object, e As EventArgs) Handles BtnAdministrator.Click

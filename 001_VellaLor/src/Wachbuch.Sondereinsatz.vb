@@ -1,6 +1,5 @@
 ''' <summary>
-''' TSBSondereinsatz öffnet das Sondereinsatz-Formular. Außerhalb des Builds (Compile Remove), bis
-''' die Klasse SE_Sondereinsatz im Projekt ist.
+''' TSBSondereinsatz öffnet das Sondereinsatz-Formular.
 ''' </summary>
 Partial Friend Class Wachbuch
 
