@@ -67,7 +67,8 @@ Public Class FormZeiteingabe
                 strEingabeDatum = String.Empty
             End Try
         End If
-        MyBase.Dispose()
+        ' Close alone, as BtnQuit does: a Dispose inside ShowDialog leaves the calling windows disabled
+        ' under Mono.
         Me.Close()
     End Sub
 
