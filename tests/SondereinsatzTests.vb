@@ -112,7 +112,9 @@ Public Class SondereinsatzTests
                             opt.ClbSpalten.SetItemChecked(opt.ClbSpalten.Items.IndexOf("Zeit"), False)
                             opt.BtnOK.PerformClick()
                         ElseIf TypeOf f Is PrintPreviewDialog Then
-                            f.DialogResult = DialogResult.OK
+                            ' Der Druckknopf der Vorschau (unter Mono eine ToolBar).
+                            Dim tb = f.Controls.OfType(Of ToolBar).First
+                            GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tb, {New ToolBarButtonClickEventArgs(tb.Buttons(0))})
                         End If
                     End Sub)
 

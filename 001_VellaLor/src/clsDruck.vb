@@ -96,6 +96,11 @@ Public Class clsDruck
             Dim printPreviewDialog As Object = New PrintPreviewDialog()
             printPreviewDialog.Location = New Point(0, 0)
             printPreviewDialog.Document = PrintDoc
+            ' Mono's preview prints nothing from its print button (its ToolBar's first button); there
+            ' the button closes the preview with OK, so the print below runs. .NET's has no ToolBar.
+            For Each tb As ToolBar In CType(printPreviewDialog, Form).Controls.OfType(Of ToolBar)()
+                AddHandler tb.ButtonClick, Sub(s, ev) If ev.Button Is tb.Buttons(0) Then printPreviewDialog.DialogResult = DialogResult.OK
+            Next
 
             ' Printing only starts if the preview dialog returns OK.
             If printPreviewDialog.ShowDialog <> DialogResult.OK Then Return
