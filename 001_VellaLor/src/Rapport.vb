@@ -242,6 +242,7 @@ Public Class Rapport
                 End Try
 
                 mal.To.Add(strBasisEmailAdresse)
+                ToAstr = strBasisEmailAdresse
 
                 Try
                     smtp.EnableSsl = True
@@ -363,9 +364,8 @@ Public Class Rapport
 
                     Try
                         ' Each non-empty line of the list shown in the confirmation becomes one
-                        ' journal row, heading lines included. When ToAstr is empty, as on the
-                        ' single-address path, the split yields no entries and no row is written
-                        ' here.
+                        ' journal row, heading lines included. On the single-address path ToAstr
+                        ' is the base address, so that send is journaled too.
                         strAddresses = ToAstr.ToString.Trim.Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
 
                         For i = 0 To strAddresses.Length - 1
@@ -482,8 +482,9 @@ Public Class Rapport
 
         TblCUST_Zusatz_Emails_laden(strKundennummer)
 
-        ' With no extra addresses, lstEmails is not assigned here and keeps its previous value,
-        ' which decides the branch taken in Versenden.
+        ' lstEmails decides the branch taken in Versenden. It starts empty for every report, so a
+        ' choice made for another customer does not carry over.
+        lstEmails = Nothing
         If tblCUST_Zusatz_Emails.Rows.Count > 0 Then
             btn_Senden_Liste.Enabled = True
             If blCodeModifikationenFreigeben Then

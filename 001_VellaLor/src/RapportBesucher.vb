@@ -115,6 +115,8 @@ Public Class RapportBesucher
                 ' every row of the table.
                 DatumStart = tblBesucher.Rows(0).Item("DA_TUM").ToShortDateString
                 DatumEnde = tblBesucher.Rows(DgvBesucher.Rows.Count - 1).Item("DA_TUM").ToShortDateString
+                strBeginnZeit = DatumStart
+                strEndeZeit = DatumEnde
                 If DatumEnde <> Nothing Then
                     message.Subject = "Rapport-Besucher für den Zeitraum: " & DatumStart & " bis " & DatumEnde
                 Else
@@ -457,7 +459,7 @@ Public Class RapportBesucher
 
     ''' <summary>
     ''' Opens the selection dialog for the customer's additional addresses, kept on top of this
-    ''' form. The same send sequence as the default button then follows.
+    ''' form. Unless it was cancelled, the same send sequence as the default button then follows.
     ''' </summary>
     Private Sub Btn_Senden_Liste_Click(sender As Object, e As EventArgs) Handles btn_Senden_Liste.Click
         If DgvBesucher.Rows.Count = 0 Then
@@ -469,6 +471,7 @@ Public Class RapportBesucher
             .TopMost = True
         }
         rapListe.ShowDialog()
+        If rapListe.Abbruch Then Exit Sub
         sender.enabled = False
         Alarmwächter_stoppen()
         Versenden()

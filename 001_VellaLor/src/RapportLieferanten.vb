@@ -87,6 +87,8 @@ Public Class RapportLieferanten
             Try
                 dtmDatumHeute0000Uhr = tblLieferanten.Rows(0)("DA_TUM").ToShortDateString
                 Dim dtmDatumLetzterTagUhr As Date = tblLieferanten.Rows(tblLieferanten.Rows.Count - 1)("DA_TUM").ToShortDateString
+                strBeginnZeit = dtmDatumHeute0000Uhr
+                strEndeZeit = dtmDatumLetzterTagUhr
                 If dtmDatumLetzterTagUhr <> Nothing Then
                     mmgMail.Subject = "Rapport-Lieferanten für den Zeitraum: " & dtmDatumHeute0000Uhr & " bis " & dtmDatumLetzterTagUhr
                 Else
@@ -435,6 +437,7 @@ Public Class RapportLieferanten
                 .TopMost = True
             }
             frm.ShowDialog()
+            If frm.Abbruch Then Exit Sub
             sender.enabled = False
             Alarmwächter_stoppen()
             Versenden()
