@@ -68,7 +68,6 @@ Public Module ModuleDefinitions
     Public Bytes As Byte()
 
     ' Postleitzahlen und Anbieter-Server
-    Public intAnzahlPLZ_in_DB As Integer
     Public strFtpUser As String = ""
     Public strFtpPassword As String = ""
 
@@ -107,6 +106,32 @@ Public Module ModuleDefinitions
     ' ---- FormStart und Anmeldung (issue 4) ----
 
     ' ---- Wachbuch (issue 5) ----
+    Public Const mldgKeinNetzwerk As String = "Keine Netzwerkverbindung vorhanden"
+    ''' <summary>Die Adressen dieses Rechners; Addresslist(0) ist DEVICE_IP in WORK_STATION_DEF.</summary>
+    Public Addresslist As Net.IPAddress()
+    ''' <summary>1 oder 2 = Kunden dieses Arbeitsplatzes (CUSTOMERS.WORKING_STATION), 3 = alle.</summary>
+    Public intArbeitsplatz As Integer = 1
+    Public intKdNrWachbuch As Integer
+    ''' <summary>Ein neuer Sondereinsatz wird angelegt: nur ein Kundenbezug ist möglich.</summary>
+    Public blNeuerEinsatz As Boolean = False
+    Public frmWebbrowser As FormWebbrowser
+    Public _frmLagemldgAuswertung As frmWachbuchAuswertung
+    Public frmclsDruckLagemeldungen As clsDruckWachbuch
+    ''' <summary>Vorab gemessene Zeilenhöhen für den Druck des Wachbuchs.</summary>
+    Public cellHeights As List(Of Int16)
+    Public tmpFont As Font
+    Public strStandardDrucker As String = ""
+    Private _Alarmwächter As DraneVan.Alarmwächter
+    ''' <summary>
+    ''' Das Fenster des Alarmwächters (DraneVan) wie eine Standardinstanz: neu, solange keines
+    ''' offen ist.
+    ''' </summary>
+    Public ReadOnly Property Alarmwächter As DraneVan.Alarmwächter
+        Get
+            If _Alarmwächter Is Nothing OrElse _Alarmwächter.IsDisposed Then _Alarmwächter = New DraneVan.Alarmwächter
+            Return _Alarmwächter
+        End Get
+    End Property
 
     ' ---- FormAdmin (issue 6) ----
 
@@ -115,5 +140,9 @@ Public Module ModuleDefinitions
     ' ---- Sondereinsatz (issue 8) ----
 
     ' ---- Anbieter-Dienste (issue 9) ----
+    ''' <summary>SFTP-Server des Anbieters (Postleitzahlen, Programm-Updates)</summary>
+    Public sftp_host1und1 As String = "sftp.vendor-updates.example"
+    ''' <summary>Zeilen der ausgelieferten Postleitzahlen-Liste (PLZ.FDB); stimmt die Tabelle damit überein, ist nichts zu tun</summary>
+    Public intAnzahlPLZ_in_DB As Integer = 62
 
 End Module
