@@ -42,6 +42,9 @@ Public Class RapportTests
         Ausführen(lieferung, KdNr, New Date(2026, 12, 12), "KA-" & Marke)
         Ausführen(lieferung, KdNr, New Date(2026, 12, 14), "KB-" & Marke)
 
+        ' FormStart startet den Alarmwächter neu: DraneVan als ESK_Alarmwächter.exe neben VellaLor.exe
+        Dim konfiguration As String = Path.GetFileName(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c))
+        strStammverzeichnis = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../001_VellaLor/src/bin", konfiguration)) & "/"
         lstEmails = Nothing
         Vorher = New HashSet(Of String)(Directory.GetFiles(Maildir))
         Wächter = Process.Start("sleep", "600")
@@ -146,7 +149,8 @@ Public Class RapportTests
     Private Sub Wächter_neu_gestartet()
         Assert.True(Wächter.WaitForExit(5000))
         Assert.NotSame(Wächter, frmAlarmwächter)
-        Assert.NotNull(frmAlarmwächter)
+        Threading.Thread.Sleep(2000)
+        Assert.False(frmAlarmwächter.HasExited)
     End Sub
 
     Private Shared Sub Ausführen(sql As String, ParamArray werte() As Object)
