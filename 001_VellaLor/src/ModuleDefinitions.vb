@@ -134,6 +134,13 @@ Public Module ModuleDefinitions
     End Property
 
     ' ---- FormAdmin (issue 6) ----
+    ''' <summary>Kennwort des Entwickler-Werkzeugs (Menü "Entwickler"). Es liegt nicht im Quelltext vor; ohne Wert bleibt das Werkzeug verschlossen.</summary>
+    Public strEntwicklerPw As String
+    Public Kennwort As String = ""
+    Public strTextTag As String = ""
+    Public foundrows As DataRow()
+    Public foundrowSonderzutritt As DataRow()
+    Public tblSMSTexte As DataTable
 
     ' ---- Rapport (issue 7) ----
 
