@@ -412,12 +412,7 @@ Public Class Pinwand
                     For i = 0 To 2
                         ' The kernel32 Beep call blocks until the tone ends, so three tones hold
                         ' the UI for about 1.8 s.
-                        Try
-                            APIBeep(1000, 600)
-                        Catch ex As DllNotFoundException
-                            ' kernel32 gibt es nur unter Windows; anderswo piept die Konsole.
-                            Console.Beep(1000, 600)
-                        End Try
+                        APIBeep(1000, 600)
                     Next
                     ' Messages queued during the beeps are processed before the form is brought
                     ' forward.
