@@ -5,6 +5,8 @@ Public Class FormStartTests
 
     Private Function Anmelden(nutzer As String, kennwort As String) As FormStart
         strAngemeldeterNutzer = ""
+        ' VellaLor.exe liegt dort, wo das Programm installiert ist: FormStart prüft seine Version.
+        strStammverzeichnis = IO.Path.GetFullPath(AppDomain.CurrentDomain.BaseDirectory) & IO.Path.DirectorySeparatorChar
         Dim frm As New FormStart
         frm.Show()
         frm.CbxNutzer.Text = nutzer

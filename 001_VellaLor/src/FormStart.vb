@@ -23,6 +23,9 @@ Public Class FormStart
                 CbxNutzer.Items.Add(row.Item("NEW_USER").ToString.Trim)
             Next
         End If
+
+        ' Eine neuere Version beim Anbieter wird geladen; LblHwPasswort meldet es.
+        Update_VellaLor()
     End Sub
 
     ''' <summary>
