@@ -16,12 +16,6 @@ Public Class DatensicherungTests
         Return Process.Start(New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False})
     End Function
 
-    Private Shared Function Anzahl(sql As String) As Integer
-        Using cmd As New FbCommand(sql, FbCn)
-            Return CInt(cmd.ExecuteScalar())
-        End Using
-    End Function
-
     <Fact>
     Public Sub Auf_dem_Server_sichert_und_lagert_der_Job_aus()
         Dim ordner As String = NeueDatenbank()
@@ -32,8 +26,8 @@ Public Class DatensicherungTests
         Using job = Starten(ordner, "0")
             Assert.True(job.WaitForExit(120000))
         End Using
-        Assert.Equal(500, Anzahl("SELECT COUNT(*) FROM GUARD_BOOK"))
-        Assert.Equal(3, Anzahl("SELECT COUNT(*) FROM GUARD_BOOK_ARCHIV WHERE DISPONENT IN ('0', '1', '2')"))
+        Assert.Equal(500, CInt(Wert("SELECT COUNT(*) FROM GUARD_BOOK")))
+        Assert.Equal(3, CInt(Wert("SELECT COUNT(*) FROM GUARD_BOOK_ARCHIV WHERE DISPONENT IN ('0', '1', '2')")))
         Dim heute As String = Date.Today.ToString("yyyy_MM_dd")
         For Each teil In {"Vor", "Nach"}
             Assert.True(IO.File.Exists(ordner & "Scheduler Sicherung/VellaLor_" & heute & "_" & teil & ".fbk"), teil)

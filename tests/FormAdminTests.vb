@@ -9,18 +9,6 @@ Imports VellaLor
 ''' </summary>
 Public Class FormAdminTests
 
-    Private Shared Function Wert(sqlText As String) As Object
-        Using cmd As New FbCommand(sqlText, FbCn)
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
-    Private Shared Sub Ausführen(sqlText As String)
-        Using cmd As New FbCommand(sqlText, FbCn)
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
-
     ''' <summary>Tippt Zeichen für Zeichen, wie die TextBox sie annimmt, wenn KeyPress sie durchlässt.</summary>
     Private Shared Sub Tippen(tbx As TextBox, zeichen As String)
         Dim onKeyPress As MethodInfo = GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance)

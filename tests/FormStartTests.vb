@@ -15,12 +15,6 @@ Public Class FormStartTests
         Return frm
     End Function
 
-    Private Function Wert(sqlText As String) As Object
-        Using cmd As New FbCommand(sqlText, FbCn)
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     <Fact>
     Public Sub Anmeldung_schreibt_LOG_IN_und_Schliessen_setzt_LOGOUT()
         NeueDatenbank()
@@ -75,7 +69,7 @@ Public Class FormStartTests
                 Assert.False(frmAlarmwächter.HasExited)
                 Assert.Equal("gestartet", frm.LblAlarmwText.Text)
             Finally
-                frmAlarmwächter.Kill()
+                frmAlarmwächter?.Kill()
             End Try
         End Using
     End Sub

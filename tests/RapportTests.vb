@@ -153,15 +153,6 @@ Public Class RapportTests
         Assert.False(frmAlarmwächter.HasExited)
     End Sub
 
-    Private Shared Sub Ausführen(sql As String, ParamArray werte() As Object)
-        Using cmd As New FbCommand(sql, FbCn)
-            For i = 0 To werte.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, werte(i))
-            Next
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
-
     ''' <summary>Die erste Spalte der Zeilen des Kunden.</summary>
     Private Shared Function Journal(sql As String) As List(Of String)
         Dim liste As New List(Of String)

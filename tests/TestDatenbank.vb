@@ -1,3 +1,4 @@
+Imports FirebirdSql.Data.FirebirdClient
 Imports System.Reflection
 Imports VellaLor
 
@@ -32,5 +33,21 @@ Friend Module TestDatenbank
         Schritt("Nachinstallation")
         Schritt("Tabellen_laden")
         Return ordner
+    End Function
+    ''' <summary>Führt eine Anweisung auf FbCn aus; werte gehen als @p0, @p1, ... hinein.</summary>
+    Friend Sub Ausführen(sqlText As String, ParamArray werte() As Object)
+        Using cmd As New FbCommand(sqlText, FbCn)
+            For i = 0 To werte.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, werte(i))
+            Next
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>Der erste Wert einer Abfrage auf FbCn.</summary>
+    Friend Function Wert(sqlText As String) As Object
+        Using cmd As New FbCommand(sqlText, FbCn)
+            Return cmd.ExecuteScalar()
+        End Using
     End Function
 End Module

@@ -3,15 +3,6 @@ Imports VellaLor
 
 Public Class WachbuchTests
 
-    Private Shared Sub Ausführen(sql As String, ParamArray werte() As Object)
-        Using cmd As New FbCommand(sql, FbCn)
-            For i = 0 To werte.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, werte(i))
-            Next
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
-
     Private Shared Function Texte(tbl As DataTable) As List(Of String)
         Return tbl.Rows.Cast(Of DataRow).Select(Function(r) r("TO_DO_WHAT").ToString).ToList
     End Function

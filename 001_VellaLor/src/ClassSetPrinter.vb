@@ -17,7 +17,7 @@ Public Class ClassSetPrinter
         Else
             Try
                 Using p As Process = Process.Start(New ProcessStartInfo("lpoptions", "-d """ & name & """") With {
-                    .UseShellExecute = False, .RedirectStandardOutput = True, .CreateNoWindow = True})
+                    .UseShellExecute = False, .CreateNoWindow = True})
                     p.WaitForExit(10000)
                 End Using
             Catch ex As Exception

@@ -70,4 +70,8 @@ Public Class Developper
         Close()
     End Sub
 
+    Private Sub Developper_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+        HintergrundFarbe_anpassen(Me)
+    End Sub
+
 End Class

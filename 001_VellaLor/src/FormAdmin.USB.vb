@@ -10,7 +10,7 @@ Partial Public Class FormAdmin
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef m As Message)
         MyBase.WndProc(m)
-        If m.Msg = WM_DEVICECHANGE AndAlso m.WParam.ToInt64 = DBT_DEVICEARRIVAL AndAlso USBRegistrieren Then
+        If m.Msg = WM_DEVICECHANGE AndAlso m.WParam.ToInt64 = DBT_DEVICEARRIVAL Then
             If USB_Stick_registrieren() Then
                 MsgBox("Der USB Stick wurde registriert. Starten Sie VellaLor neu, um die Datensicherung zu beginnen")
             End If

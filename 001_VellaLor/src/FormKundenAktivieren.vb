@@ -20,6 +20,7 @@ Public Class FormKundenAktivieren
             FbDa.Fill(tblDeaktiviert)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Exit Sub
         End Try
         DgvKunden.DataSource = tblDeaktiviert
         DgvKunden.Columns("ID").Visible = False
@@ -54,6 +55,10 @@ Public Class FormKundenAktivieren
 
     Private Sub BtnSchliessen_Click(sender As Object, e As EventArgs) Handles BtnSchliessen.Click
         Close()
+    End Sub
+
+    Private Sub FormKundenAktivieren_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+        HintergrundFarbe_anpassen(Me)
     End Sub
 
 End Class

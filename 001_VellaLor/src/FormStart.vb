@@ -28,6 +28,10 @@ Public Class FormStart
         Update_VellaLor()
     End Sub
 
+    Private Sub FormStart_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        HintergrundFarbe_anpassen(Me)
+    End Sub
+
     ''' <summary>
     ''' Zeigt ein Formular auf dem in Monitorsteuerung gewählten Bildschirm.
     ''' </summary>

@@ -62,4 +62,8 @@ Public Class FormTaskScheduler
         Close()
     End Sub
 
+    Private Sub FormTaskScheduler_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+        HintergrundFarbe_anpassen(Me)
+    End Sub
+
 End Class

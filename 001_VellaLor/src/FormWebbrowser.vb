@@ -19,7 +19,6 @@ Public Class FormWebbrowser
     End Sub
 
     Private Sub FormWebbrowser_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        TblURL_laden()
         For Each row As DataRow In tblURL.Rows
             CbxURL.Items.Add(row("RELEASED_URL").ToString.Trim)
         Next

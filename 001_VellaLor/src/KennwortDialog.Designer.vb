@@ -68,7 +68,6 @@ Partial Class KennwortDialog
         Me.AcceptButton = Me.BtnOK
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.BackColor = System.Drawing.Color.Silver
         Me.CancelButton = Me.BtnAbbrechen
         Me.ClientSize = New System.Drawing.Size(284, 79)
         Me.Controls.Add(Me.BtnAbbrechen)

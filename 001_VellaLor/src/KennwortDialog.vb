@@ -12,6 +12,7 @@ Public Class KennwortDialog
         Abbruch = True
         TbxKennwort.Text = ""
         TbxKennwort.Focus()
+        HintergrundFarbe_anpassen(Me)
     End Sub
 
     Private Sub BtnOK_Click(sender As Object, e As EventArgs) Handles BtnOK.Click
@@ -21,7 +22,6 @@ Public Class KennwortDialog
     End Sub
 
     Private Sub BtnAbbrechen_Click(sender As Object, e As EventArgs) Handles BtnAbbrechen.Click
-        Abbruch = True
         Close()
     End Sub
 

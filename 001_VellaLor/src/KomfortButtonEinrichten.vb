@@ -20,6 +20,7 @@ Public Class KomfortButtonEinrichten
             FbDa.Fill(tblSchalter)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Exit Sub
         End Try
         DgvSchalter.DataSource = tblSchalter
         DgvSchalter.Columns("ID").Visible = False
@@ -27,6 +28,7 @@ Public Class KomfortButtonEinrichten
         DgvSchalter.Columns("BTN_NB").AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
         DgvSchalter.Columns("BTN_TEXT").HeaderText = "Text"
         DgvSchalter.ClearSelection()
+        TbxText.Clear()
     End Sub
 
     Private Sub DgvSchalter_SelectionChanged(sender As Object, e As EventArgs) Handles DgvSchalter.SelectionChanged
@@ -59,7 +61,6 @@ Public Class KomfortButtonEinrichten
             MsgBox(ex.Message)
             Exit Sub
         End Try
-        TbxText.Clear()
         Schalter_laden()
     End Sub
 
@@ -76,12 +77,15 @@ Public Class KomfortButtonEinrichten
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
-        TbxText.Clear()
         Schalter_laden()
     End Sub
 
     Private Sub BtnSchliessen_Click(sender As Object, e As EventArgs) Handles BtnSchliessen.Click
         Close()
+    End Sub
+
+    Private Sub KomfortButtonEinrichten_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+        HintergrundFarbe_anpassen(Me)
     End Sub
 
 End Class

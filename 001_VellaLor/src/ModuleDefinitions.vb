@@ -103,8 +103,6 @@ Public Module ModuleDefinitions
     Public frmSE_MA As SE_FormMA
     Public frmAusrüstung As SE_FormAusrüstung
     Public frmTextbausteine_aufrufen As SE_Textbausteine_aufrufen
-    ' ---- FormStart und Anmeldung (issue 4) ----
-
     ' ---- Wachbuch (issue 5) ----
     Public Const mldgKeinNetzwerk As String = "Keine Netzwerkverbindung vorhanden"
     ''' <summary>Die Adressen dieses Rechners; Addresslist(0) ist DEVICE_IP in WORK_STATION_DEF.</summary>
@@ -141,8 +139,6 @@ Public Module ModuleDefinitions
     Public foundrows As DataRow()
     Public foundrowSonderzutritt As DataRow()
     Public tblSMSTexte As DataTable
-
-    ' ---- Rapport (issue 7) ----
 
     ' ---- Sondereinsatz (issue 8) ----
     Public frmSondereinsatz As SE_Sondereinsatz

@@ -1321,6 +1321,37 @@ Module ModuleFunctions
 
     End Function
 
+    ''' <summary>
+    ''' Nach "einrichten" (USBRegistrieren = True, alle Sticks entfernt) wird der nun
+    ''' angeschlossene USB-Stick mit seiner PNPDeviceID in CARDAS_REG eingetragen; USBFinder sucht
+    ''' später genau diesen. True, wenn ein Stick eingetragen wurde.
+    ''' </summary>
+    Function USB_Stick_registrieren() As Boolean
+        If Not USBRegistrieren Then Return False
+        Dim lstNeu As New List(Of String)
+        Try
+            Dim mos As New ManagementObjectSearcher("SELECT * FROM Win32_DiskDrive WHERE InterfaceType='USB'")
+            For Each disk As ManagementObject In mos.Get
+                lstNeu.Add(disk.Item("PNPDeviceID").ToString.Trim)
+            Next
+        Catch ex As ManagementException
+            MsgBox(ex.Message)
+            Return False
+        End Try
+        If lstNeu.Count <> 1 Then Return False
+        sql = "INSERT INTO CARDAS_REG (SERIAL_NR) VALUES (@SERIAL_NR)"
+        Fbcmd = New FbCommand(sql, FbCn)
+        Fbcmd.Parameters.AddWithValue("@SERIAL_NR", lstNeu(0))
+        Try
+            Fbcmd.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Return False
+        End Try
+        USBRegistrieren = False
+        Return True
+    End Function
+
     ' ---------------------------------------------------------
     ' Functions to handle autostart applications.
     ' ---------------------------------------------------------

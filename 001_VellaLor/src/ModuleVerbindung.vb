@@ -107,6 +107,32 @@ Module ModuleVerbindung
     Sub DB_erstellen()
         FbConnection.CreateDatabase(strNetCn, 16384, True, False)
     End Sub
+
+    ''' <summary>
+    ''' Der Nutzer wählt die Datenbankdatei eines Sondereinsatzes; FbCnSE wird mit Server, Nutzer
+    ''' und Kennwort der Hauptdatenbank zu dieser Datei geöffnet. True, wenn sie offen ist; eine
+    ''' schon offene bleibt (der Datenimport ruft die Funktion noch einmal auf).
+    ''' </summary>
+    Function FB_Conn_SE_hergestellt() As Boolean
+        If FbCnSE IsNot Nothing AndAlso FbCnSE.State = ConnectionState.Open Then Return True
+        Using ofd As New OpenFileDialog With {
+            .Title = "Datenbank des Sondereinsatzes auswählen",
+            .Filter = "Firebird-Datenbank (*.fdb)|*.fdb|Alle Dateien (*.*)|*.*",
+            .InitialDirectory = strDBPath}
+            If ofd.ShowDialog <> DialogResult.OK Then Return False
+            Dim csb As New FbConnectionStringBuilder(strNetCn) With {
+                .Database = Serverpfad(ofd.FileName)}
+            Try
+                If FbCnSE IsNot Nothing Then FbCnSE.Close()
+                FbCnSE = New FbConnection(csb.ToString)
+                FbCnSE.Open()
+                Return True
+            Catch ex As Exception
+                MsgBox("Die Datenbank des Sondereinsatzes konnte nicht geöffnet werden" & vbNewLine & ex.Message)
+                Return False
+            End Try
+        End Using
+    End Function
 End Module
 
 ''' <summary>

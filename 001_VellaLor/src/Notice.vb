@@ -68,4 +68,8 @@ Public Class Notice
         Close()
     End Sub
 
+    Private Sub Notice_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+        HintergrundFarbe_anpassen(Me)
+    End Sub
+
 End Class

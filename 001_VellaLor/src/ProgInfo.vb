@@ -23,4 +23,8 @@ Public Class ProgInfo
         Close()
     End Sub
 
+    Private Sub ProgInfo_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+        HintergrundFarbe_anpassen(Me)
+    End Sub
+
 End Class

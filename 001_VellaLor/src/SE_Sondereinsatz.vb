@@ -94,7 +94,7 @@ Public Class SE_Sondereinsatz
         Fbcmd.Parameters.AddWithValue("@MISSION_LOC", TbxOrt.Text.Trim)
         Fbcmd.Parameters.AddWithValue("@DISPONENT", strAngemeldeterNutzer)
         Fbcmd.Parameters.AddWithValue("@PROCESSED_BY", strAngemeldeterNutzer)
-        Fbcmd.Parameters.AddWithValue("@PROCESSED_AT", CStr(Now))
+        Fbcmd.Parameters.AddWithValue("@PROCESSED_AT", Now)
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
@@ -110,6 +110,7 @@ Public Class SE_Sondereinsatz
         For Each tbx In {TbxStichwort, TbxObjekt, TbxStrasse, TbxOrt}
             tbx.Text = ""
         Next
+        TbxAlarmzeit.Text = Now.ToString("dd.MM.yyyy HH:mm")
         Einsatz_öffnen(ENR)
     End Sub
 
@@ -122,6 +123,7 @@ Public Class SE_Sondereinsatz
     ''' Macht den Einsatz einsatznummer zum laufenden: ENR, die Kopfdaten des Protokolls, Einsatzleiter und Meldungen.
     ''' </summary>
     Private Sub Einsatz_öffnen(einsatznummer As Integer)
+        Einsatzfenster_schließen()
         ENR = einsatznummer
         Einsatzvariablen_zurücksetzen()
 
@@ -178,6 +180,7 @@ Public Class SE_Sondereinsatz
             Exit Sub
         End Try
 
+        Einsatzfenster_schließen()
         ENR = 0
         Einsatzvariablen_zurücksetzen()
         txtEinsatzleiter.Text = ""
@@ -186,6 +189,15 @@ Public Class SE_Sondereinsatz
         DgvEinsatz.DataSource = Nothing
         Einsatz_freigeben(False)
         Offene_Einsätze_laden()
+    End Sub
+
+    ''' <summary>
+    ''' Die Fenster für Einsatzleiter, Einsatzkräfte und Ausrüstung gehören zur Einsatznummer, mit der sie geöffnet wurden.
+    ''' </summary>
+    Private Shared Sub Einsatzfenster_schließen()
+        If frmEinsatzleiter IsNot Nothing Then frmEinsatzleiter.Close()
+        If frmSE_MA IsNot Nothing Then frmSE_MA.Close()
+        If frmAusrüstung IsNot Nothing Then frmAusrüstung.Close()
     End Sub
 
     Private Sub Einsatz_freigeben(laufend As Boolean)
@@ -252,15 +264,9 @@ Public Class SE_Sondereinsatz
     ''' Datum und Uhrzeit einer Meldung als "dd.MM.yyyy HH:mm"; INPUT_TIME trägt oft schon beides.
     ''' </summary>
     Private Shared Function Zeit_Text(datum As Object, zeit As Object) As String
-        Dim dt As Date
-        If IsDBNull(zeit) AndAlso Date.TryParse(datum.ToString, dt) Then Return dt.ToString("dd.MM.yyyy HH:mm")
-        If Not IsDBNull(zeit) AndAlso Date.TryParse(zeit.ToString, dt) AndAlso dt.Date <> Date.MinValue.Date AndAlso zeit.ToString.Contains(".") Then
-            Return dt.ToString("dd.MM.yyyy HH:mm")
-        End If
-        If Not IsDBNull(datum) AndAlso Date.TryParse((datum.ToString.Split(" "c)(0) & " " & If(IsDBNull(zeit), "", zeit.ToString)).Trim, dt) Then
-            Return dt.ToString("dd.MM.yyyy HH:mm")
-        End If
-        Return (datum.ToString & " " & zeit.ToString).Trim
+        If TypeOf zeit Is Date Then Return CDate(zeit).ToString("dd.MM.yyyy HH:mm")
+        If TypeOf datum Is Date Then Return CDate(datum).ToString("dd.MM.yyyy HH:mm")
+        Return ""
     End Function
 
     ''' <summary>
@@ -288,12 +294,13 @@ Public Class SE_Sondereinsatz
                                 SqlText(CbxUeber.Text), SqlText(text), SqlText(strAngemeldeterNutzer), ENR)
 
         ' Meldewege, die noch in keiner Liste stehen, kommen für die nächsten Meldungen hinzu.
-        If Neuer_Meldeweg(CbxVon) Or Neuer_Meldeweg(CbxAn) Or Neuer_Meldeweg(CbxUeber) Then
+        Dim blVon As Boolean = Neuer_Meldeweg(CbxVon), blAn As Boolean = Neuer_Meldeweg(CbxAn), blUeber As Boolean = Neuer_Meldeweg(CbxUeber)
+        If blVon Or blAn Or blUeber Then
             sql = "INSERT INTO MELDUNGSWEGE (VON,AN,UEBER) VALUES (@VON,@AN,@UEBER)"
             Fbcmd = New FbCommand(sql, FbCn)
-            Fbcmd.Parameters.AddWithValue("@VON", If(Neuer_Meldeweg(CbxVon), CObj(CbxVon.Text.Trim), DBNull.Value))
-            Fbcmd.Parameters.AddWithValue("@AN", If(Neuer_Meldeweg(CbxAn), CObj(CbxAn.Text.Trim), DBNull.Value))
-            Fbcmd.Parameters.AddWithValue("@UEBER", If(Neuer_Meldeweg(CbxUeber), CObj(CbxUeber.Text.Trim), DBNull.Value))
+            Fbcmd.Parameters.AddWithValue("@VON", If(blVon, CObj(CbxVon.Text.Trim), DBNull.Value))
+            Fbcmd.Parameters.AddWithValue("@AN", If(blAn, CObj(CbxAn.Text.Trim), DBNull.Value))
+            Fbcmd.Parameters.AddWithValue("@UEBER", If(blUeber, CObj(CbxUeber.Text.Trim), DBNull.Value))
             Try
                 Fbcmd.ExecuteNonQuery()
             Catch ex As Exception
@@ -403,7 +410,7 @@ Public Class SE_Sondereinsatz
         Fbcmd.Parameters.AddWithValue("@GEB_DATUM", TbxPatGebDatum.Text.Trim)
         Fbcmd.Parameters.AddWithValue("@MASSNAHME", TbxPatMassnahme.Text.Trim)
         Fbcmd.Parameters.AddWithValue("@ZUSATZ", TbxPatZusatz.Text.Trim)
-        Fbcmd.Parameters.AddWithValue("@PROCESSED_AT", CStr(Now))
+        Fbcmd.Parameters.AddWithValue("@PROCESSED_AT", Now)
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception

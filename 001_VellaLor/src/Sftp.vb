@@ -10,24 +10,24 @@ Public Class Sftp
     Private ReadOnly strPasswort As String
     Private ReadOnly intPort As Integer
 
-    Public Sub New(host As String, user As String, password As String, port As Integer)
-        strHost = host
-        strUser = user
-        strPasswort = password
+    Public Sub New(server As String, nutzer As String, passwort As String, port As Integer)
+        strHost = server
+        strUser = nutzer
+        strPasswort = passwort
         intPort = port
     End Sub
 
     ''' <summary>
-    ''' Lädt die Datei remote (Pfad auf dem Server) nach local. True, wenn sie vollständig angekommen
+    ''' Lädt serverdatei (Pfad auf dem Server) nach zieldatei. True, wenn sie vollständig angekommen
     ''' ist; sonst bleibt keine angefangene Datei liegen.
     ''' </summary>
-    Public Function DownloadFile(remote As String, local As String) As Boolean
+    Public Function DownloadFile(serverdatei As String, zieldatei As String) As Boolean
         Dim blAngelegt As Boolean = False
         Try
             Using client As New SftpClient(strHost, intPort, strUser, strPasswort)
                 client.Connect()
-                Using quelle As IO.Stream = client.OpenRead(remote)
-                    Using ziel As IO.FileStream = IO.File.Create(local)
+                Using quelle As IO.Stream = client.OpenRead(serverdatei)
+                    Using ziel As IO.FileStream = IO.File.Create(zieldatei)
                         blAngelegt = True
                         quelle.CopyTo(ziel)
                     End Using
@@ -38,7 +38,7 @@ Public Class Sftp
         Catch ex As Exception
             If blAngelegt Then
                 Try
-                    IO.File.Delete(local)
+                    IO.File.Delete(zieldatei)
                 Catch ex2 As Exception
                     ' nix
                 End Try
@@ -55,8 +55,8 @@ End Class
 Public Class Sftp_Download_File
     Inherits Sftp
 
-    Public Sub New(host As String, user As String, password As String, port As Integer)
-        MyBase.New(host, user, password, port)
+    Public Sub New(server As String, nutzer As String, passwort As String, port As Integer)
+        MyBase.New(server, nutzer, passwort, port)
     End Sub
 
 End Class

@@ -59,10 +59,8 @@ Partial Friend Class Wachbuch
 
     Private Sub Wachbuch_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         heute = Today
-        strVergleichsDatum = Today
         TbxTime.Text = Now.ToString(strZeitFormat)
         TSLZeit.Text = Now.ToString("dd.MM.yyyy HH:mm:ss")
-        strDisponent = strAngemeldeterNutzer
 
         myMenu.Items.Add("Rapport senden", My.Resources.Resources.sprechender_Mensch, AddressOf Rapport_öffnen)
         myMenuWachbuch.Items.Add("Zeile rot markieren", Nothing, AddressOf Zeile_färben).Tag = Color.Red
@@ -105,9 +103,9 @@ Partial Friend Class Wachbuch
     ''' übernimmt ihre Arbeitsplatznummer.
     ''' </summary>
     Private Sub Arbeitsplatz_anmelden()
-        If Addresslist Is Nothing Then Addresslist = Net.Dns.GetHostAddresses(Net.Dns.GetHostName())
         Dim nummer As Object = Nothing
         Try
+            If Addresslist Is Nothing Then Addresslist = Net.Dns.GetHostAddresses(Net.Dns.GetHostName())
             Fbcmd = New FbCommand("SELECT WORK_STAT_NB FROM WORK_STATION_DEF WHERE DEVICE_IP = @DEVICE_IP", FbCn)
             Fbcmd.Parameters.AddWithValue("@DEVICE_IP", Addresslist(0).ToString)
             nummer = Fbcmd.ExecuteScalar()
@@ -455,7 +453,7 @@ Partial Friend Class Wachbuch
     ''' <summary>Öffnet den Kunden-Rapport für den in der Kundenübersicht gewählten Kunden.</summary>
     Private Sub Rapport_öffnen(sender As Object, e As EventArgs)
         Dim row As DataRowView = CType(DgvKdÜbersicht.Rows(intRowKundenbezug).DataBoundItem, DataRowView)
-        Dim frm As New Rapport(row("CUSTOMER_NR").ToString, row("E_MAIL").ToString)
+        Dim frm As New Rapport(row("KD_NR_EIGENE").ToString, row("E_MAIL").ToString)
         frm.ShowDialog()
     End Sub
 
@@ -489,14 +487,15 @@ Partial Friend Class Wachbuch
 
     Private Sub TSBwww_Click(sender As Object, e As EventArgs) Handles TSBwww.Click
         If Not Netzwerkverbindung() Then MsgBox(mldgKeinNetzwerk) : Exit Sub
+        ' Die Adressen werden hier geladen: FbCn gehört dem Thread der Oberfläche.
+        TblURL_laden()
         Dim thread As New Threading.Thread(AddressOf Webbrowser_thread)
         thread.SetApartmentState(Threading.ApartmentState.STA)
         thread.Start()
     End Sub
 
     Private Sub TSBPinwand_Click(sender As Object, e As EventArgs) Handles TSBPinwand.Click
-        Dim frm As New Pinwand
-        frm.Show()
+        Pinwand.Show()
     End Sub
 
     Private Sub TSBAuftragsliste_Click(sender As Object, e As EventArgs) Handles TSBAuftragsliste.Click
@@ -559,8 +558,6 @@ Partial Friend Class Wachbuch
     Private Sub TmrTageswechsel_Tick(sender As Object, e As EventArgs) Handles TmrTageswechsel.Tick
         If Today = heute Then Exit Sub
         heute = Today
-        strVergleichsDatum = Today
-        Wochtag_Heute_ermitteln()
         Wachbuch_laden(False)
         Liste_ToDo_initialisieren()
     End Sub
@@ -569,16 +566,18 @@ Partial Friend Class Wachbuch
     Private Sub TmrAuftragsüberwachnung_Tick(sender As Object, e As EventArgs) Handles TmrAuftragsüberwachnung.Tick
         Dim links As DataTable = To_Do_Liste_Links_laden()
         If links Is Nothing Then Exit Sub
+        Dim blFällig As Boolean = False
         For Each row As DataRow In links.Rows
             If Uhrzeit_Text(row("TO_DO_TIME")) = Now.ToString("HH:mm") Then
                 blinkenderButton1 = TSBAuftragsliste
-                Liste_ToDo_initialisieren()
+                blFällig = True
                 Try
                     p_objSynth.SpeakAsync("Auftrag fällig: " & row("TO_DO_WHAT").ToString)
                 Catch ex As Exception
                 End Try
             End If
         Next
+        If blFällig Then Liste_ToDo_initialisieren()
     End Sub
 
 End Class

@@ -4,8 +4,7 @@
 Partial Friend Class Wachbuch
 
     Private Sub TSBSondereinsatz_Click(sender As Object, e As EventArgs) Handles TSBSondereinsatz.Click
-        frmSondereinsatz = New SE_Sondereinsatz
-        frmSondereinsatz.Show()
+        FormStart.Sondereinsatz_öffnen()
     End Sub
 
 End Class

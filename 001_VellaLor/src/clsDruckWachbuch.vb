@@ -31,7 +31,15 @@ Public Class clsDruckWachbuch
             PrintDoc.DocumentName = _quelle
             If _mitVorschau Then
                 Using printPreviewDialog As New PrintPreviewDialog With {.Document = PrintDoc, .Location = New Point(0, 0)}
-                    printPreviewDialog.ShowDialog()
+                    ' Monos Vorschau druckt mit ihrem Druckknopf nichts (wie in clsDruck): er schließt
+                    ' sie mit OK, dann wird mit dem Controller des Druckers gedruckt.
+                    For Each tb As ToolBar In printPreviewDialog.Controls.OfType(Of ToolBar)()
+                        AddHandler tb.ButtonClick, Sub(s, ev) If ev.Button Is tb.Buttons(0) Then printPreviewDialog.DialogResult = DialogResult.OK
+                    Next
+                    If printPreviewDialog.ShowDialog() = DialogResult.OK Then
+                        PrintDoc.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController())
+                        PrintDoc.Print()
+                    End If
                 End Using
             Else
                 PrintDoc.Print()
@@ -49,7 +57,7 @@ Public Class clsDruckWachbuch
     Private Sub PrintDoc_PrintPage(sender As Object, e As PrintPageEventArgs) Handles PrintDoc.PrintPage
         Dim schrift As Font = If(tmpFont, dgv.Font)
         Dim fett As New Font(schrift, FontStyle.Bold)
-        Dim format As New StringFormat With {.Trimming = StringTrimming.Word}
+        Dim format As New StringFormat With {.Trimming = StringTrimming.Word, .FormatFlags = StringFormatFlags.NoClip}
         Dim spalten As New List(Of DataGridViewColumn)
         Dim gesamt As Integer = 0
         For Each col As DataGridViewColumn In dgv.Columns
@@ -58,12 +66,12 @@ Public Class clsDruckWachbuch
         If spalten.Count = 0 Then Exit Sub
 
         ' Die Spalten teilen sich die Seitenbreite im Verhältnis ihrer Breite im Raster.
-        Dim lefts As New List(Of Single), widths As New List(Of Single)
+        Dim linksPos As New List(Of Single), breiten As New List(Of Single)
         Dim x As Single = e.MarginBounds.Left
         For Each col In spalten
-            lefts.Add(x)
-            widths.Add(CSng(e.MarginBounds.Width * col.Width / gesamt))
-            x += widths(widths.Count - 1)
+            linksPos.Add(x)
+            breiten.Add(CSng(e.MarginBounds.Width * col.Width / gesamt))
+            x += breiten(breiten.Count - 1)
         Next
 
         Dim top As Single = e.MarginBounds.Top
@@ -75,9 +83,9 @@ Public Class clsDruckWachbuch
 
         Dim kopfHöhe As Single = e.Graphics.MeasureString("Xg", fett).Height + 6
         For i = 0 To spalten.Count - 1
-            e.Graphics.FillRectangle(Brushes.LightGray, lefts(i), top, widths(i), kopfHöhe)
-            e.Graphics.DrawRectangle(Pens.Black, lefts(i), top, widths(i), kopfHöhe)
-            e.Graphics.DrawString(spalten(i).HeaderText, fett, Brushes.Black, New RectangleF(lefts(i) + 2, top + 3, widths(i) - 4, kopfHöhe), format)
+            e.Graphics.FillRectangle(Brushes.LightGray, linksPos(i), top, breiten(i), kopfHöhe)
+            e.Graphics.DrawRectangle(Pens.Black, linksPos(i), top, breiten(i), kopfHöhe)
+            e.Graphics.DrawString(spalten(i).HeaderText, fett, Brushes.Black, New RectangleF(linksPos(i) + 2, top + 3, breiten(i) - 4, kopfHöhe), format)
         Next
         top += kopfHöhe
 
@@ -88,7 +96,7 @@ Public Class clsDruckWachbuch
             ' Höhe: die vorab gemessene, sonst der längste Zelltext in seiner Spaltenbreite.
             Dim höhe As Single = 0
             For i = 0 To spalten.Count - 1
-                höhe = Math.Max(höhe, e.Graphics.MeasureString(Zelltext(row, spalten(i)), schrift, CInt(widths(i) - 4)).Height + 6)
+                höhe = Math.Max(höhe, e.Graphics.MeasureString(Zelltext(row, spalten(i)), schrift, CInt(breiten(i) - 4)).Height + 6)
             Next
             If cellHeights IsNot Nothing AndAlso RowPos < cellHeights.Count Then höhe = Math.Max(höhe, cellHeights(RowPos))
 
@@ -100,8 +108,8 @@ Public Class clsDruckWachbuch
             End If
 
             For i = 0 To spalten.Count - 1
-                e.Graphics.DrawRectangle(Pens.Black, lefts(i), top, widths(i), höhe)
-                e.Graphics.DrawString(Zelltext(row, spalten(i)), schrift, Brushes.Black, New RectangleF(lefts(i) + 2, top + 3, widths(i) - 4, höhe - 3), format)
+                e.Graphics.DrawRectangle(Pens.Black, linksPos(i), top, breiten(i), höhe)
+                e.Graphics.DrawString(Zelltext(row, spalten(i)), schrift, Brushes.Black, New RectangleF(linksPos(i) + 2, top + 3, breiten(i) - 4, höhe - 3), format)
             Next
             top += höhe
             RowPos += 1

@@ -29,7 +29,6 @@ Namespace Client.IMAP
 
         ''' <summary>Verbindet mit dem IMAP-Port 143 des Servers (wie Limilabs' Connect(host)).</summary>
         Public Sub Connect(host As String)
-            If ssl.EnabledSslProtocols <> SslProtocols.None Then client.SslProtocols = ssl.EnabledSslProtocols
             client.Connect(host, 143, MailKit.Security.SecureSocketOptions.StartTlsWhenAvailable)
         End Sub
 

@@ -20,7 +20,6 @@ Namespace System.Management
 
         Public Sub New(pnpDeviceId As String)
             werte("PNPDeviceID") = pnpDeviceId
-            werte("InterfaceType") = "USB"
         End Sub
 
         Default Public ReadOnly Property Item(name As String) As Object
@@ -40,12 +39,6 @@ Namespace System.Management
         Friend Sub New(objekte As IEnumerable(Of ManagementObject))
             liste.AddRange(objekte)
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return liste.Count
-            End Get
-        End Property
 
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return liste.GetEnumerator()

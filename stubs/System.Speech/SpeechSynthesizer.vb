@@ -8,42 +8,30 @@ Namespace Global.System.Speech.Synthesis
     Public Enum SynthesizerState
         Ready
         Speaking
-        Paused
     End Enum
 
     Public Class VoiceInfo
         Public ReadOnly Property Name As String
         Public ReadOnly Property Culture As CultureInfo
-        Friend Sub New(name As String, culture As CultureInfo)
-            Me.Name = name
-            Me.Culture = culture
-        End Sub
     End Class
 
     Public Class InstalledVoice
         Public ReadOnly Property VoiceInfo As VoiceInfo
-        Friend Sub New(info As VoiceInfo)
-            VoiceInfo = info
-        End Sub
     End Class
 
     Public Class SpeechSynthesizer
         Implements IDisposable
-
-        Private ReadOnly voices As New List(Of InstalledVoice)
 
         Public Property Volume As Integer = 100
         Public Property Rate As Integer
         Public ReadOnly Property State As SynthesizerState = SynthesizerState.Ready
 
         Public Function GetInstalledVoices(culture As CultureInfo) As ReadOnlyCollection(Of InstalledVoice)
-            Return voices.FindAll(Function(v) v.VoiceInfo.Culture.Equals(culture)).AsReadOnly()
+            Return New List(Of InstalledVoice)().AsReadOnly()
         End Function
 
         Public Sub SelectVoice(name As String)
-            If Not voices.Exists(Function(v) v.VoiceInfo.Name = name) Then
-                Throw New ArgumentException("Die Stimme ist nicht installiert: " & name)
-            End If
+            Throw New ArgumentException("Die Stimme ist nicht installiert: " & name)
         End Sub
 
         Public Sub SpeakAsync(textToSpeak As String)

@@ -12,9 +12,9 @@ Module Program
         Dim aktion As String = ""
         For i As Integer = 0 To args.Length - 1
             Dim a As String = args(i)
-            If a.StartsWith("/") OrElse a.StartsWith("-") Then
+            If a.StartsWith("/") Then
                 Dim name As String = a.Substring(1)
-                If {"Create", "Delete", "Query", "Run", "Change"}.Contains(name, StringComparer.OrdinalIgnoreCase) Then
+                If {"Create", "Delete", "Query"}.Contains(name, StringComparer.OrdinalIgnoreCase) Then
                     aktion = name.ToUpperInvariant()
                 ElseIf i + 1 < args.Length AndAlso Not args(i + 1).StartsWith("/") Then
                     werte(name) = args(i + 1) : i += 1
