@@ -18,6 +18,30 @@ Public Class TextboxDatumTests
         End Sub
     End Class
 
+    <Runtime.InteropServices.DllImport("libX11.so.6")>
+    Private Shared Function XOpenDisplay(name As IntPtr) As IntPtr
+    End Function
+    <Runtime.InteropServices.DllImport("libX11.so.6")>
+    Private Shared Function XInternAtom(display As IntPtr, name As String, onlyIfExists As Boolean) As IntPtr
+    End Function
+    <Runtime.InteropServices.DllImport("libX11.so.6")>
+    Private Shared Function XDefaultRootWindow(display As IntPtr) As IntPtr
+    End Function
+    <Runtime.InteropServices.DllImport("libX11.so.6")>
+    Private Shared Function XChangeProperty(display As IntPtr, window As IntPtr, prop As IntPtr, type As IntPtr, format As Integer, mode As Integer, ByRef data As IntPtr, count As Integer) As Integer
+    End Function
+    <Runtime.InteropServices.DllImport("libX11.so.6")>
+    Private Shared Function XCloseDisplay(display As IntPtr) As Integer
+    End Function
+
+    ''' <summary>Makes the form the active window, as a window manager would, so SendKeys reaches it.</summary>
+    Private Shared Sub Aktivieren(f As Form)
+        Dim d = XOpenDisplay(IntPtr.Zero)
+        XChangeProperty(d, XDefaultRootWindow(d), XInternAtom(d, "_NET_ACTIVE_WINDOW", False), XInternAtom(d, "WINDOW", False), 32, 0, f.Handle, 1)
+        XCloseDisplay(d)
+        Application.DoEvents()
+    End Sub
+
     Private ReadOnly frm As New Form
     Private ReadOnly tbx As New BenutzerTextBoxDate With {.FormatErrorShow = False, .InsertErrorShow = False}
     Private ReadOnly andere As New TextBox
@@ -63,6 +87,8 @@ Public Class TextboxDatumTests
     <InlineData(DateOrTimeFormat.DateFormat, "31.4")>
     <InlineData(DateOrTimeFormat.DateFormat, "29.2.2023")>
     <InlineData(DateOrTimeFormat.Time, "24")>
+    <InlineData(DateOrTimeFormat.DateFormat, ".3")>
+    <InlineData(DateOrTimeFormat.Time, ":30")>
     Public Sub Formatfehler_meldet_das_Ereignis_und_lässt_den_Text(format As DateOrTimeFormat, eingabe As String)
         Dim meldung As String = Nothing
         AddHandler tbx.FormatError, Sub(s, e) meldung = e.ErrorMessage
@@ -95,5 +121,26 @@ Public Class TextboxDatumTests
         Clipboard.SetText("12:30")
         tbx.UmschaltEinfg()
         Assert.Equal("Werte können nicht eingefügt werden", meldung)
+    End Sub
+
+    <Fact>
+    Public Sub Strg_V_wird_vor_dem_Einfügen_geprüft()
+        Dim meldungen As Integer = 0
+        AddHandler tbx.InsertError, Sub(s, e) meldungen += 1
+        tbx.DateOrTimeFormat = DateOrTimeFormat.DateFormat
+        Aktivieren(frm)
+        tbx.Focus()
+        tbx.Text = "01.01.2024"
+        tbx.SelectAll()
+        Clipboard.SetText("12:30")
+        SendKeys.SendWait("^v")
+        Assert.Equal("01.01.2024", tbx.Text)
+        Assert.Equal(1, meldungen)
+
+        tbx.SelectAll()
+        Clipboard.SetText("15.03.2025")
+        SendKeys.SendWait("^v")
+        Assert.Equal("15.03.2025", tbx.Text)
+        Assert.Equal(1, meldungen)
     End Sub
 End Class

@@ -268,9 +268,11 @@ Public Class TextBoxDate
 
     Protected Overrides Sub OnKeyDown(e As System.Windows.Forms.KeyEventArgs)
 
-        If e.Shift AndAlso e.KeyCode = Keys.Insert Then
+        ' Ctrl+V is checked here too: Mono pastes on key down, before OnKeyPress sees character 22.
+        ' SuppressKeyPress also keeps Windows from pasting a refused value on that character.
+        If (e.Shift AndAlso e.KeyCode = Keys.Insert) OrElse (e.Control AndAlso e.KeyCode = Keys.V) Then
             If Not InsertFromClipBoard Then
-                e.Handled = True
+                e.SuppressKeyPress = True
                 Exit Sub
             Else
                 ' The candidate is the current text with the clipboard inserted at the caret. Only
@@ -281,7 +283,7 @@ Public Class TextBoxDate
                 If Not CanInsert(s) Then
                     Const mText As String = "Werte können nicht eingefügt werden"
                     Const mCaption As String = "einfügen über Clipboard"
-                    e.Handled = True
+                    e.SuppressKeyPress = True
                     If InsertErrorShow Then
                         MessageBox.Show(mText, mCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Else
@@ -302,26 +304,10 @@ Public Class TextBoxDate
             ' suppressed.
             Case System.Convert.ToChar(3) ' Zeichen = Kopieren
                 Exit Sub
-            ' Control character 22 is Ctrl+V. It is checked the same way as Shift+Insert.
+            ' Control character 22 is Ctrl+V, already checked in OnKeyDown; a refused paste never
+            ' gets here.
             Case System.Convert.ToChar(22) ' Zeichen = Einfügen
-                If Not InsertFromClipBoard Then
-                    e.Handled = True
-                Else
-                    Dim s As String = Text.Insert(Me.SelectionStart, Clipboard.GetText)
-                    ' replace selected text
-                    If Me.SelectionLength = Me.Text.Length Then s = Clipboard.GetText
-                    If Not CanInsert(s) Then
-                        e.Handled = True
-                        Const mText As String = "Werte können nicht eingefügt werden"
-                        Const mCaption As String = "einfügen über Clipboard"
-                        e.Handled = True
-                        If InsertErrorShow Then
-                            MessageBox.Show(mText, mCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        Else
-                            RaiseEvent InsertError(Me, New ErrorEventArgs(mText))
-                        End If
-                    End If
-                End If
+                Exit Sub
             Case Else
                 Select Case e.KeyChar
                     Case "0"c To "9"c
@@ -419,6 +405,7 @@ Public Class TextBoxDate
         End If
         ' Pads the array to three elements. Missing parts are Nothing and are filled in below.
         ReDim Preserve DateArray(2)
+        If String.IsNullOrEmpty(DateArray(0)) Then Return False
         If String.IsNullOrEmpty(DateArray(2)) Then DateArray(2) = Date.Today.Year.ToString
         ' A pattern starting with "d" is read as day first. Every other pattern is read as month
         ' first.
@@ -472,6 +459,7 @@ Public Class TextBoxDate
             Return False
         End If
         ReDim Preserve DateArray(2)
+        If String.IsNullOrEmpty(DateArray(0)) Then Return False
         ' Missing minutes or seconds become zero, so "8" is checked as "8:00:00" when the
         ' separator is ':'.
         If String.IsNullOrEmpty(DateArray(1)) Then DateArray(1) = "00"
