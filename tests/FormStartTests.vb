@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports FirebirdSql.Data.FirebirdClient
 Imports VellaLor
 
@@ -24,6 +25,58 @@ Public Class FormStartTests
         Assert.Equal(1, CInt(Wert("SELECT COUNT(*) FROM LOG_IN WHERE US_ER = 'Administrator' AND LOGIN IS NOT NULL AND LOGOUT IS NULL")))
         frm.Close()
         Assert.Equal(1, CInt(Wert("SELECT COUNT(*) FROM LOG_IN WHERE US_ER = 'Administrator' AND LOGOUT IS NOT NULL")))
+    End Sub
+
+    <Fact>
+    Public Sub Nach_Passwort_vergessen_und_weiter_geht_die_Anmeldung_im_selben_Lauf()
+        NeueDatenbank()
+        Ausführen("INSERT INTO PW_FORGOTTEN (QUESTION, ANSWER, MAIL_ADDRESS) VALUES (@p0, @p1, @p2)", "Name des Hundes", "Bello", "admin@localhost")
+        Dim frm = Anmelden("", "")
+        Dim link = frm.LlblPasswortVergessen
+        MitDialogen(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))}),
+                    Sub(f)
+                        Dim pv = TryCast(f, PasswortVergessen)
+                        If pv Is Nothing Then
+                            f.DialogResult = DialogResult.Yes
+                        ElseIf pv.BtnSenden.Text <> "weiter" Then
+                            pv.CbxKw.Text = "Name des Hundes"
+                            pv.TbxKw.Text = "Bello"
+                            pv.BtnSenden.PerformClick()
+                        Else
+                            pv.BtnSenden.PerformClick()
+                        End If
+                    End Sub)
+        frm.CbxNutzer.Text = "Administrator"
+        frm.TbxKennwort.Text = "Administrator"
+        frm.BtnAnmelden.PerformClick()
+        Assert.Equal("Administrator", strAngemeldeterNutzer)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Nach_dem_Verbindungsdialog_eines_gescheiterten_Starts_geht_derselbe_Start_verbunden_weiter()
+        Dim ordner = NeueDatenbank()
+        NetCn_speichern(New FbConnectionStringBuilder(strNetCn) With {.Password = "falsch"}.ToString)
+        Using schlüssel = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(strCurrentUserKey)
+            schlüssel.SetValue("InstPath", ordner)
+            schlüssel.SetValue("intVersion", "1")
+        End Using
+        FbCn.Close()
+        Dim startup = GetType(VellaLor.My.MyApplication).GetMethod("MyApplication_Startup", BindingFlags.NonPublic Or BindingFlags.Instance)
+        MitDialogen(Sub() startup.Invoke(App, {Nothing, Nothing}),
+                    Sub(f)
+                        Dim cst = TryCast(f, ConnStringTool)
+                        If cst Is Nothing Then
+                            f.DialogResult = DialogResult.No
+                        Else
+                            cst.TbxPasswort.Text = "masterkey"
+                            cst.BtnSpeichern.PerformClick()
+                        End If
+                    End Sub)
+        Using frm = Anmelden("Administrator", "Administrator")
+            Assert.Contains("Administrator", frm.CbxNutzer.Items.Cast(Of String))
+            Assert.Equal("Administrator", strAngemeldeterNutzer)
+        End Using
     End Sub
 
     <Fact>

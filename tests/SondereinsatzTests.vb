@@ -7,21 +7,6 @@ Imports VellaLor
 ''' </summary>
 Public Class SondereinsatzTests
 
-    ''' <summary>
-    ''' Führt aktion aus; ein Timer bedient dabei jedes modale Fenster, das aufgeht, mit bediene.
-    ''' </summary>
-    Private Shared Sub MitDialogen(aktion As Action, bediene As Action(Of Form))
-        Using tmr As New Timer With {.Interval = 300}
-            AddHandler tmr.Tick, Sub()
-                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                         If f.Modal AndAlso f.Visible Then bediene(f)
-                                     Next
-                                 End Sub
-            tmr.Start()
-            aktion()
-        End Using
-    End Sub
-
     Private Shared Function Einsatz_starten(frm As SE_Sondereinsatz, stichwort As String) As Integer
         frm.TbxStichwort.Text = stichwort
         frm.TbxObjekt.Text = "Lager Nord"

@@ -44,6 +44,22 @@ Friend Module TestDatenbank
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Führt aktion aus; ein Timer bedient dabei mit bediene das oberste modale Fenster, das offen
+    ''' ist (ein Dialog, der selbst eine Meldung zeigt, kommt erst nach ihr wieder dran).
+    ''' </summary>
+    Friend Sub MitDialogen(aktion As Action, bediene As Action(Of Form))
+        Using tmr As New Timer With {.Interval = 300}
+            AddHandler tmr.Tick, Sub()
+                                     Dim f = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Modal AndAlso o.Visible)
+                                     ' Nach dem Tick, damit der Timer in einer Meldung, die bediene öffnet, weiterläuft.
+                                     If f IsNot Nothing Then f.BeginInvoke(New Action(Sub() bediene(f)))
+                                 End Sub
+            tmr.Start()
+            aktion()
+        End Using
+    End Sub
+
     ''' <summary>Der erste Wert einer Abfrage auf FbCn.</summary>
     Friend Function Wert(sqlText As String) As Object
         Using cmd As New FbCommand(sqlText, FbCn)

@@ -1,5 +1,5 @@
 #!/usr/bin/env bash
-# The vendor's servers on this machine (issue 9), run as root, idempotent:
+# The vendor's servers on this machine, run as root, idempotent:
 # - the SFTP host: Debian's openssh-server, a chrooted SFTP-only user with the login that
 #   stubs/VendorWeb/VendorWeb.conf names, holding resources/DB_PLZ/PLZ.FDB (made from
 #   stubs/VendorWeb/PLZ.csv) and resources/vellalor/ (the program files offered as updates);

@@ -56,6 +56,9 @@ Public Class ConnStringTool
         End If
         If Not Verbindung_prüfen() Then Exit Sub
         NetCn_speichern(Verbindungszeichenkette())
+        ' The program goes on connected with what was stored (on a first start the database file
+        ' is created after this dialog, so the open fails here).
+        FB_Conn_herstellen()
         DialogResult = DialogResult.OK
         Close()
     End Sub

@@ -103,7 +103,7 @@ Public Module ModuleDefinitions
     Public frmSE_MA As SE_FormMA
     Public frmAusrüstung As SE_FormAusrüstung
     Public frmTextbausteine_aufrufen As SE_Textbausteine_aufrufen
-    ' ---- Wachbuch (issue 5) ----
+    ' ---- Wachbuch ----
     Public Const mldgKeinNetzwerk As String = "Keine Netzwerkverbindung vorhanden"
     ''' <summary>Die Adressen dieses Rechners; Addresslist(0) ist DEVICE_IP in WORK_STATION_DEF.</summary>
     Public Addresslist As Net.IPAddress()
@@ -131,7 +131,7 @@ Public Module ModuleDefinitions
         End Get
     End Property
 
-    ' ---- FormAdmin (issue 6) ----
+    ' ---- FormAdmin ----
     ''' <summary>Kennwort des Entwickler-Werkzeugs (Menü "Entwickler"). Es liegt nicht im Quelltext vor; ohne Wert bleibt das Werkzeug verschlossen.</summary>
     Public strEntwicklerPw As String
     Public Kennwort As String = ""
@@ -140,10 +140,10 @@ Public Module ModuleDefinitions
     Public foundrowSonderzutritt As DataRow()
     Public tblSMSTexte As DataTable
 
-    ' ---- Sondereinsatz (issue 8) ----
+    ' ---- Sondereinsatz ----
     Public frmSondereinsatz As SE_Sondereinsatz
 
-    ' ---- Anbieter-Dienste (issue 9) ----
+    ' ---- Anbieter-Dienste ----
     ''' <summary>SFTP-Server des Anbieters (Postleitzahlen, Programm-Updates)</summary>
     Public sftp_host1und1 As String = "sftp.vendor-updates.example"
     ''' <summary>Zeilen der ausgelieferten Postleitzahlen-Liste (PLZ.FDB); stimmt die Tabelle damit überein, ist nichts zu tun</summary>

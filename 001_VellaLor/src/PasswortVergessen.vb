@@ -12,7 +12,9 @@ Public Class PasswortVergessen
         Dim On_Exist As String = "weiter"
 
         If BtnSenden.Text = On_Exist Then
-            Me.Dispose
+            ' Close alone, as Abbrechen does: a Dispose inside ShowDialog leaves FormStart disabled
+            ' under Mono.
+            Me.Close()
         Else
 
             If Not BtnSenden.Text.ToString().Trim() = On_Exist Then
