@@ -310,7 +310,8 @@ Partial Friend Class Wachbuch
             .TopMost = True
         }
         frmEingabe.ShowDialog()
-        If strEingabeDatum.Length > 0 Then TbxTime.Text = strEingabeDatum
+        ' Abbrechen meldet blAbbruch und gibt die Uhr zurück: die Zeit des Eintrags bleibt dann.
+        If Not blAbbruch AndAlso strEingabeDatum.Length > 0 Then TbxTime.Text = strEingabeDatum
     End Sub
 
     Private Sub BtnStatus_Click(sender As Object, e As EventArgs) Handles BtnStatus.Click
@@ -380,7 +381,14 @@ Partial Friend Class Wachbuch
         Dim text As String = TbxTEXTNeu.Text.Trim
         If text.Length = 0 Then Exit Sub
         Dim zeit As Date = strDatetime
-        Dim kunden() As String = TbxKundenliste.Text.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries)
+        ' Die Kunden, die jetzt markiert sind (rote Zelle 2), wie die Kundenliste sie liest: jede
+        ' Textänderung leert die Liste, die Markierungen bleiben.
+        Dim kunden As New List(Of String)
+        If Not RdbtnKeinenKunden.Checked Then
+            For Each row As DataGridViewRow In DgvKundenBezug.Rows
+                If row.Cells(2).Style.BackColor = Color.Red Then kunden.Add(row.Cells(13).Value.ToString)
+            Next
+        End If
         Try
             ' KD_RELATION nimmt eine Kundennummer auf (wie beim Rapport); mehrere Kunden stehen je in CUST_NOTES.
             sql = "INSERT INTO GUARD_BOOK (ZEIT,DISPONENT,TEXT,KD_RELATION,PROCESSED_BY,PROCESSED_AT) VALUES (@ZEIT,@DISPONENT,@TEXT,@KDNR,@PROCESSED_BY,@PROCESSED_AT)"
@@ -388,7 +396,7 @@ Partial Friend Class Wachbuch
             Fbcmd.Parameters.AddWithValue("@ZEIT", zeit)
             Fbcmd.Parameters.AddWithValue("@DISPONENT", strAngemeldeterNutzer)
             Fbcmd.Parameters.AddWithValue("@TEXT", text)
-            Fbcmd.Parameters.AddWithValue("@KDNR", If(kunden.Length = 1, CObj(kunden(0).Trim), DBNull.Value))
+            Fbcmd.Parameters.AddWithValue("@KDNR", If(kunden.Count = 1, CObj(kunden(0).Trim), DBNull.Value))
             Fbcmd.Parameters.AddWithValue("@PROCESSED_BY", strAngemeldeterNutzer)
             Fbcmd.Parameters.AddWithValue("@PROCESSED_AT", Now)
             Fbcmd.ExecuteNonQuery()
@@ -462,6 +470,8 @@ Partial Friend Class Wachbuch
     Private Sub TSBNeuerEintrag_Click(sender As Object, e As EventArgs) Handles TSBNeuerEintrag.Click
         TbxTime.Text = Now.ToString(strZeitFormat)
         TbxTEXTNeu.Clear()
+        ' Die Markierungen des letzten Eintrags zurücksetzen, wie "Zurücksetzen" es tut.
+        RdbtnZurücksetzen.Checked = True
         RdbtnKeinenKunden.Checked = True
         NeueKundenListenErstellen()
         LbxStatus.Hide()
