@@ -36,7 +36,7 @@ Public Class SondereinsatzTests
 
     Private Shared Function Neuer_Sondereinsatz() As SE_Sondereinsatz
         NeueDatenbank()
-        strAngemeldeterNutzer = "Disponent"
+        strAngemeldeterNutzer = "Kunz"
         frmSondereinsatz = New SE_Sondereinsatz
         frmSondereinsatz.Show()
         Return frmSondereinsatz
@@ -82,14 +82,11 @@ Public Class SondereinsatzTests
         Assert.Equal(2, Werte("SELECT INPUT_TXT FROM MISSION WHERE MISSION_NR = @NR", enrAnderer).Count)
     End Sub
 
-    <Fact>
-    Public Sub Protokoll_druckt_die_gewaehlten_Spalten_und_Einsatzende_setzt_EINSATZENDE()
-        Dim frm = Neuer_Sondereinsatz()
-        Dim enr = Einsatz_starten(frm, "Großlage")
-        Meldung(frm, "Trupp 2 vor Ort")
-        Dim pdfOrdner = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim beginn = Now.AddSeconds(-1)
-
+    ''' <summary>
+    ''' "Protokoll drucken" wie ein Disponent: in DruckOptionen alle Spalten außer "Zeit", dann der
+    ''' Druckknopf der Vorschau (unter Mono eine ToolBar).
+    ''' </summary>
+    Private Shared Sub Protokoll_drucken(frm As SE_Sondereinsatz)
         MitDialogen(Sub() frm.BtnDrucken.PerformClick(),
                     Sub(f)
                         If TypeOf f Is DruckOptionen Then
@@ -97,26 +94,26 @@ Public Class SondereinsatzTests
                             opt.ClbSpalten.SetItemChecked(opt.ClbSpalten.Items.IndexOf("Zeit"), False)
                             opt.BtnOK.PerformClick()
                         ElseIf TypeOf f Is PrintPreviewDialog Then
-                            ' Der Druckknopf der Vorschau (unter Mono eine ToolBar).
                             Dim tb = f.Controls.OfType(Of ToolBar).First
                             GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tb, {New ToolBarButtonClickEventArgs(tb.Buttons(0))})
                         End If
                     End Sub)
+    End Sub
 
-        Dim pdf As String = Nothing
-        For i = 1 To 60
-            pdf = If(IO.Directory.Exists(pdfOrdner), IO.Directory.GetFiles(pdfOrdner, "*.pdf").FirstOrDefault(Function(d) IO.File.GetLastWriteTime(d) >= beginn), Nothing)
-            If pdf IsNot Nothing AndAlso New IO.FileInfo(pdf).Length > 0 Then Exit For
-            Threading.Thread.Sleep(500)
-        Next
-        Assert.NotNull(pdf)
-        Threading.Thread.Sleep(1000)
-        Dim p = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.RedirectStandardOutput = True, .UseShellExecute = False, .StandardOutputEncoding = System.Text.Encoding.UTF8})
-        Dim text = p.StandardOutput.ReadToEnd()
-        p.WaitForExit()
-        ' Unter Mono landen nur die linken Spalten auf dem Blatt (siehe README); gewählt sind alle außer "Zeit".
-        Assert.Contains("Meldung", text)
+    <Fact>
+    Public Sub Protokoll_druckt_die_gewaehlten_Spalten_und_Einsatzende_setzt_EINSATZENDE()
+        Dim frm = Neuer_Sondereinsatz()
+        Dim enr = Einsatz_starten(frm, "Großlage")
+        Meldung(frm, "Trupp 2 vor Ort")
+        Dim beginn = Now.AddSeconds(-1)
+        Protokoll_drucken(frm)
+
+        ' Text und Tabellenlinien in denselben Einheiten: jede Meldung und die rechte gewählte Spalte
+        ' (Disponent) stehen auf dem Blatt; gewählt sind alle außer "Zeit".
+        Dim text = Gedruckter_Text(beginn)
         Assert.Contains("EINSATZBEGINN: Großlage", text)
+        Assert.Contains("Trupp 2 vor Ort", text)
+        Assert.Contains("Kunz", text)
         Assert.DoesNotContain("Zeit", text)
 
         ' Die Rückfrage mit "Ja" beantworten.
@@ -129,5 +126,22 @@ Public Class SondereinsatzTests
         Assert.Equal(0, ModuleDefinitions.ENR)
         Assert.Equal({"1"}, Werte("SELECT DISTINCT EINSATZENDE FROM MISSION WHERE MISSION_NR = @NR", enr))
         Assert.Empty(Werte("SELECT ID FROM MISSION WHERE MISSION_NR = @NR AND EINSATZENDE_TIME IS NULL", enr))
+    End Sub
+
+    <Fact>
+    Public Sub Zweimal_gedruckt_sind_zwei_Druckaufträge()
+        Dim frm = Neuer_Sondereinsatz()
+        Einsatz_starten(frm, "Streife")
+        Dim vorher = Druckaufträge()
+        Protokoll_drucken(frm)
+        Protokoll_drucken(frm)
+        frm.Close()
+
+        Dim bis As Date = Now.AddSeconds(30)
+        Do While Druckaufträge() < vorher + 2 AndAlso Now < bis
+            Threading.Thread.Sleep(500)
+        Loop
+        Threading.Thread.Sleep(3000)
+        Assert.Equal(vorher + 2, Druckaufträge())
     End Sub
 End Class

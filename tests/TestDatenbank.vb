@@ -60,6 +60,35 @@ Friend Module TestDatenbank
         End Using
     End Sub
 
+    ''' <summary>Die Zahl der Aufträge, die CUPS erledigt hat.</summary>
+    Friend Function Druckaufträge() As Integer
+        Dim p As Process = Process.Start(New ProcessStartInfo("lpstat", "-W completed -o") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim text As String = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Return text.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+    End Function
+
+    ''' <summary>
+    ''' Der Text (pdftotext, Leerraum zu einem Leerzeichen) des PDFs, das der CUPS-Drucker "PDF"
+    ''' nach seit in ~/PDF schreibt; wartet bis zu 30 s darauf.
+    ''' </summary>
+    Friend Function Gedruckter_Text(seit As Date) As String
+        Dim ordner = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim pdf As String = Nothing
+        For i = 1 To 60
+            pdf = If(IO.Directory.Exists(ordner), IO.Directory.GetFiles(ordner, "*.pdf").FirstOrDefault(Function(d) IO.File.GetLastWriteTime(d) >= seit), Nothing)
+            If pdf IsNot Nothing AndAlso New IO.FileInfo(pdf).Length > 0 Then Exit For
+            Threading.Thread.Sleep(500)
+        Next
+        Assert.NotNull(pdf)
+        Threading.Thread.Sleep(1000)
+        Dim p = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.RedirectStandardOutput = True, .UseShellExecute = False, .StandardOutputEncoding = System.Text.Encoding.UTF8})
+        Dim text = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Return System.Text.RegularExpressions.Regex.Replace(text, "\s+", " ")
+    End Function
+
     ''' <summary>Der erste Wert einer Abfrage auf FbCn.</summary>
     Friend Function Wert(sqlText As String) As Object
         Using cmd As New FbCommand(sqlText, FbCn)

@@ -26,14 +26,6 @@ Public Class WachbuchTests
         Assert.Equal({"wöchentlich heute"}, Texte(To_Do_Liste_Rechts_laden()))
     End Sub
 
-    Private Shared Function Druckaufträge() As Integer
-        Dim p As Process = Process.Start(New ProcessStartInfo("lpstat", "-W completed -o") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim text As String = p.StandardOutput.ReadToEnd()
-        p.WaitForExit()
-        Return text.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
-    End Function
-
     ''' <summary>
     ''' Wie TSBDruck_Click: die Auswertung modal, darin Volltextfilter und Drucken; der modale
     ''' Druckerdialog wird von einem Zeitgeber mit "mit Standarddrucker" bestätigt.
@@ -45,7 +37,7 @@ Public Class WachbuchTests
         Ausführen(sql, Now, "Kontrollgang Halle 3 ohne Befund")
         Ausführen(sql, Now, "Alarm Tor 1, Fehlalarm")
         Ausführen(sql, Now.AddDays(-3), "Alter Eintrag Halle 3")
-        Dim vorher As Integer = Druckaufträge()
+        Dim beginn = Now.AddSeconds(-1)
 
         _frmLagemldgAuswertung = New frmWachbuchAuswertung("Einsatzdokumentation")
         Dim frm As frmWachbuchAuswertung = _frmLagemldgAuswertung
@@ -77,10 +69,10 @@ Public Class WachbuchTests
 
         Assert.Equal(2, geladen)
         Assert.Equal(1, gefiltert)
-        Dim bis As Date = Now.AddSeconds(60)
-        Do While Druckaufträge() = vorher AndAlso Now < bis
-            Threading.Thread.Sleep(500)
-        Loop
-        Assert.True(Druckaufträge() > vorher, "kein Druckauftrag bei CUPS angekommen")
+        ' Text und Tabellenlinien in denselben Einheiten: die rechte Spalte mit dem ganzen Eintrag
+        ' und die Zeile "Erstellt" stehen auf dem Blatt.
+        Dim text = Gedruckter_Text(beginn)
+        Assert.Contains("Kontrollgang Halle 3 ohne Befund", text)
+        Assert.Contains("Erstellt: " & Today.ToString("dd.MM.yyyy"), text)
     End Sub
 End Class

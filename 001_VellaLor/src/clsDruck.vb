@@ -102,6 +102,11 @@ Public Class clsDruck
                 AddHandler tb.ButtonClick, Sub(s, ev) If ev.Button Is tb.Buttons(0) Then printPreviewDialog.DialogResult = DialogResult.OK
             Next
 
+            ' Mono's preview keeps a PrintControllerWithStatusDialog it finds on the document, such as
+            ' the one of the last print, and would print with it; without a controller it sets its
+            ' own (.NET then uses its default).
+            PrintDoc.PrintController = Nothing
+
             ' Printing only starts if the preview dialog returns OK.
             If printPreviewDialog.ShowDialog <> DialogResult.OK Then Return
 
@@ -127,9 +132,6 @@ Public Class clsDruck
             StrFormat.Alignment = StringAlignment.Near
             StrFormat.LineAlignment = StringAlignment.Center
             StrFormat.Trimming = StringTrimming.EllipsisCharacter
-            ' Mono's printer graphics place text lower and further right than the cell rectangles,
-            ' so clipping to the cell would drop it.
-            StrFormat.FormatFlags = StringFormatFlags.NoClip
 
             StrFormatComboBox = New StringFormat()
             StrFormatComboBox.LineAlignment = StringAlignment.Center
@@ -158,6 +160,17 @@ Public Class clsDruck
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Mono's printer Graphics maps lines and rectangles from 1/100 inch to points but draws text as
+    ''' if its units were points, 1/0.72 times too large. Drawing in points scaled to 1/100 inch
+    ''' makes both agree. Windows and the preview draw right as they are.
+    ''' </summary>
+    Friend Shared Sub Druckeinheiten_angleichen(e As PrintPageEventArgs, doc As PrintDocument)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT OrElse doc.PrintController.IsPreview Then Exit Sub
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        e.Graphics.ScaleTransform(0.72F, 0.72F)
+    End Sub
+
     Private Shared Sub PrintDoc_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDoc.PrintPage
         Dim Left As Short = e.MarginBounds.Left
         Dim Top As Short = e.MarginBounds.Top
@@ -165,6 +178,7 @@ Public Class clsDruck
         Dim LeftDT As Int32 = -1
         Dim LeftBM As Int32 = -1
         TotalWidth = e.MarginBounds.Width
+        Druckeinheiten_angleichen(e, PrintDoc)
         'Header
         'Set the column width
         Try

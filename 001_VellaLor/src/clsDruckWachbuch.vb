@@ -55,6 +55,7 @@ Public Class clsDruckWachbuch
     End Sub
 
     Private Sub PrintDoc_PrintPage(sender As Object, e As PrintPageEventArgs) Handles PrintDoc.PrintPage
+        clsDruck.Druckeinheiten_angleichen(e, PrintDoc)
         Dim schrift As Font = If(tmpFont, dgv.Font)
         Dim fett As New Font(schrift, FontStyle.Bold)
         Dim format As New StringFormat With {.Trimming = StringTrimming.Word, .FormatFlags = StringFormatFlags.NoClip}
