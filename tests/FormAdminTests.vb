@@ -151,4 +151,13 @@ Public Class FormAdminTests
             Environment.SetEnvironmentVariable("SCHTASKS_DIR", Nothing)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Datensicherung_jetzt_schreibt_die_Sicherung_in_den_gewählten_Ordner()
+        Dim ordner As String = NeueDatenbank() & "Sicherung"
+        IO.Directory.CreateDirectory(ordner)
+        ' Wie das Menü von FormAdmin: Back_up mit dem Ordner, den der Ordnerdialog liefert.
+        MitDialogen(Sub() Back_up(ordner), Sub(f) f.DialogResult = DialogResult.OK)
+        Assert.Equal({"VellaLor_" & Format(Today, "yyyy_MM_dd") & ".fbk"}, IO.Directory.GetFiles(ordner).Select(Function(d) IO.Path.GetFileName(d)))
+    End Sub
 End Class

@@ -34,4 +34,26 @@ Public Class VerbindungTests
         End Using
         Assert.Contains("gibt-es-nicht.fdb", FB_Connstring_auslesen())
     End Sub
+
+    <Fact>
+    Public Sub Eine_Sicherung_in_RestoreSource_kommt_beim_Start_des_Servers_zurück()
+        Dim ordner As String = NeueDatenbank()
+        Ausführen("INSERT INTO GUARD_BOOK (ZEIT,TEXT) VALUES (@p0,@p1)", Now, "Marke vor der Sicherung")
+        Using schlüssel = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(strCurrentUserKey)
+            schlüssel.SetValue("InstPath", ordner)
+        End Using
+        RegPfadeAuslesen()
+        Dim datei As String = "VellaLor_" & Format(Today, "yyyy_MM_dd") & ".fbk"
+        MitDialogen(Sub() Back_up(ordner & "resources/RestoreSource"), Sub(f) f.DialogResult = DialogResult.OK)
+        Ausführen("DELETE FROM GUARD_BOOK")
+        FbCn.Close()
+        FbConnection.ClearAllPools()
+
+        ' Wie Startup auf dem Server: die eine Datei in RestoreSource wird mit "Ja" eingespielt.
+        MitDialogen(Sub() Restore(), Sub(f) f.DialogResult = DialogResult.Yes)
+        Assert.True(FB_Conn_herstellen())
+        Assert.Equal("Marke vor der Sicherung", Wert("SELECT TEXT FROM GUARD_BOOK"))
+        Assert.True(IO.File.Exists(ordner & "backups/" & datei))
+        Assert.Empty(IO.Directory.GetFiles(ordner & "resources/RestoreSource"))
+    End Sub
 End Class

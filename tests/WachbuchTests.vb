@@ -75,4 +75,22 @@ Public Class WachbuchTests
         Assert.Contains("Kontrollgang Halle 3 ohne Befund", text)
         Assert.Contains("Erstellt: " & Today.ToString("dd.MM.yyyy"), text)
     End Sub
+
+    <Fact>
+    Public Sub Eine_Erinnerung_mit_Signalton_kommt_und_VellaLor_läuft_weiter()
+        NeueDatenbank()
+        Using frm As New Pinwand
+            frm.Show()
+            Assert.True(frm.CbxSignal.Checked)
+            frm.TbxDauer.Text = "1"
+            frm.BtnTmrStart.PerformClick()
+            ' Die Sekunden der Minute, wie der Zeitgeber sie zählt
+            Dim tick = GetType(Pinwand).GetMethod("TmrErinnerung_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            For i = 1 To 60
+                tick.Invoke(frm, {frm.TmrErinnerung, EventArgs.Empty})
+            Next
+            Assert.False(frm.TmrErinnerung.Enabled)
+            Assert.Equal("", frm.LblVerbleibendeZeit.Text)
+        End Using
+    End Sub
 End Class

@@ -2288,7 +2288,8 @@ Trystart:
 
         ' FbBackup erfordert den vollen Pfad
         Dim backup As FbBackup = New FbBackup
-        backup.BackupFiles.Add(New FbBackupFile(backupPath, 4096))
+        ' Der Datenbankserver bekommt den Pfad so, wie er ihn sieht (ohne Windows mit "/").
+        backup.BackupFiles.Add(New FbBackupFile(Serverpfad(backupPath), 4096))
         backup.Verbose = True
         backup.Options = FbBackupFlags.IgnoreLimbo
         backup.ConnectionString = FB_Connstring_auslesen()
@@ -2348,13 +2349,13 @@ Trystart:
         End If
 
         Dim restoreService As FbRestore = New FbRestore
-        Dim strConn As FbConnectionStringBuilder = New FbConnectionStringBuilder
+        ' Server und Datenbank der gespeicherten Verbindung, wie BackUp_CARDAS sie nimmt
+        Dim strConn As FbConnectionStringBuilder = New FbConnectionStringBuilder(FB_Connstring_auslesen())
         '###################################################
         ' Connection String
         With strConn
             .UserID = "SYSDBA"
             .Password = "masterkey"
-            .Database = strDBPath.ToString & "VELLALOR.FDB"
         End With
         With restoreService
             ' Verbindungsstring
@@ -2370,7 +2371,7 @@ Trystart:
             Dim datei As String = My.Computer.FileSystem.GetName(files(0).ToString)
             ' Dateien adden
             Try
-                .BackupFiles.Add(New FbBackupFile(files(0).ToString, 2048))
+                .BackupFiles.Add(New FbBackupFile(Serverpfad(files(0).ToString), 2048))
             Catch ex As Exception
                 Return
             End Try
@@ -2394,13 +2395,13 @@ Trystart:
     ' Backup-Funktion in separatem Thread
     Private Sub Backup_in_eigenem_Thread()
         Dim restoreService As FbRestore = New FbRestore
-        Dim strConn As FbConnectionStringBuilder = New FbConnectionStringBuilder
+        ' Server und Datenbank der gespeicherten Verbindung, wie BackUp_CARDAS sie nimmt
+        Dim strConn As FbConnectionStringBuilder = New FbConnectionStringBuilder(FB_Connstring_auslesen())
         '###################################################
         ' Connection String
         With strConn
             .UserID = "SYSDBA"
             .Password = "masterkey"
-            .Database = strDBPath.ToString & "VELLALOR.FDB"
         End With
         With restoreService
             ' Verbindungsstring
@@ -2416,7 +2417,7 @@ Trystart:
             Dim datei As String = My.Computer.FileSystem.GetName(files(0).ToString)
             ' Dateien adden
             Try
-                .BackupFiles.Add(New FbBackupFile(files(0).ToString, 2048))
+                .BackupFiles.Add(New FbBackupFile(Serverpfad(files(0).ToString), 2048))
             Catch ex As Exception
                 Return
             End Try

@@ -407,8 +407,8 @@ Public Class Pinwand
             Case = 0
                 TmrErinnerung.Stop()
 
-                'Ton
-                If CbxSignal.CheckState = CheckState.Checked Then
+                'Ton: kernel32 gibt es nur unter Windows (wie in ClassSetPrinter)
+                If CbxSignal.CheckState = CheckState.Checked AndAlso Environment.OSVersion.Platform = PlatformID.Win32NT Then
                     For i = 0 To 2
                         ' The kernel32 Beep call blocks until the tone ends, so three tones hold
                         ' the UI for about 1.8 s.
