@@ -36,15 +36,12 @@ Public Class FormStartTests
         MitDialogen(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))}),
                     Sub(f)
                         Dim pv = TryCast(f, PasswortVergessen)
-                        If pv Is Nothing Then
-                            f.DialogResult = DialogResult.Yes
-                        ElseIf pv.BtnSenden.Text <> "weiter" Then
+                        If pv Is Nothing Then f.DialogResult = DialogResult.Yes : Return
+                        If pv.BtnSenden.Text <> "weiter" Then
                             pv.CbxKw.Text = "Name des Hundes"
                             pv.TbxKw.Text = "Bello"
-                            pv.BtnSenden.PerformClick()
-                        Else
-                            pv.BtnSenden.PerformClick()
                         End If
+                        pv.BtnSenden.PerformClick()
                     End Sub)
         frm.CbxNutzer.Text = "Administrator"
         frm.TbxKennwort.Text = "Administrator"
