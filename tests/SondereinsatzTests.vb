@@ -105,16 +105,30 @@ Public Class SondereinsatzTests
         Dim frm = Neuer_Sondereinsatz()
         Dim enr = Einsatz_starten(frm, "Großlage")
         Meldung(frm, "Trupp 2 vor Ort")
+        Dim lang As String = String.Join(" ", Enumerable.Range(1, 16).Select(Function(i) "Funkspruch" & i))
+        Meldung(frm, lang)
+        For i = 1 To 20
+            Meldung(frm, "Lage " & i)
+        Next
         Dim beginn = Now.AddSeconds(-1)
         Protokoll_drucken(frm)
 
         ' Text und Tabellenlinien in denselben Einheiten: jede Meldung und die rechte gewählte Spalte
-        ' (Disponent) stehen auf dem Blatt; gewählt sind alle außer "Zeit".
+        ' (Disponent) stehen auf dem Blatt; gewählt sind alle außer "Zeit". Die lange Meldung bricht
+        ' in der Breite ihrer Spalte um, und jede Seite ist quer und so groß wie die erste.
+        Dim pdf = Gedrucktes_PDF(beginn)
         Dim text = Gedruckter_Text(beginn)
         Assert.Contains("EINSATZBEGINN: Großlage", text)
         Assert.Contains("Trupp 2 vor Ort", text)
         Assert.Contains("Kunz", text)
         Assert.DoesNotContain("Zeit", text)
+        Dim wörter = Gedruckte_Wörter(pdf)
+        Assert.Equal(lang.Split(" "c), wörter.Select(Function(w) w.Wort).Where(Function(w) w.StartsWith("Funkspruch")))
+        Assert.Contains("Lage 20", text)
+        Assert.Equal(2, wörter.Max(Function(w) w.Seite))
+        Dim fuß = wörter.Where(Function(w) w.Wort = "von").ToList
+        Assert.Equal(fuß.First.Höhe, fuß.Last.Höhe, 1)
+        Assert.Equal({"841x595"}, Seitenformate(pdf))
 
         ' Die Rückfrage mit "Ja" beantworten.
         MitDialogen(Sub() frm.BtnEinsatzende.PerformClick(),

@@ -1,5 +1,6 @@
 Imports FirebirdSql.Data.FirebirdClient
 Imports System.Reflection
+Imports System.Text.RegularExpressions
 Imports VellaLor
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -70,10 +71,10 @@ Friend Module TestDatenbank
     End Function
 
     ''' <summary>
-    ''' Der Text (pdftotext, Leerraum zu einem Leerzeichen) des PDFs, das der CUPS-Drucker "PDF"
-    ''' nach seit in ~/PDF schreibt; wartet bis zu 30 s darauf.
+    ''' Das PDF, das der CUPS-Drucker "PDF" nach seit in ~/PDF schreibt; wartet bis zu 30 s, bis es
+    ''' beginnt.
     ''' </summary>
-    Friend Function Gedruckter_Text(seit As Date) As String
+    Friend Function Gedrucktes_PDF(seit As Date) As String
         Dim ordner = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim pdf As String = Nothing
         For i = 1 To 60
@@ -82,11 +83,52 @@ Friend Module TestDatenbank
             Threading.Thread.Sleep(500)
         Next
         Assert.NotNull(pdf)
-        Threading.Thread.Sleep(1000)
-        Dim p = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.RedirectStandardOutput = True, .UseShellExecute = False, .StandardOutputEncoding = System.Text.Encoding.UTF8})
+        ' Fertig ist es, wenn es eine Sekunde lang nicht mehr wächst.
+        Dim größe As Long = -1
+        Do While New IO.FileInfo(pdf).Length <> größe
+            größe = New IO.FileInfo(pdf).Length
+            Threading.Thread.Sleep(1000)
+        Loop
+        Return pdf
+    End Function
+
+    ''' <summary>Was pdftotext mit den optionen aus pdf liest.</summary>
+    Private Function PdfText(optionen As String, pdf As String) As String
+        Dim p = Process.Start(New ProcessStartInfo("pdftotext", optionen & " """ & pdf & """ -") With {.RedirectStandardOutput = True, .UseShellExecute = False, .StandardOutputEncoding = System.Text.Encoding.UTF8})
         Dim text = p.StandardOutput.ReadToEnd()
         p.WaitForExit()
-        Return System.Text.RegularExpressions.Regex.Replace(text, "\s+", " ")
+        Return text
+    End Function
+
+    ''' <summary>Der Text (Leerraum zu einem Leerzeichen) des PDFs, das nach seit gedruckt wird.</summary>
+    Friend Function Gedruckter_Text(seit As Date) As String
+        Return Regex.Replace(PdfText("", Gedrucktes_PDF(seit)), "\s+", " ")
+    End Function
+
+    ''' <summary>Jedes Wort von pdf (pdftotext -bbox) mit Seite (ab 1), Oberkante und Höhe in Punkt.</summary>
+    Friend Function Gedruckte_Wörter(pdf As String) As List(Of (Seite As Integer, Wort As String, Oben As Double, Höhe As Double))
+        Dim wörter As New List(Of (Seite As Integer, Wort As String, Oben As Double, Höhe As Double))
+        Dim seite As Integer = 0
+        Dim punkt = Globalization.CultureInfo.InvariantCulture
+        For Each m As Match In Regex.Matches(PdfText("-bbox", pdf), "<page |<word xMin=""[^""]+"" yMin=""([^""]+)"" xMax=""[^""]+"" yMax=""([^""]+)"">([^<]*)</word>")
+            If m.Value = "<page " Then seite += 1 : Continue For
+            Dim oben = Double.Parse(m.Groups(1).Value, punkt)
+            wörter.Add((seite, Net.WebUtility.HtmlDecode(m.Groups(3).Value), oben, Double.Parse(m.Groups(2).Value, punkt) - oben))
+        Next
+        Return wörter
+    End Function
+
+    ''' <summary>Die Formate der Seiten von pdf, wie ein Betrachter sie zeigt ("Breite x Höhe" in Punkt, gedreht), jedes einmal.</summary>
+    Friend Function Seitenformate(pdf As String) As List(Of String)
+        Dim p = Process.Start(New ProcessStartInfo("pdfinfo", "-f 1 -l 999 """ & pdf & """") With {.RedirectStandardOutput = True, .UseShellExecute = False})
+        Dim info = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Dim formate As New List(Of String)
+        For Each m As Match In Regex.Matches(info, "size: *([\d.]+) x ([\d.]+) pts.*\n.*rot: *(\d+)")
+            Dim b = Math.Round(Double.Parse(m.Groups(1).Value, Globalization.CultureInfo.InvariantCulture)), h = Math.Round(Double.Parse(m.Groups(2).Value, Globalization.CultureInfo.InvariantCulture))
+            formate.Add(If(m.Groups(3).Value = "90" OrElse m.Groups(3).Value = "270", h & "x" & b, b & "x" & h))
+        Next
+        Return formate.Distinct.ToList
     End Function
 
     ''' <summary>Der erste Wert einer Abfrage auf FbCn.</summary>

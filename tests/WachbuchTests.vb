@@ -27,21 +27,12 @@ Public Class WachbuchTests
     End Sub
 
     ''' <summary>
-    ''' Wie TSBDruck_Click: die Auswertung modal, darin Volltextfilter und Drucken; der modale
+    ''' Wie TSBDruck_Click: die Auswertung modal, darin bediene und Drucken; der modale
     ''' Druckerdialog wird von einem Zeitgeber mit "mit Standarddrucker" bestätigt.
     ''' </summary>
-    <Fact>
-    Public Sub Auswertung_filtert_das_Wachbuch_und_druckt_es()
-        NeueDatenbank()
-        Dim sql As String = "INSERT INTO GUARD_BOOK (ZEIT,DISPONENT,TEXT,PROCESSED_BY,PROCESSED_AT) VALUES (@p0,'Test',@p1,'Test',@p0)"
-        Ausführen(sql, Now, "Kontrollgang Halle 3 ohne Befund")
-        Ausführen(sql, Now, "Alarm Tor 1, Fehlalarm")
-        Ausführen(sql, Now.AddDays(-3), "Alter Eintrag Halle 3")
-        Dim beginn = Now.AddSeconds(-1)
-
+    Private Shared Sub Auswertung_drucken(bediene As Action(Of frmWachbuchAuswertung))
         _frmLagemldgAuswertung = New frmWachbuchAuswertung("Einsatzdokumentation")
         Dim frm As frmWachbuchAuswertung = _frmLagemldgAuswertung
-        Dim geladen As Integer = -1, gefiltert As Integer = -1
         Dim tmrDrucker As New Timer With {.Interval = 300}
         AddHandler tmrDrucker.Tick, Sub()
                                         For Each f As Form In Application.OpenForms
@@ -55,17 +46,33 @@ Public Class WachbuchTests
         Dim tmrAuswertung As New Timer With {.Interval = 300}
         AddHandler tmrAuswertung.Tick, Sub()
                                            tmrAuswertung.Stop()
-                                           geladen = frm.Dgv.Rows.Count
-                                           frm.RdbtnVolltext.Checked = True
-                                           frm.Lbx.SelectedIndex = 3
-                                           frm.TbxFreitext.Text = "Halle"
-                                           frm.Btn_Filtern.PerformClick()
-                                           gefiltert = frm.Dgv.Rows.Count
+                                           bediene(frm)
                                            tmrDrucker.Start()
                                            frm.BtnPrint.PerformClick()
                                        End Sub
         tmrAuswertung.Start()
         frm.ShowDialog()
+    End Sub
+
+    Private Const GuardBookSql As String = "INSERT INTO GUARD_BOOK (ZEIT,DISPONENT,TEXT,PROCESSED_BY,PROCESSED_AT) VALUES (@p0,'Test',@p1,'Test',@p0)"
+
+    <Fact>
+    Public Sub Auswertung_filtert_das_Wachbuch_und_druckt_es()
+        NeueDatenbank()
+        Ausführen(GuardBookSql, Now, "Kontrollgang Halle 3 ohne Befund")
+        Ausführen(GuardBookSql, Now, "Alarm Tor 1, Fehlalarm")
+        Ausführen(GuardBookSql, Now.AddDays(-3), "Alter Eintrag Halle 3")
+        Dim beginn = Now.AddSeconds(-1)
+
+        Dim geladen As Integer = -1, gefiltert As Integer = -1
+        Auswertung_drucken(Sub(frm)
+                               geladen = frm.Dgv.Rows.Count
+                               frm.RdbtnVolltext.Checked = True
+                               frm.Lbx.SelectedIndex = 3
+                               frm.TbxFreitext.Text = "Halle"
+                               frm.Btn_Filtern.PerformClick()
+                               gefiltert = frm.Dgv.Rows.Count
+                           End Sub)
 
         Assert.Equal(2, geladen)
         Assert.Equal(1, gefiltert)
@@ -74,6 +81,35 @@ Public Class WachbuchTests
         Dim text = Gedruckter_Text(beginn)
         Assert.Contains("Kontrollgang Halle 3 ohne Befund", text)
         Assert.Contains("Erstellt: " & Today.ToString("dd.MM.yyyy"), text)
+    End Sub
+
+    ''' <summary>
+    ''' Ein Wachbuch über drei Seiten, am Ende ein Eintrag aus 14 Zeilen und einer aus 742 Zeichen:
+    ''' jede Seite so groß wie die erste, jeder Eintrag ganz und in seiner Zeile.
+    ''' </summary>
+    <Fact>
+    Public Sub Ein_langes_Wachbuch_druckt_jede_Seite_gleich_und_jeden_Eintrag_ganz()
+        NeueDatenbank()
+        For i = 1 To 60
+            Ausführen(GuardBookSql, Now, "Kontrollgang " & i & " ohne Befund")
+        Next
+        Ausführen(GuardBookSql, Now, String.Join(vbCrLf, Enumerable.Range(1, 14).Select(Function(i) "Zeile" & i)))
+        Dim lang As String = String.Join(" ", From c In {1, 2, 3} From z In {1, 2, 3} Select "C" & c & "L" & z & " " & String.Join(" ", Enumerable.Repeat("Streife", 9)))
+        lang = lang & " " & StrDup(742 - lang.Length - 9, "y") & " Schluss"
+        Ausführen(GuardBookSql, Now, lang)
+        Dim beginn = Now.AddSeconds(-1)
+
+        Auswertung_drucken(Sub(frm)
+                           End Sub)
+
+        Dim wörter = Gedruckte_Wörter(Gedrucktes_PDF(beginn))
+        Dim seiten = wörter.Where(Function(w) w.Wort = "Seite").ToList
+        Assert.True(seiten.Count >= 3, seiten.Count & " Seiten")
+        Assert.InRange(seiten.Last.Höhe, seiten.First.Höhe * 0.95, seiten.First.Höhe * 1.05)
+        Dim zeile14 = wörter.Single(Function(w) w.Wort = "Zeile14")
+        Dim nächste = wörter.Single(Function(w) w.Wort = "C1L1")
+        Assert.True(nächste.Seite > zeile14.Seite OrElse nächste.Oben >= zeile14.Oben + zeile14.Höhe, "Zeile14 reicht in die nächste Zeile")
+        Assert.Contains("Schluss", wörter.Select(Function(w) w.Wort).SkipWhile(Function(w) w <> "C3L3"))
     End Sub
 
     <Fact>

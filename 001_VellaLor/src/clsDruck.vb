@@ -161,12 +161,23 @@ Public Class clsDruck
     End Sub
 
     ''' <summary>
+    ''' Mono's printer page is landscape already, and Mono also asks CUPS for landscape when the
+    ''' print ends, which CUPS turns every page after the first for. So Mono's print ends with
+    ''' Landscape off; BeginPrint sets it again for the next print.
+    ''' </summary>
+    Private Shared Sub PrintDoc_EndPrint(ByVal sender As Object, ByVal e As PrintEventArgs) Handles PrintDoc.EndPrint
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT AndAlso Not PrintDoc.PrintController.IsPreview Then PrintDoc.DefaultPageSettings.Landscape = False
+    End Sub
+
+    ''' <summary>
     ''' Mono's printer Graphics maps lines and rectangles from 1/100 inch to points but draws text as
     ''' if its units were points, 1/0.72 times too large. Drawing in points scaled to 1/100 inch
-    ''' makes both agree. Windows and the preview draw right as they are.
+    ''' makes both agree. Windows and the preview draw right as they are. Mono hands every page the
+    ''' same Graphics, so the scale of the page before is taken back first.
     ''' </summary>
     Friend Shared Sub Druckeinheiten_angleichen(e As PrintPageEventArgs, doc As PrintDocument)
         If Environment.OSVersion.Platform = PlatformID.Win32NT OrElse doc.PrintController.IsPreview Then Exit Sub
+        e.Graphics.ResetTransform()
         e.Graphics.PageUnit = GraphicsUnit.Point
         e.Graphics.ScaleTransform(0.72F, 0.72F)
     End Sub
@@ -294,9 +305,9 @@ Public Class clsDruck
                 maxSize = e.Graphics.MeasureString(dgv.Rows(RowPos).Cells(3).Value.ToString, dgv.Columns(3).InheritedStyle.Font).Width 'get width of longest string in column
 
                 Try
-                    ' ColumnWidths(3) is the fourth laid-out column. If fewer columns were laid
-                    ' out, the grid column's own width is used.
-                    colmWidth = ColumnWidths(3) 'get width of dgv column
+                    ' ColumnWidths holds the laid-out columns only, so column 3's width stands at its
+                    ' place among them. If it is not laid out, the grid column's own width is used.
+                    colmWidth = ColumnWidths(dgv.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible AndAlso SelectedColumns.Contains(c.HeaderText)).ToList.IndexOf(dgv.Columns(3))) 'get width of dgv column
                 Catch ex As Exception
                     colmWidth = dgv.Columns(3).Width - 10 'get width of dgv column
                 End Try
@@ -317,7 +328,9 @@ Public Class clsDruck
 
 
                 ' When the row does not fit, the page ends before RowPos is advanced, so the same
-                ' row is retried at the top of the next page.
+                ' row is retried at the top of the next page. A row taller than a fresh page is cut
+                ' to it there, so it is not retried on every page.
+                If NewPage AndAlso PageNo > 1 Then CellHeight = Math.Min(CellHeight, e.MarginBounds.Bottom - Top - HeaderHeight - 1)
                 If Top + CellHeight >= e.MarginBounds.Height + e.MarginBounds.Top Then
                     DrawFooter(e, RowsPerPage)
 

@@ -94,10 +94,11 @@ Public Class clsDruckWachbuch
             Dim row As DataGridViewRow = dgv.Rows(RowPos)
             If row.IsNewRow OrElse (_nurMarkierteZeilen AndAlso Not row.Selected) Then RowPos += 1 : Continue Do
 
-            ' Höhe: die vorab gemessene, sonst der längste Zelltext in seiner Spaltenbreite.
+            ' Höhe: die vorab gemessene, sonst der längste Zelltext, gemessen in Breite und Format,
+            ' in denen er gezeichnet wird.
             Dim höhe As Single = 0
             For i = 0 To spalten.Count - 1
-                höhe = Math.Max(höhe, e.Graphics.MeasureString(Zelltext(row, spalten(i)), schrift, CInt(breiten(i) - 4)).Height + 6)
+                höhe = Math.Max(höhe, e.Graphics.MeasureString(Zelltext(row, spalten(i)), schrift, New SizeF(breiten(i) - 4, 0), format).Height + 6)
             Next
             If cellHeights IsNot Nothing AndAlso RowPos < cellHeights.Count Then höhe = Math.Max(höhe, cellHeights(RowPos))
 
