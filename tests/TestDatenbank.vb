@@ -61,13 +61,17 @@ Friend Module TestDatenbank
         End Using
     End Sub
 
+    ''' <summary>Was programm mit den argumenten ausgibt (UTF-8).</summary>
+    Private Function Ausgabe(programm As String, argumente As String) As String
+        Dim p = Process.Start(New ProcessStartInfo(programm, argumente) With {.RedirectStandardOutput = True, .UseShellExecute = False, .StandardOutputEncoding = System.Text.Encoding.UTF8})
+        Dim text = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Return text
+    End Function
+
     ''' <summary>Die Zahl der Aufträge, die CUPS erledigt hat.</summary>
     Friend Function Druckaufträge() As Integer
-        Dim p As Process = Process.Start(New ProcessStartInfo("lpstat", "-W completed -o") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim text As String = p.StandardOutput.ReadToEnd()
-        p.WaitForExit()
-        Return text.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+        Return Ausgabe("lpstat", "-W completed -o").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
     End Function
 
     ''' <summary>
@@ -92,17 +96,9 @@ Friend Module TestDatenbank
         Return pdf
     End Function
 
-    ''' <summary>Was pdftotext mit den optionen aus pdf liest.</summary>
-    Private Function PdfText(optionen As String, pdf As String) As String
-        Dim p = Process.Start(New ProcessStartInfo("pdftotext", optionen & " """ & pdf & """ -") With {.RedirectStandardOutput = True, .UseShellExecute = False, .StandardOutputEncoding = System.Text.Encoding.UTF8})
-        Dim text = p.StandardOutput.ReadToEnd()
-        p.WaitForExit()
-        Return text
-    End Function
-
     ''' <summary>Der Text (Leerraum zu einem Leerzeichen) des PDFs, das nach seit gedruckt wird.</summary>
     Friend Function Gedruckter_Text(seit As Date) As String
-        Return Regex.Replace(PdfText("", Gedrucktes_PDF(seit)), "\s+", " ")
+        Return Regex.Replace(Ausgabe("pdftotext", """" & Gedrucktes_PDF(seit) & """ -"), "\s+", " ")
     End Function
 
     ''' <summary>Jedes Wort von pdf (pdftotext -bbox) mit Seite (ab 1), Oberkante und Höhe in Punkt.</summary>
@@ -110,7 +106,7 @@ Friend Module TestDatenbank
         Dim wörter As New List(Of (Seite As Integer, Wort As String, Oben As Double, Höhe As Double))
         Dim seite As Integer = 0
         Dim punkt = Globalization.CultureInfo.InvariantCulture
-        For Each m As Match In Regex.Matches(PdfText("-bbox", pdf), "<page |<word xMin=""[^""]+"" yMin=""([^""]+)"" xMax=""[^""]+"" yMax=""([^""]+)"">([^<]*)</word>")
+        For Each m As Match In Regex.Matches(Ausgabe("pdftotext", "-bbox """ & pdf & """ -"), "<page |<word xMin=""[^""]+"" yMin=""([^""]+)"" xMax=""[^""]+"" yMax=""([^""]+)"">([^<]*)</word>")
             If m.Value = "<page " Then seite += 1 : Continue For
             Dim oben = Double.Parse(m.Groups(1).Value, punkt)
             wörter.Add((seite, Net.WebUtility.HtmlDecode(m.Groups(3).Value), oben, Double.Parse(m.Groups(2).Value, punkt) - oben))
@@ -120,12 +116,10 @@ Friend Module TestDatenbank
 
     ''' <summary>Die Formate der Seiten von pdf, wie ein Betrachter sie zeigt ("Breite x Höhe" in Punkt, gedreht), jedes einmal.</summary>
     Friend Function Seitenformate(pdf As String) As List(Of String)
-        Dim p = Process.Start(New ProcessStartInfo("pdfinfo", "-f 1 -l 999 """ & pdf & """") With {.RedirectStandardOutput = True, .UseShellExecute = False})
-        Dim info = p.StandardOutput.ReadToEnd()
-        p.WaitForExit()
         Dim formate As New List(Of String)
-        For Each m As Match In Regex.Matches(info, "size: *([\d.]+) x ([\d.]+) pts.*\n.*rot: *(\d+)")
-            Dim b = Math.Round(Double.Parse(m.Groups(1).Value, Globalization.CultureInfo.InvariantCulture)), h = Math.Round(Double.Parse(m.Groups(2).Value, Globalization.CultureInfo.InvariantCulture))
+        Dim punkt = Globalization.CultureInfo.InvariantCulture
+        For Each m As Match In Regex.Matches(Ausgabe("pdfinfo", "-f 1 -l 999 """ & pdf & """"), "size: *([\d.]+) x ([\d.]+) pts.*\n.*rot: *(\d+)")
+            Dim b = Math.Round(Double.Parse(m.Groups(1).Value, punkt)), h = Math.Round(Double.Parse(m.Groups(2).Value, punkt))
             formate.Add(If(m.Groups(3).Value = "90" OrElse m.Groups(3).Value = "270", h & "x" & b, b & "x" & h))
         Next
         Return formate.Distinct.ToList
