@@ -83,19 +83,23 @@ Public Class SondereinsatzTests
     End Sub
 
     ''' <summary>
-    ''' "Protokoll drucken" wie ein Disponent: in DruckOptionen alle Spalten außer "Zeit", dann der
-    ''' Druckknopf der Vorschau (unter Mono eine ToolBar).
+    ''' "Protokoll drucken" wie ein Disponent: in DruckOptionen die Spalten abgewählt abwählen, dann
+    ''' der Druckknopf der Vorschau (unter Mono eine ToolBar). Eine Fehlermeldung wird geschlossen.
     ''' </summary>
-    Private Shared Sub Protokoll_drucken(frm As SE_Sondereinsatz)
+    Private Shared Sub Protokoll_drucken(frm As SE_Sondereinsatz, ParamArray abgewählt As String())
         MitDialogen(Sub() frm.BtnDrucken.PerformClick(),
                     Sub(f)
                         If TypeOf f Is DruckOptionen Then
                             Dim opt = CType(f, DruckOptionen)
-                            opt.ClbSpalten.SetItemChecked(opt.ClbSpalten.Items.IndexOf("Zeit"), False)
+                            For Each spalte In abgewählt
+                                opt.ClbSpalten.SetItemChecked(opt.ClbSpalten.Items.IndexOf(spalte), False)
+                            Next
                             opt.BtnOK.PerformClick()
                         ElseIf TypeOf f Is PrintPreviewDialog Then
                             Dim tb = f.Controls.OfType(Of ToolBar).First
                             GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tb, {New ToolBarButtonClickEventArgs(tb.Buttons(0))})
+                        Else
+                            f.Close()
                         End If
                     End Sub)
     End Sub
@@ -111,7 +115,7 @@ Public Class SondereinsatzTests
             Meldung(frm, "Lage " & i)
         Next
         Dim beginn = Now.AddSeconds(-1)
-        Protokoll_drucken(frm)
+        Protokoll_drucken(frm, "Zeit")
 
         ' Text und Tabellenlinien in denselben Einheiten: jede Meldung und die rechte gewählte Spalte
         ' (Disponent) stehen auf dem Blatt; gewählt sind alle außer "Zeit". Die lange Meldung bricht
@@ -143,12 +147,30 @@ Public Class SondereinsatzTests
     End Sub
 
     <Fact>
+    Public Sub Protokoll_nur_mit_Meldung_und_Von_druckt_jede_Meldung_mit_ihrem_Von()
+        Dim frm = Neuer_Sondereinsatz()
+        Einsatz_starten(frm, "Sturm")
+        frm.CbxVon.Text = "FW"
+        Dim lang As String = String.Join(" ", Enumerable.Range(1, 16).Select(Function(i) "Funkspruch" & i))
+        Meldung(frm, lang)
+        Dim beginn = Now.AddSeconds(-1)
+        Protokoll_drucken(frm, "ENr", "Nr", "Zeit", "An", "Über", "Disponent")
+        frm.Close()
+
+        ' Die Meldung steht ganz in ihrer Spalte, ihr "Von" in derselben Tabellenzeile daneben.
+        Dim wörter = Gedruckte_Wörter(Gedrucktes_PDF(beginn))
+        Assert.Equal(lang.Split(" "c), wörter.Select(Function(w) w.Wort).Where(Function(w) w.StartsWith("Funkspruch")))
+        Dim von = wörter.Single(Function(w) w.Wort = "FW")
+        Assert.InRange(von.Oben, wörter.First(Function(w) w.Wort = "Funkspruch1").Oben, wörter.First(Function(w) w.Wort = "Funkspruch16").Oben)
+    End Sub
+
+    <Fact>
     Public Sub Zweimal_gedruckt_sind_zwei_Druckaufträge()
         Dim frm = Neuer_Sondereinsatz()
         Einsatz_starten(frm, "Streife")
         Dim vorher = Druckaufträge()
-        Protokoll_drucken(frm)
-        Protokoll_drucken(frm)
+        Protokoll_drucken(frm, "Zeit")
+        Protokoll_drucken(frm, "Zeit")
         frm.Close()
 
         Dim bis As Date = Now.AddSeconds(30)

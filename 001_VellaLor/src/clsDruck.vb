@@ -256,9 +256,9 @@ Public Class clsDruck
                             Case 3 '4: Einsatztext
                                 ' Column 3 gets the width that is left over, for example
                                 ' TotalWidth 1000, sumWidth 400 and a first laid-out width of 120
-                                ' give 480. ColumnWidths(0) is the first laid-out column, so at
-                                ' least one column must precede this one in the layout.
-                                Width = CShort(TotalWidth - sumWidth) - ColumnWidths(0)
+                                ' give 480. ColumnWidths(0) is the first laid-out column; when
+                                ' this one is the first, nothing is taken off.
+                                Width = CShort(TotalWidth - sumWidth) - If(ColumnWidths.Count > 0, ColumnWidths(0), 0)
                             Case 4
                                 Width = e.Graphics.MeasureString(dgv.Columns(GridCol.Index).HeaderText, dgv.Columns(GridCol.Index).InheritedStyle.Font).Width + 11
                             Case 5
