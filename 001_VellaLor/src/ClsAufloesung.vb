@@ -92,8 +92,8 @@ Public Class ClsAufloesung
                         wrkCtrl.Width = r.Width / OstoerraungX
                         wrkCtrl.Height = r.Height / OstoerraungY
 
-                        If TypeOf ctrlGbx Is GroupBox Then
-                            For Each ctrlGbx2 In ctrlGbx.Controls
+                        If TypeOf wrkCtrl Is Panel Then
+                            For Each ctrlGbx2 In wrkCtrl.Controls
                                 r = htControls.Item(ctrlGbx2.Name)
 
                                 ctrlGbx2.Left = r.Left / OstoerraungX
@@ -202,7 +202,7 @@ Public Class ClsAufloesung
 
                             End If
                             ' Handles a TabControl placed on a tab page. Its pages and the
-                            ' GroupBox contents on them are scaled one more level down.
+                            ' controls on them are scaled one more level down.
                             If TypeOf tmpCtrl Is TabControl Then
 
                                 For Each ctrlGbx2 In tmpCtrl.Controls
@@ -214,7 +214,7 @@ Public Class ClsAufloesung
                                     ctrlGbx2.Width = r.Width / OstoerraungX
                                     ctrlGbx2.Height = r.Height / OstoerraungY
                                     ctrlGbx2.Refresh()
-                                    If TypeOf ctrlGbx2 Is GroupBox Then
+                                    If TypeOf ctrlGbx2 Is TabPage Then
 
                                         For Each ctrlGbx In ctrlGbx2.Controls
                                             r = htControls.Item(ctrlGbx.Name)
@@ -366,13 +366,11 @@ Public Class ClsAufloesung
                         ' Records every control placed directly on a tab page. Below that, only
                         ' GroupBox, PictureBox and TabControl children are followed.
                         For Each wrkCtrl In ctrlTbc.Controls
-                            If wrkCtrl.Name IsNot "GbxLiter" Then
-                                Try
-                                    htControls.Add(wrkCtrl.Name, New Rectangle(wrkCtrl.Location, wrkCtrl.Size))
-                                Catch ex As Exception
+                            Try
+                                htControls.Add(wrkCtrl.Name, New Rectangle(wrkCtrl.Location, wrkCtrl.Size))
+                            Catch ex As Exception
 
-                                End Try
-                            End If
+                            End Try
                             If TypeOf wrkCtrl Is GroupBox Then
                                 For Each ctrlGbx In wrkCtrl.Controls
                                     Try
