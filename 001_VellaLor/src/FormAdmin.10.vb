@@ -29,7 +29,7 @@ Partial Public Class FormAdmin
         Dim strKdName As String = tbxKundenName.Text.ToString.Trim.Replace("'", "_")
         Dim strKdOrt As String = tbxKundenOrt.Text.ToString.Trim.Replace("'", "_")
         Dim strKdStr As String = tbxKundenStrasse.Text.ToString.Trim.Replace("'", "_")
-        Dim strKdEmail As String = "NULL"
+        Dim strKdEmail As String = Nothing
         If TbxCustBasisEmail.Text.Length > 0 Then
             If Not Email_Adresse_ist_gültig(TbxCustBasisEmail) Then Exit Sub
             strKdEmail = TbxCustBasisEmail.Text.ToString.Trim
@@ -49,6 +49,8 @@ Partial Public Class FormAdmin
             Try
                 Fbcmd.ExecuteNonQuery()
             Catch ex As Exception
+                MsgBox("Fehler beim Speichern: " & ex.Message)
+                Exit Sub
             End Try
         Else
             sql = "INSERT INTO CUSTOMERS (NAME,ZIPCODE,RESIDENCE,STREET,PROCESSED_BY,PROCESSED_AT,ACCOUNT_ACTIV,E_MAIL,ALARM_ID,ALARM_VERF,WORKING_STATION,KD_NR_EIGENE) " &
@@ -56,7 +58,7 @@ Partial Public Class FormAdmin
                 "," & strAlarmID & "," & strAlarmVerfolgung & "," & intArbeitsplatz & ",@KD_NR_EIGENE)"
             Dim intKundenNr As Integer = 0
             Fbcmd = New FbCommand("SELECT ID FROM CUSTOMERS WHERE NAME = @NAME AND ACCOUNT_ACTIV = 1", FbCn)
-            Fbcmd.Parameters.AddWithValue("@NAME", tbxKundenName.Text.ToString.Trim)
+            Fbcmd.Parameters.AddWithValue("@NAME", strKdName)
             Try
                 intKundenNr = Fbcmd.ExecuteScalar
             Catch ex As Exception
@@ -70,6 +72,8 @@ Partial Public Class FormAdmin
             Try
                 Fbcmd.ExecuteNonQuery()
             Catch ex As Exception
+                MsgBox("Fehler beim Speichern: " & ex.Message)
+                Exit Sub
             End Try
         End If
         Kunden_Aktualisieren()
@@ -80,7 +84,7 @@ Partial Public Class FormAdmin
         cmd.Parameters.AddWithValue("@RESIDENCE", strKdOrt)
         cmd.Parameters.AddWithValue("@STREET", strKdStr)
         cmd.Parameters.AddWithValue("@PROCESSED_BY", strAngemeldeterNutzer)
-        cmd.Parameters.AddWithValue("@E_MAIL", strKdEmail)
+        cmd.Parameters.AddWithValue("@E_MAIL", If(strKdEmail Is Nothing, CObj(DBNull.Value), strKdEmail))
         cmd.Parameters.AddWithValue("@KD_NR_EIGENE", objKdNr)
     End Sub
     Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Buttonquit15.Click
@@ -146,13 +150,14 @@ Partial Public Class FormAdmin
         If MessageBox.Show("Soll das ausgewählte Kundenkonto deaktiviert werden?", "Warnung", MessageBoxButtons.YesNo, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
             sql = "UPDATE CUSTOMERS SET PROCESSED_BY = '" & strAngemeldeterNutzer & "', PROCESSED_AT = '" & Now.ToString("dd.MM.yyyy HH:mm") & "', " &
                 "ACCOUNT_ACTIV = 0 " &
-                "WHERE ID = " & tblKunden.Rows(DgvKdStammdaten.CurrentCell.RowIndex).Item(0) & ""
+                "WHERE ID = " & DgvKdStammdaten.CurrentRow.Cells(0).Value & ""
             Fbcmd = New FbCommand(sql, FbCn)
             Try
                 Fbcmd.ExecuteNonQuery()
                 Kunden_Aktualisieren()
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
+                MsgBox("Fehler beim Deaktivieren: " & ex.Message)
                 Exit Sub
             End Try
         Else
@@ -213,6 +218,8 @@ Partial Public Class FormAdmin
             Try
                 Fbcmd.ExecuteNonQuery()
             Catch ex As Exception
+                MsgBox("Fehler beim Speichern: " & ex.Message)
+                Exit Sub
             End Try
             Autostart_löschen("VellaLorWetter")
         End If
@@ -226,6 +233,8 @@ Partial Public Class FormAdmin
             Try
                 Fbcmd.ExecuteNonQuery()
             Catch ex As Exception
+                MsgBox("Fehler beim Speichern: " & ex.Message)
+                Exit Sub
             End Try
             Autostart_setzen("VellaLorWetter", strStammverzeichnis & "Wetterwarnung\Wetterwarnung.exe")
         End If
@@ -239,6 +248,8 @@ Partial Public Class FormAdmin
             Try
                 Fbcmd.ExecuteNonQuery()
             Catch ex As Exception
+                MsgBox("Fehler beim Speichern: " & ex.Message)
+                Exit Sub
             End Try
             Autostart_löschen("VellaLorWetter")
         End If
