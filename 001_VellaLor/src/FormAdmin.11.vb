@@ -491,6 +491,7 @@ Partial Public Class FormAdmin
                 ' Every exit path resets the cursor. A new early exit must do the same, or the
                 ' wait cursor stays.
                 Me.Cursor = Cursors.Default
+                MsgBox("Der Kontakt konnte nicht gelöscht werden: " & ex.Message)
                 Exit Sub
             End Try
 
