@@ -104,8 +104,8 @@ Partial Public Class FormAdmin
     End Sub
 
     Private Sub TbxBausteinWPF_TextChanged(sender As Object, e As EventArgs) Handles TbxBausteinWPF.TextChanged
-        ' The length is taken untrimmed, while the save handler trims the text.
-        If sender.text.length > 0 Then
+        ' The length is taken trimmed, as the save handler trims the text.
+        If sender.text.ToString().Trim().Length > 0 Then
             BtngbxSave5.Enabled = True
             ' Der Host meldet keine Eingaben (HostTbx..._ChildChanged), darum zeigt das Feld den Schalter
             BtngbxSave5.Show()
@@ -146,9 +146,8 @@ Partial Public Class FormAdmin
             TblCUST_Obj_Infos_laden()
             ' This local KdFilter hides the form field of the same name, so refreshing object
             ' notes leaves the right-hand customer filter untouched.
-            Dim KdFilter = "CUSTOMER_NR LIKE '%" & strKundenNrAusgewählt & "%'"
-            ' LIKE with % on both sides selects every row whose CUSTOMER_NR contains the selected
-            ' number anywhere, not only rows equal to it.
+            Dim KdFilter = "TRIM(CUSTOMER_NR) = '" & strKundenNrAusgewählt & "'"
+            ' Only rows whose CUSTOMER_NR equals the selected number are selected.
             foundrowsObj_infos = tblCUST_OBJ_INFOS.Select(KdFilter)
             If foundrowsObj_infos.Length > 0 Then
                 With LbxObjInfos
@@ -224,7 +223,7 @@ Partial Public Class FormAdmin
 
             ' This local KdFilter hides the form field of the same name, so the right-hand
             ' customer filter is left untouched.
-            Dim KdFilter = "CUSTOMER_NR LIKE '%" & strKundenNrAusgewählt & "%'"
+            Dim KdFilter = "TRIM(CUSTOMER_NR) = '" & strKundenNrAusgewählt & "'"
             foundrowsZusatzEmail = tblCUST_Zusatz_Emails.Select(KdFilter)
             If foundrowsZusatzEmail.Length > 0 Then
                 With LbxEmail
@@ -261,9 +260,10 @@ Partial Public Class FormAdmin
         Fbcmd.Parameters.AddWithValue("@TEXT", strTextTag)
         Fbcmd.Parameters.AddWithValue("@PROCESSED_BY", strAngemeldeterNutzer)
         Try
-            ' Errors are swallowed and the list is reloaded either way.
+            ' Errors are reported and the list is reloaded either way.
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
         CUST_MODULS_aktualisieren()
     End Sub
@@ -280,6 +280,7 @@ Partial Public Class FormAdmin
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
         CUST_MODULS_aktualisieren()
     End Sub
