@@ -11,16 +11,22 @@ Partial Public Class FormAdmin
 
         If DgvMassnahmen.SelectedRows.Count = 0 Then
 
+            If DgvKdStammdaten.CurrentCell Is Nothing Then
+                MsgBox("Es ist kein Kunde ausgewählt")
+                Exit Sub
+            End If
+
             If intAlarmNummer > 0 Then
 
                 sql = "INSERT INTO AC_TIONS (CUSTOMER_NR,ACTION_NB,ACTION_NAME,ACTION_TEXT,PROCESSED_BY,PROCESSED_AT) VALUES (@CUSTOMER_NR," & intAlarmNummer & ",@ACTION_NAME," & strAlarmMassnahme & ",@PROCESSED_BY,'" & Now.ToString("dd.MM.yyyy HH:mm") & "')"
                 Fbcmd = New FbCommand(sql, FbCn)
-                Fbcmd.Parameters.AddWithValue("@CUSTOMER_NR", tblKunden.Rows(DgvKdStammdaten.CurrentCell.RowIndex).Item(1))
+                Fbcmd.Parameters.AddWithValue("@CUSTOMER_NR", DgvKdStammdaten.CurrentRow.Cells(1).Value)
                 Fbcmd.Parameters.AddWithValue("@ACTION_NAME", strAlarmText)
                 Fbcmd.Parameters.AddWithValue("@PROCESSED_BY", strAngemeldeterNutzer)
                 Try
                     Fbcmd.ExecuteNonQuery()
                 Catch ex As Exception
+                    MsgBox("Die Maßnahme konnte nicht gespeichert werden" & vbNewLine & ex.Message)
                     Exit Sub
                 End Try
 
@@ -28,31 +34,34 @@ Partial Public Class FormAdmin
 
                 sql = "INSERT INTO AC_TIONS (CUSTOMER_NR,ACTION_NB,ACTION_NAME,ACTION_TEXT,PROCESSED_BY,PROCESSED_AT) VALUES (@CUSTOMER_NR,1,'Feuer'," & strAlarmMassnahme & ",@PROCESSED_BY,'" & Now.ToString("dd.MM.yyyy HH:mm") & "')"
                 Fbcmd = New FbCommand(sql, FbCn)
-                Fbcmd.Parameters.AddWithValue("@CUSTOMER_NR", tblKunden.Rows(DgvKdStammdaten.CurrentCell.RowIndex).Item(1))
+                Fbcmd.Parameters.AddWithValue("@CUSTOMER_NR", DgvKdStammdaten.CurrentRow.Cells(1).Value)
                 Fbcmd.Parameters.AddWithValue("@PROCESSED_BY", strAngemeldeterNutzer)
                 Try
                     Fbcmd.ExecuteNonQuery()
                 Catch ex As Exception
+                    MsgBox("Die Maßnahme konnte nicht gespeichert werden" & vbNewLine & ex.Message)
                     Exit Sub
                 End Try
 
                 sql = "INSERT INTO AC_TIONS (CUSTOMER_NR,ACTION_NB,ACTION_NAME,ACTION_TEXT,PROCESSED_BY,PROCESSED_AT) VALUES (@CUSTOMER_NR,2,'Einbruch'," & strAlarmMassnahme & ",@PROCESSED_BY,'" & Now.ToString("dd.MM.yyyy HH:mm") & "')"
                 Fbcmd = New FbCommand(sql, FbCn)
-                Fbcmd.Parameters.AddWithValue("@CUSTOMER_NR", tblKunden.Rows(DgvKdStammdaten.CurrentCell.RowIndex).Item(1))
+                Fbcmd.Parameters.AddWithValue("@CUSTOMER_NR", DgvKdStammdaten.CurrentRow.Cells(1).Value)
                 Fbcmd.Parameters.AddWithValue("@PROCESSED_BY", strAngemeldeterNutzer)
                 Try
                     Fbcmd.ExecuteNonQuery()
                 Catch ex As Exception
+                    MsgBox("Die Maßnahme konnte nicht gespeichert werden" & vbNewLine & ex.Message)
                     Exit Sub
                 End Try
 
                 sql = "INSERT INTO AC_TIONS (CUSTOMER_NR,ACTION_NB,ACTION_NAME,ACTION_TEXT,PROCESSED_BY,PROCESSED_AT) VALUES (@CUSTOMER_NR,3,'Sabotage'," & strAlarmMassnahme & ",@PROCESSED_BY,'" & Now.ToString("dd.MM.yyyy HH:mm") & "')"
                 Fbcmd = New FbCommand(sql, FbCn)
-                Fbcmd.Parameters.AddWithValue("@CUSTOMER_NR", tblKunden.Rows(DgvKdStammdaten.CurrentCell.RowIndex).Item(1))
+                Fbcmd.Parameters.AddWithValue("@CUSTOMER_NR", DgvKdStammdaten.CurrentRow.Cells(1).Value)
                 Fbcmd.Parameters.AddWithValue("@PROCESSED_BY", strAngemeldeterNutzer)
                 Try
                     Fbcmd.ExecuteNonQuery()
                 Catch ex As Exception
+                    MsgBox("Die Maßnahme konnte nicht gespeichert werden" & vbNewLine & ex.Message)
                     Exit Sub
                 End Try
             End If
@@ -218,6 +227,7 @@ Partial Public Class FormAdmin
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
+            MsgBox("Die Email-Adresse konnte nicht gespeichert werden" & vbNewLine & ex.Message)
         End Try
 
         CUST__Zusatz_Emails_aktualisieren(DgvKdStammdaten.CurrentRow.Cells(1).Value.ToString)
