@@ -35,7 +35,7 @@ Partial Public Class FormAdmin
             Fbcmd.ExecuteNonQuery()
             Kunden_Sonderzutritt_aktualisieren(strKundenNrAusgewählt)
         Catch ex As Exception
-
+            MsgBox("Der Berechtigte konnte nicht gelöscht werden: " & ex.Message)
         End Try
 
         Admittance_reset()
@@ -142,6 +142,8 @@ Partial Public Class FormAdmin
             Try
                 Fbcmd.ExecuteNonQuery()
             Catch ex As Exception
+                MsgBox("Der Kontakt konnte nicht gespeichert werden: " & ex.Message)
+                Exit Sub
             End Try
         Else
             ' Update vorhandener Datensatz
@@ -182,10 +184,11 @@ Partial Public Class FormAdmin
             Try
                 Fbcmd.ExecuteNonQuery()
             Catch ex As Exception
+                MsgBox("Der Kontakt konnte nicht geändert werden: " & ex.Message)
             End Try
         End If
 
-        ' The reload runs after both insert and update, including failed ones.
+        ' The reload runs after a stored insert and after every update, a failed one included.
         KundenKontakte_aktualisieren(strKundenNrAusgewählt)
     End Sub
 
@@ -304,7 +307,7 @@ Partial Public Class FormAdmin
             Try
                 Fbcmd.ExecuteNonQuery()
             Catch ex As Exception
-
+                MsgBox("Der Termin für " & colCheckboxen.Item(i).Text.ToString & " konnte nicht angelegt werden: " & ex.Message)
             End Try
         Next
         ' The grid reloads and the checkboxes clear only after every day has been attempted.
@@ -376,6 +379,7 @@ Partial Public Class FormAdmin
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
+            MsgBox("Der Termin konnte nicht gelöscht werden: " & ex.Message)
         End Try
 
         DgvTage_initialisieren()
