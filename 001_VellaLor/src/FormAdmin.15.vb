@@ -49,7 +49,8 @@ Partial Public Class FormAdmin
         Try
             count = Fbcmd.ExecuteScalar
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
         ' The match is made by the database, so case handling follows the column's collation
         ' rather than Option Compare Text. Saving a selected entry unchanged finds that entry
@@ -76,11 +77,12 @@ Partial Public Class FormAdmin
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
 
-        ' The list reloads even if the statement failed, so the grid shows what the table actually
-        ' holds.
+        ' If the statement failed, the entered text is kept and the method has already returned.
+        ' Otherwise the list reloads, so the grid shows what the table actually holds.
         TbxKennz.Text = ""
         DgvKennzeichen_Initialize()
     End Sub
@@ -225,7 +227,8 @@ Partial Public Class FormAdmin
         Try
             count = Fbcmd.ExecuteScalar
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
         If count > 0 Then
             MsgBox("Diese Firma ist bereits vorhanden. Bitte ändern!")
@@ -246,7 +249,8 @@ Partial Public Class FormAdmin
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
 
         TbxFirma.Text = ""
@@ -373,7 +377,8 @@ Partial Public Class FormAdmin
         Try
             count = Fbcmd.ExecuteScalar
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
         If count > 0 Then
             MsgBox("Dieser Mitarbeiter ist bereits vorhanden. Bitte ändern!")
@@ -394,7 +399,8 @@ Partial Public Class FormAdmin
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
 
         TbxMA_FA.Text = ""
@@ -523,7 +529,8 @@ Partial Public Class FormAdmin
         Try
             count = Fbcmd.ExecuteScalar
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
         If count > 0 Then
             MsgBox("Dieses Material ist bereits vorhanden. Bitte ändern!")
@@ -544,7 +551,8 @@ Partial Public Class FormAdmin
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
 
         TbxMat.Text = ""
