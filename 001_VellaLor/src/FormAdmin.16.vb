@@ -15,7 +15,14 @@ Imports System.Threading
 Partial Public Class FormAdmin
     Inherits System.Windows.Forms.Form
 
+    ' The backup started here; backUpThread is also taken by the CARDAS PROTECT loop.
+    Private Shared manuelleSicherung As Thread
+
     Private Sub ManuellToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ManuellToolStripMenuItem.Click
+        If manuelleSicherung IsNot Nothing AndAlso manuelleSicherung.IsAlive Then
+            MsgBox("Die Datenbanksicherung läuft noch. Bitte warten...")
+            Exit Sub
+        End If
         Dim fbDialog = New FolderBrowserDialog
         Dim strPath As String = strBackupPath
         Dim strDt As String = ""
@@ -44,6 +51,7 @@ Partial Public Class FormAdmin
                     ' Back_up runs on its own thread with the chosen folder as its argument.
                     ' FormAdmin_FormClosing refuses to close while this thread is alive.
                     backUpThread = New Thread(AddressOf Back_up)
+                    manuelleSicherung = backUpThread
                     backUpThread.Start(.SelectedPath.ToString)
                     Me.Cursor = Cursors.Default
                 End If
@@ -79,6 +87,7 @@ Partial Public Class FormAdmin
                             Me.Cursor = Cursors.WaitCursor
                             System.Windows.Forms.Application.DoEvents()
                             backUpThread = New Thread(AddressOf Back_up)
+                            manuelleSicherung = backUpThread
                             backUpThread.Start(.SelectedPath.ToString)
                             Me.Cursor = Cursors.Default
                         End If
@@ -608,6 +617,9 @@ Partial Public Class FormAdmin
             LblSicherheitskennwort.Text = strFrage & "/" & strAntwort & "/" & strMailAdress
         Catch ex As Exception
             LblSicherheitskennwort.Text = ""
+        Finally
+            If dtrEintrag IsNot Nothing Then dtrEintrag.Close()
+            Fbcmd.Dispose()
         End Try
 
     End Sub
