@@ -122,7 +122,7 @@ Partial Public Class FormAdmin
             Exit Sub
         End If
 
-        If ChLBxNutzerrechte.SelectedIndex = -1 Then
+        If LbxNutzer.SelectedIndex = -1 Then
             Exit Sub
         End If
 
