@@ -222,6 +222,8 @@ Partial Public Class FormAdmin
 
             Catch ex As Exception
 
+                MsgBox(ex.Message)
+                Exit Sub
             End Try
             MsgBox("Neues Nutzerkonto " _
             & "" _
@@ -310,6 +312,7 @@ Partial Public Class FormAdmin
 
         Catch ex As Exception
 
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -406,6 +409,7 @@ Partial Public Class FormAdmin
             Nutzerrechte_aktualisieren()
         Catch ex As Exception
 
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -604,7 +608,7 @@ Partial Public Class FormAdmin
         End If
 
         sql = "SELECT ID FROM USER_RIGHTS " _
-        & "WHERE NEW_USER LIKE @NEW_USER " _
+        & "WHERE NEW_USER = @NEW_USER " _
         & "AND ACCOUNT_ACTIV = 1"
 
         Fbcmd = New FbCommand(sql, FbCn)
