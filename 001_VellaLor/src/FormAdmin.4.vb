@@ -180,10 +180,10 @@ Partial Public Class FormAdmin
         Fbcmd.Parameters.AddWithValue("@PROCESSED_BY", If(strAngemeldeterNutzer, ""))
         Try
             Fbcmd.ExecuteNonQuery()
-            ' Reset after a successful save. Saving again without a new pick writes 0.
-            intNrSound1 = 0
+            ' The chosen number stays, so saving again without a new pick writes the same value.
             MsgBox("Die Speicherung ist durchgeführt")
         Catch ex As Exception
+            MsgBox("Die Speicherung ist fehlgeschlagen: " & ex.Message)
         End Try
         ' Enabled again whether or not the save worked.
         sender.enabled = True
@@ -323,9 +323,9 @@ Partial Public Class FormAdmin
         Fbcmd.Parameters.AddWithValue("@PROCESSED_BY", If(strAngemeldeterNutzer, ""))
         Try
             Fbcmd.ExecuteNonQuery()
-            intNrSound2 = 0
             MsgBox("Die Speicherung ist durchgeführt")
         Catch ex As Exception
+            MsgBox("Die Speicherung ist fehlgeschlagen: " & ex.Message)
         End Try
         sender.enabled = True
     End Sub
