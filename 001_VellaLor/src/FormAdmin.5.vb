@@ -84,11 +84,11 @@ Partial Public Class FormAdmin
         Fbcmd.Parameters.AddWithValue("@Nutzer", If(strAngemeldeterNutzer, ""))
         Try
             Fbcmd.ExecuteNonQuery
-            ' Reset only after a successful write, so clicking again without a new choice saves 0.
-            ' On failure there is no message and the value is kept.
-            intNrSound3 = 0
+            ' The chosen number is kept, so clicking again without a new choice saves the same tone.
+            ' On failure a message is shown and the value is kept.
             MsgBox("Die Speicherung ist durchgeführt")
         Catch ex As Exception
+            MsgBox("Die Speicherung ist fehlgeschlagen: " & ex.Message)
         End Try
         sender.enabled = True
 
@@ -219,8 +219,8 @@ Partial Public Class FormAdmin
     End Sub
 
     ''' <summary>
-    ''' Same save as BtnSound3_Click, but for STG_10; every row is updated and the number is reset
-    ''' to 0 only on success.
+    ''' Same save as BtnSound3_Click, but for STG_10; every row is updated and the number is kept
+    ''' after saving.
     ''' </summary>
     Private Sub BtnSound4_Click(sender As Object, e As EventArgs) Handles BtnSound4.Click
         sender.enabled = False
@@ -233,9 +233,9 @@ Partial Public Class FormAdmin
         Fbcmd.Parameters.AddWithValue("@Nutzer", If(strAngemeldeterNutzer, ""))
         Try
             Fbcmd.ExecuteNonQuery
-            intNrSound4 = 0
             MsgBox("Die Speicherung ist durchgeführt")
         Catch ex As Exception
+            MsgBox("Die Speicherung ist fehlgeschlagen: " & ex.Message)
         End Try
         sender.enabled = True
     End Sub
