@@ -239,7 +239,7 @@ Partial Public Class FormAdmin
     Private Sub BtnSMSCreator_Click(sender As Object, e As EventArgs) Handles BtnSMSCreator.Click
 
         ' The button stays disabled while saving, and every exit path must enable it again. Errors
-        ' from ExecuteNonQuery are swallowed without a message.
+        ' from ExecuteNonQuery are shown in a message box.
         sender.enabled = False
         If TbxSeriennummer.Text.Length = 0 Then
             MsgBox("Bitte Seriennummer eingeben")
@@ -279,7 +279,7 @@ Partial Public Class FormAdmin
             Fbcmd.ExecuteNonQuery()
             MsgBox("Die Speicherung ist durchgeführt")
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
         sender.enabled = True
@@ -346,7 +346,7 @@ Partial Public Class FormAdmin
             Fbcmd.ExecuteNonQuery()
             MsgBox("Die Speicherung ist durchgeführt")
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
         sender.enabled = True
     End Sub
@@ -515,6 +515,7 @@ Partial Public Class FormAdmin
 
             Try
 
+                Imap.SSLConfiguration.EnabledSslProtocols = SslProtocols.Tls12
                 Imap.Connect(TbxServer.Text.ToString.Trim)
 
             Catch ex As Exception
@@ -525,7 +526,6 @@ Partial Public Class FormAdmin
             End Try
 
             Try
-                Imap.SSLConfiguration.EnabledSslProtocols = SslProtocols.Tls12
                 ' The account counts as reachable only if this login succeeds. Using disposes the
                 ' client on every Return.
                 Imap.UseBestLogin(TbxMailNutzer.Text.ToString.Trim, TbxMailPasswort.Text.ToString.Trim)
