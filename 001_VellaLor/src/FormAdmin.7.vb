@@ -25,7 +25,8 @@ Partial Public Class FormAdmin
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
             ' The caption and colour below are reset only after a successful write. On failure
-            ' they keep their current state and no message appears.
+            ' they keep their current state and an error message appears.
+            MsgBox("Die Speicherung ist fehlgeschlagen: " + ex.Message)
             Exit Sub
         End Try
         GbxSprachausgabe.Text = "Alarmtextansage"
@@ -50,6 +51,7 @@ Partial Public Class FormAdmin
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
+            MsgBox("Die Speicherung ist fehlgeschlagen: " + ex.Message)
             Exit Sub
         End Try
         GbxSuchziel.Text = "Suchziel"
@@ -74,7 +76,7 @@ Partial Public Class FormAdmin
                 MessageBox.Show("Konto: noch " + sStatus + " SMS verfügbar")
             End If
         Catch SOAPex As Exception
-            MessageBox.Show("Nutzerdaten sind falsch")
+            MessageBox.Show("Die Abfrage ist fehlgeschlagen: " + SOAPex.Message)
             Exit Sub
         End Try
     End Sub
@@ -144,13 +146,13 @@ Partial Public Class FormAdmin
                 Exit Sub
             End If
         End If
-        ' Lengths are checked untrimmed, so a number made only of spaces passes but is stored as
-        ' an empty string.
-        If TbxTel1.Text.Length = 0 And TbxTel2.Text.Length = 0 And TbxTel3.Text.Length = 0 Then
+        ' Lengths are checked after trimming, so a number made only of spaces counts as
+        ' empty.
+        If TbxTel1.Text.Trim.Length = 0 And TbxTel2.Text.Trim.Length = 0 And TbxTel3.Text.Trim.Length = 0 Then
             MsgBox("Mindestens eine Telefonnummer ist Pflichteingabe !")
             Me.Cursor = Cursors.Default
             ' Inside this branch TbxTel1 is always empty, so the method always returns here.
-            If TbxTel1.Text.Length = 0 Then
+            If TbxTel1.Text.Trim.Length = 0 Then
                 TbxTel1.Select()
                 TbxTel1.Focus()
                 Exit Sub
@@ -169,10 +171,11 @@ Partial Public Class FormAdmin
         Fbcmd.Parameters.AddWithValue("@USER", strAngemeldeterNutzer)
         Try
             Fbcmd.ExecuteNonQuery()
-            ' The reload sits inside the Try, so a reload failure also takes the silent exit path.
+            ' The reload sits inside the Try, so a reload failure also takes the error exit path.
             Telbuch_Aktualisieren()
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            MsgBox("Die Speicherung ist fehlgeschlagen: " + ex.Message)
             Exit Sub
         End Try
         TbxName.Focus()
@@ -196,10 +199,10 @@ Partial Public Class FormAdmin
             Exit Sub
         End If
         strTbxName = "'" + TbxName.Text.ToString.Trim + "'"
-        If TbxTel1.Text.Length = 0 And TbxTel2.Text.Length = 0 And TbxTel3.Text.Length = 0 Then
+        If TbxTel1.Text.Trim.Length = 0 And TbxTel2.Text.Trim.Length = 0 And TbxTel3.Text.Trim.Length = 0 Then
             MsgBox("Mindestens eine Telefonnummer ist Pflichteingabe !")
             Me.Cursor = Cursors.Default
-            If TbxTel1.Text.Length = 0 Then
+            If TbxTel1.Text.Trim.Length = 0 Then
                 TbxTel1.Select()
                 TbxTel1.Focus()
                 Exit Sub
@@ -222,6 +225,7 @@ Partial Public Class FormAdmin
             Telbuch_Aktualisieren()
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            MsgBox("Die Änderung ist fehlgeschlagen: " + ex.Message)
             Exit Sub
         End Try
         MsgBox("Die Teilnehmerdaten wurden geändert")
@@ -455,6 +459,7 @@ Partial Public Class FormAdmin
         Dim size As SizeF = g.MeasureString(text, font)
         g.Dispose()
         bmp.Dispose()
+        font.Dispose()
         Return size
     End Function
     Private Sub DgvTel_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles DgvTel.SelectionChanged
@@ -528,6 +533,7 @@ Partial Public Class FormAdmin
                 Telbuch_Aktualisieren()
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
+                MsgBox("Das Löschen ist fehlgeschlagen: " + ex.Message)
                 Exit Sub
             End Try
         Else
