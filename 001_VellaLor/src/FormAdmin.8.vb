@@ -78,12 +78,12 @@ Partial Public Class FormAdmin
             End If
         End With
 
-        If TbxTel1MA.Text.Length = 0 And TbxTel2MA.Text.Length = 0 And TbxTel3MA.Text.Length = 0 Then
+        If (TbxTel1MA.Text.Trim.Length = 0 Or TbxTel1MA.Text = strPflichteingabeDefault) And TbxTel2MA.Text.Trim.Length = 0 And TbxTel3MA.Text.Trim.Length = 0 Then
             Me.Cursor = Cursors.Default
             MsgBox("Mindestens eine Telefonnummer ist Pflichteingabe !")
             Me.Cursor = Cursors.Default
 
-            If TbxTel1MA.Text.Length = 0 Then
+            If TbxTel1MA.Text.Trim.Length = 0 Then
                 TbxTel1MA.Select()
                 TbxTel1MA.Focus()
                 Exit Sub
@@ -105,7 +105,7 @@ Partial Public Class FormAdmin
         End If
 
         sql = "INSERT INTO STAFF (NAME,PRENAME,GEB_TAG,ZIPCODE,RESIDENCE,STREET,TEL1,TEL2,TEL3,E_MAIL,FUNC_TION," _
-            & "PROCESSED_BY,PROCESSED_AT,ACCOUNT_ACTIV) VALUES ('" & TbxNameMA.Text.ToString.Trim.Replace("'", "''") & " '," & strTbxVornameMA & "," & strDtpGeburtstagMA & "," & strTbxPLZMA & "," &
+            & "PROCESSED_BY,PROCESSED_AT,ACCOUNT_ACTIV) VALUES ('" & TbxNameMA.Text.ToString.Trim.Replace("'", "''") & "'," & strTbxVornameMA & "," & strDtpGeburtstagMA & "," & strTbxPLZMA & "," &
             strTbxOrtMA & "," & strTbxStrasseMA & "," & strTbxTel1MA & "," & strTbxTel2MA & "," & strTbxTel3MA & "," & strTbxEMailMA &
             "," & strTbxFunktionMA & ",'" & strAngemeldeterNutzer & "','" & Now.ToString("dd.MM.yyyy HH:mm") & "',1)"
 
@@ -115,6 +115,7 @@ Partial Public Class FormAdmin
             Fbcmd.ExecuteNonQuery()
             MA_Aktualisieren()
         Catch ex As Exception
+            MsgBox(ex.Message)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -182,7 +183,7 @@ Partial Public Class FormAdmin
 
         If MessageBox.Show("Soll der ausgewählte Mitarbeitereintrag wirklich gelöscht werden?", "Warnung", MessageBoxButtons.YesNo,
            MessageBoxIcon.Hand, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
-            sql = "UPDATE STAFF SET PROCESSED_BY = '" & strAngemeldeterNutzer & "', PROCESSED_AT = '" & Now.ToString("dd.MM.yyyy HH:mm") & "', ACCOUNT_ACTIV = 0 WHERE ID = " & tblMA.Rows(DgvMA.CurrentCell.RowIndex).Item(0) & ""
+            sql = "UPDATE STAFF SET PROCESSED_BY = '" & strAngemeldeterNutzer & "', PROCESSED_AT = '" & Now.ToString("dd.MM.yyyy HH:mm") & "', ACCOUNT_ACTIV = 0 WHERE ID = " & DgvMA.CurrentRow.Cells(0).Value.ToString & ""
             Fbcmd = New FbCommand(sql, FbCn)
             Try
                 Fbcmd.ExecuteNonQuery()
@@ -216,7 +217,7 @@ Partial Public Class FormAdmin
                 .Focus()
                 .Select()
                 Me.Cursor = Cursors.Default
-                .Text = tblMA.Rows(DgvMA.CurrentCell.RowIndex)("NAME").ToString
+                .Text = DgvMA.CurrentRow.Cells("NAME").Value.ToString
                 Exit Sub
             End If
             strTbxNameMA = "'" & .Text.ToString.Trim.Replace("'", "''") & "'"
@@ -249,12 +250,13 @@ Partial Public Class FormAdmin
             " , ZIPCODE = " & strTbxPLZMA & " , RESIDENCE = " & strTbxOrtMA & " , STREET = " & strTbxStrasseMA &
             " , TEL1 = " & strTbxTel1MA & " , TEL2 = " & strTbxTel2MA & " , TEL3= " & strTbxTel3MA & " , E_MAIL = " & strTbxEMailMA &
             " , FUNC_TION = " & strTbxFunktionMA & " , PROCESSED_BY = '" & strAngemeldeterNutzer & "', PROCESSED_AT  = '" & Now.ToString("dd.MM.yyyy HH:mm") & "' " &
-            " WHERE ID = " & tblMA.Rows(DgvMA.CurrentCell.RowIndex).Item(0) & ""
+            " WHERE ID = " & DgvMA.CurrentRow.Cells(0).Value.ToString & ""
 
         Fbcmd = New FbCommand(sql, FbCn)
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
+            MsgBox(ex.Message)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -342,6 +344,16 @@ Partial Public Class FormAdmin
         If DgvTextbausteine.SelectedRows.Count = 0 Then
             Dim ID As Integer = -1
 
+            If RadioButton2.Checked = True Then
+                strSuchname = "SE-" & TbxTextSucheWPF.Text.ToString.Trim
+            Else
+                Try
+                    strSuchname = TbxTextSucheWPF.Text.ToString.Trim.Replace("SE-", "")
+                Catch ex As Exception
+                    strSuchname = TbxTextSucheWPF.Text.ToString.Trim()
+                End Try
+            End If
+
             sql = "SELECT ID FROM TEXT_BLOCKS WHERE SEARCH_NAME = '" & strSuchname.Replace("'", "''") & "'"
             Fbcmd = New FbCommand(sql, FbCn)
             Try
@@ -354,16 +366,6 @@ Partial Public Class FormAdmin
                 TbxTextSucheWPF.Focus()
                 TbxTextSucheWPF.SelectAll()
                 Exit Sub
-            End If
-
-            If RadioButton2.Checked = True Then
-                strSuchname = "SE-" & TbxTextSucheWPF.Text.ToString.Trim
-            Else
-                Try
-                    strSuchname = TbxTextSucheWPF.Text.ToString.Trim.Replace("SE-", "")
-                Catch ex As Exception
-                    strSuchname = TbxTextSucheWPF.Text.ToString.Trim()
-                End Try
             End If
             sql = "INSERT INTO TEXT_BLOCKS (SEARCH_NAME,TEXT) VALUES ('" & strSuchname.Replace("'", "''") & "','" & TbxTextWPF.Text.ToString().Trim().Replace("'", "''") & "')"
             Executenonquery_ausführen(sql)
