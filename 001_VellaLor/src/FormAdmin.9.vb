@@ -61,7 +61,7 @@ Partial Public Class FormAdmin
             Exit Sub
         End If
 
-        If TbxArbeitWPF.Text.Length = 0 Then
+        If TbxArbeitWPF.Text.ToString.Trim.Length = 0 Then
             MsgBox("Welcher Auftrag soll erledigt werden?")
             TbxArbeitWPF.Focus()
             TbxArbeitWPF.SelectAll()
@@ -375,9 +375,9 @@ Partial Public Class FormAdmin
         ' Cells(1) is TEXT because the loader selects ID,TEXT in that order.
         strMeldungstext = DgvStatusmeldungen.Rows(DgvStatusmeldungen.CurrentRow.Index).Cells(1).Value.ToString
 
-        ' The update matches by TEXT, not by ID, so every row with this text, active or already
-        ' inactive, is deactivated and stamped.
-        sql = "UPDATE STATUS_MESSAGES SET ITEM_ACTIV = 0,PROCESSED_BY = '" & strAngemeldeterNutzer & "',PROCESSED_AT = '" & Now.ToString("dd.MM.yyyy HH:mm") & "' WHERE TEXT = '" & strMeldungstext.Replace("'", "''") & "'"
+        ' The update matches by TEXT among the active rows only, so rows that are already
+        ' inactive keep their editor and timestamp.
+        sql = "UPDATE STATUS_MESSAGES SET ITEM_ACTIV = 0,PROCESSED_BY = '" & strAngemeldeterNutzer & "',PROCESSED_AT = '" & Now.ToString("dd.MM.yyyy HH:mm") & "' WHERE TEXT = '" & strMeldungstext.Replace("'", "''") & "' AND ITEM_ACTIV = 1"
         Executenonquery_ausführen(sql)
         BtnStatMldgNeu.PerformClick()
 
