@@ -7,7 +7,7 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
         'Kopieren der Datensätze in die Originaltabellen
 
 
-        FB_Conn_SE_hergestellt()
+        If Not FB_Conn_SE_hergestellt() Then Exit Sub
 
 
 
@@ -18,7 +18,7 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
         Try
             FbDa.Fill(dt1)
         Catch ex As Exception
-
+            MsgBox("Fehler beim Lesen von PATIENTEN_SE: " & ex.Message)
         End Try
 
         Fbcmd = New FbCommand()
@@ -30,13 +30,13 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
                     .CommandText = "INSERT INTO PATIENTEN_SE (MISSION_NR,NA_ME,VOR_NAME,GEB_DATUM,MASSNAHME,ZUSATZ,PROCESSED_AT) VALUES (@P1,@P2,@P3,@P4,@P5,@P6,@P7)"
                     .Parameters.Clear()
                     For k As Integer = 1 To 7
-                        .Parameters.AddWithValue("@P" & k, dt1.Rows(i).Item(k).ToString)
+                        .Parameters.AddWithValue("@P" & k, dt1.Rows(i).Item(k))
                     Next
                     Try
                         .ExecuteNonQuery()
 
                     Catch ex As Exception
-
+                        MsgBox("Fehler beim Import (PATIENTEN_SE): " & ex.Message)
                     End Try
 
                 Next
@@ -60,7 +60,7 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
         Try
             FbDa.Fill(dt1)
         Catch ex As Exception
-
+            MsgBox("Fehler beim Lesen von EINSATZLEITER: " & ex.Message)
         End Try
 
         Fbcmd = New FbCommand()
@@ -72,13 +72,13 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
                     .CommandText = "INSERT INTO EINSATZLEITER (MISSION_NR,NA_ME,TIME_FROM,TIME_TO,PROCESSED_BY,PROCESSED_AT) VALUES (@P1,@P2,@P3,@P4,@P5,@P6)"
                     .Parameters.Clear()
                     For k As Integer = 1 To 6
-                        .Parameters.AddWithValue("@P" & k, dt1.Rows(i).Item(k).ToString)
+                        .Parameters.AddWithValue("@P" & k, dt1.Rows(i).Item(k))
                     Next
                     Try
                         .ExecuteNonQuery()
 
                     Catch ex As Exception
-
+                        MsgBox("Fehler beim Import (EINSATZLEITER): " & ex.Message)
                     End Try
 
                 Next
@@ -100,7 +100,7 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
         Try
             FbDa.Fill(dt1)
         Catch ex As Exception
-
+            MsgBox("Fehler beim Lesen von MA_SE: " & ex.Message)
         End Try
 
         Fbcmd = New FbCommand()
@@ -112,13 +112,13 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
                     .CommandText = "INSERT INTO MA_SE (MISSION_NR,NA_ME,PRE_NAME,QUALIFI_CATION,ADD_ON,DISPONENT,PROCESSED_BY,PROCESSED_AT) VALUES (@P1,@P2,@P3,@P4,@P5,@P6,@P7,@P8)"
                     .Parameters.Clear()
                     For k As Integer = 1 To 8
-                        .Parameters.AddWithValue("@P" & k, dt1.Rows(i).Item(k).ToString)
+                        .Parameters.AddWithValue("@P" & k, dt1.Rows(i).Item(k))
                     Next
                     Try
                         .ExecuteNonQuery()
 
                     Catch ex As Exception
-
+                        MsgBox("Fehler beim Import (MA_SE): " & ex.Message)
                     End Try
 
                 Next
@@ -141,7 +141,7 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
         Try
             FbDa.Fill(dt1)
         Catch ex As Exception
-
+            MsgBox("Fehler beim Lesen von AUSRUESTUNG: " & ex.Message)
         End Try
 
         Fbcmd = New FbCommand()
@@ -153,13 +153,13 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
                     .CommandText = "INSERT INTO AUSRUESTUNG (MISSION_NR,BEZEICHNUNG) VALUES (@P1,@P2)"
                     .Parameters.Clear()
                     For k As Integer = 1 To 2
-                        .Parameters.AddWithValue("@P" & k, dt1.Rows(i).Item(k).ToString)
+                        .Parameters.AddWithValue("@P" & k, dt1.Rows(i).Item(k))
                     Next
                     Try
                         .ExecuteNonQuery()
 
                     Catch ex As Exception
-
+                        MsgBox("Fehler beim Import (AUSRUESTUNG): " & ex.Message)
                     End Try
 
                 Next
@@ -182,7 +182,7 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
         Try
             FbDa.Fill(dt1)
         Catch ex As Exception
-
+            MsgBox("Fehler beim Lesen von MISSION_FZ: " & ex.Message)
         End Try
 
         Fbcmd = New FbCommand()
@@ -194,13 +194,13 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
                     .CommandText = "INSERT INTO MISSION_FZ (MISSION_NR,MISSION_FZ,DISPONENT,PROCESSED_BY,PROCESSED_AT) VALUES (@P1,@P2,@P3,@P4,@P5)"
                     .Parameters.Clear()
                     For k As Integer = 1 To 5
-                        .Parameters.AddWithValue("@P" & k, dt1.Rows(i).Item(k).ToString)
+                        .Parameters.AddWithValue("@P" & k, dt1.Rows(i).Item(k))
                     Next
                     Try
                         .ExecuteNonQuery()
 
                     Catch ex As Exception
-
+                        MsgBox("Fehler beim Import (MISSION_FZ): " & ex.Message)
                     End Try
 
                 Next
@@ -223,7 +223,7 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
         Try
             FbDa.Fill(dt1)
         Catch ex As Exception
-
+            MsgBox("Fehler beim Lesen von MISSION_PARA: " & ex.Message)
         End Try
 
         Fbcmd = New FbCommand()
@@ -235,13 +235,13 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
                     .CommandText = "INSERT INTO MISSION_PARA (MISSION_NR,MISSION_KIND,MISSION_OBJ,MISSION_STREET,MISSION_LOC,DISPONENT,PROCESSED_BY,PROCESSED_AT) VALUES (@P1,@P2,@P3,@P4,@P5,@P6,@P7,@P8)"
                     .Parameters.Clear()
                     For k As Integer = 1 To 8
-                        .Parameters.AddWithValue("@P" & k, dt1.Rows(i).Item(k).ToString)
+                        .Parameters.AddWithValue("@P" & k, dt1.Rows(i).Item(k))
                     Next
                     Try
                         .ExecuteNonQuery()
 
                     Catch ex As Exception
-
+                        MsgBox("Fehler beim Import (MISSION_PARA): " & ex.Message)
                     End Try
 
                 Next
@@ -263,7 +263,7 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
         Try
             FbDa.Fill(dt1)
         Catch ex As Exception
-
+            MsgBox("Fehler beim Lesen von MISSION: " & ex.Message)
         End Try
 
         Fbcmd = New FbCommand()
@@ -275,13 +275,13 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
                     .CommandText = "INSERT INTO MISSION (CUSTOMER_NR,MISSION_NR,INPUT_DATE,INPUT_TIME,SENDER,RECEPIENT,SEND_WAY,INPUT_TXT,DISPONENT,PROCESSED_BY,PROCESSED_AT,EINSATZENDE,EINSATZENDE_TIME) VALUES (@P1,@P2,@P3,@P4,@P5,@P6,@P7,@P8,@P9,@P10,@P11,@P12,@P13)"
                     .Parameters.Clear()
                     For k As Integer = 1 To 13
-                        .Parameters.AddWithValue("@P" & k, dt1.Rows(i).Item(k).ToString)
+                        .Parameters.AddWithValue("@P" & k, dt1.Rows(i).Item(k))
                     Next
                     Try
                         .ExecuteNonQuery()
 
                     Catch ex As Exception
-
+                        MsgBox("Fehler beim Import (MISSION): " & ex.Message)
                     End Try
 
                 Next
@@ -404,7 +404,8 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
                     Call Tbl_Sonderzutritt_laden()
 
                 Catch ex As Exception
-
+                    MsgBox("Fehler beim Speichern des Sonderzutritts: " & ex.Message)
+                    Exit Sub
 
                 End Try
 
@@ -474,7 +475,7 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
                 TxtAdmittancePw.Tag = Nothing
 
             Catch ex As Exception
-
+                MsgBox("Fehler beim Speichern des Sonderzutritts: " & ex.Message)
             End Try
 
 
