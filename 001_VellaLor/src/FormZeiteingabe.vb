@@ -50,6 +50,13 @@ Public Class FormZeiteingabe
             MTbxZeit.Focus()
             Exit Sub
         End If
+        Dim intStunde, intMinute As Integer
+        If Not Integer.TryParse(MTbxZeit.Text.Substring(0, 2), intStunde) OrElse Not Integer.TryParse(MTbxZeit.Text.Substring(3, 2), intMinute) OrElse intStunde > 23 OrElse intMinute > 59 Then
+            MsgBox("Ungültige Uhrzeit")
+            MTbxZeit.Select()
+            MTbxZeit.Focus()
+            Exit Sub
+        End If
         ' Zeitwert aus Eingabe erzeugen
         If MTbxZeit.Text.Length > 0 AndAlso _blDatetimepickerDatumBegrenzen = True Then
             ' Picker date plus time, e.g. the short date followed by " 14:05".
@@ -88,9 +95,9 @@ Public Class FormZeiteingabe
         Dim s As String
         Try
             If blWertNull = False Then
-                s = _strZellwert.ToString("HH:mm")
+                s = _strZellwert.ToString("HH:mm", CultureInfo.InvariantCulture)
             Else
-                s = Now.ToString("HH:mm")
+                s = Now.ToString("HH:mm", CultureInfo.InvariantCulture)
             End If
             MTbxZeit.Text = s
         Catch ex As Exception
@@ -98,7 +105,7 @@ Public Class FormZeiteingabe
         End Try
         ' Reset the shared result and the cancel flag on every load.
         strEingabeDatum = String.Empty
-        strZeitstartwert = CStr(_strZellwert)
+        strZeitstartwert = MTbxZeit.Text.ToString.Trim
         blAbbruch = False
         ' Timer auf Formularebene zum Laufen bringen
         Timer1.Start()
@@ -132,7 +139,6 @@ Public Class FormZeiteingabe
             Timer1.Start()
             blMtbxTimerLauf = True
         Else
-            Timer1.Stop()
             blMtbxTimerLauf = False
             MTbxZeit.Text = ""
             MTbxZeit.Refresh()
