@@ -89,6 +89,7 @@ Public Class frmWachbuchAuswertung
         Try
             adp.Fill(tbl)
         Catch exception As Exception
+            MsgBox("Die Daten konnten nicht geladen werden: " & exception.Message)
         End Try
 
         dv1 = New DataView(tbl)
@@ -266,8 +267,8 @@ Public Class frmWachbuchAuswertung
 
         End Try
 
-        ' The window stays hidden if the printer dialog is cancelled, because the Exit Sub
-        ' below returns without showing it again.
+        ' The window is hidden while the printer is chosen and shown again if the printer
+        ' dialog is cancelled.
         Me.Hide()
         '### SCHRIFTART vergrößern ###
         Try
@@ -297,11 +298,15 @@ Public Class frmWachbuchAuswertung
         End Try
 
 Druckerauswahl:
+        g.Dispose()
         With frmDrucker_auswählen
             .ShowDialog()
 
             'Abbruch durch Nutzer
-            If .Druckabbruch = True Then Exit Sub
+            If .Druckabbruch = True Then
+                Me.Show()
+                Exit Sub
+            End If
         End With
 
         If frmDrucker_auswählen.Mit_Vorschau = True Then
