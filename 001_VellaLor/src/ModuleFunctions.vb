@@ -41,7 +41,7 @@ Module ModuleFunctions
         Dim MyIdentity As WindowsIdentity = WindowsIdentity.GetCurrent()
         Dim MyPrinciple As WindowsPrincipal = New WindowsPrincipal(MyIdentity)
 
-        If (MyPrinciple.IsInRole(WindowsBuiltInRole.AccountOperator) = False) Then
+        If (MyPrinciple.IsInRole(WindowsBuiltInRole.Administrator) = False) Then
             Return False
         Else
             Return True
@@ -70,7 +70,7 @@ Module ModuleFunctions
             ' alle Einträge der Nutzerrechte durchsuchen
             For i = 0 To tblNutzerRechte.Rows.Count - 1
                 Dim _vergleichsitem As String = tblNutzerRechte.Rows(i)("New_User").ToString
-                If _vergleichsitem.ToString.Trim.ToLower.StartsWith(item.ToString.Trim.ToLower) Then
+                If _vergleichsitem.ToString.Trim.ToLower.Equals(item.ToString.Trim.ToLower) Then
                     Return True
                 End If
             Next
@@ -158,9 +158,9 @@ Module ModuleFunctions
                                strUser,
                                strPW, 22)
                 If sftpClient.DownloadFile(strVerzeichnis & strProgramm, strTempverzeichnis) = True Then
-                    ' nix
+                    Return True
                 End If
-                Return True
+                Return False
             End If
         Catch ex As Exception
             Return False
@@ -223,7 +223,7 @@ Module ModuleFunctions
                     End Try
                 End If
                 Try
-                    My.Computer.FileSystem.DeleteFile(strTempverzeichnis)
+                    My.Computer.FileSystem.DeleteFile(strTempverzeichnis & ".neu")
                 Catch ex As Exception
                     ' nix
                 End Try
@@ -231,10 +231,16 @@ Module ModuleFunctions
                 Dim sftpClient As New Sftp("sftp.vendor-updates.example",
                                strUser,
                                strPW, 22)
-                If sftpClient.DownloadFile(strVerzeichnis & strProgramm, strTempverzeichnis) = True Then
-                    ' nix
+                If sftpClient.DownloadFile(strVerzeichnis & strProgramm, strTempverzeichnis & ".neu") = True Then
+                    Try
+                        My.Computer.FileSystem.DeleteFile(strTempverzeichnis)
+                    Catch ex As Exception
+                        ' nix
+                    End Try
+                    My.Computer.FileSystem.RenameFile(strTempverzeichnis & ".neu", strProgramm)
+                    Return True
                 End If
-                Return True
+                Return False
             Else
                 Return False
             End If
@@ -522,6 +528,9 @@ Module ModuleFunctions
 
     Function Ist_deutsche_Sprache_istalliert() As Boolean
         Dim objInstalledVoices As ReadOnlyCollection(Of InstalledVoice) = p_objSynth.GetInstalledVoices(CultureInfo.CurrentCulture)
+        If (objInstalledVoices.Count = 0) Then
+            Return False
+        End If
         ' Voice information for currently selected voice.
         objvoiceInformation = objInstalledVoices(0).VoiceInfo
         For Each objInstalledVoice As InstalledVoice In objInstalledVoices
@@ -537,6 +546,9 @@ Module ModuleFunctions
     Function Ist_Stimme_Steffi_installiert() As Boolean
         Dim strABC As String
         Dim objInstalledVoices As ReadOnlyCollection(Of InstalledVoice) = p_objSynth.GetInstalledVoices(CultureInfo.CurrentCulture)
+        If (objInstalledVoices.Count = 0) Then
+            Return False
+        End If
         ' Voice information for currently selected voice.
         objvoiceInformation = objInstalledVoices(0).VoiceInfo
         For Each objInstalledVoice As InstalledVoice In objInstalledVoices
@@ -632,13 +644,13 @@ Module ModuleFunctions
         myWebClient = New WebClient()
         Dim RootUri As String = "http://www.vendor-updates.example/phpfiles/SendMail_VellaLor.php?" & _
             "nachricht=" & _
-            nachricht & _
+            Uri.EscapeDataString(If(nachricht, "")) & _
             "&an=" & _
-            an & _
+            Uri.EscapeDataString(If(an, "")) & _
             "&betreff=" & _
-            betreff & _
+            Uri.EscapeDataString(If(betreff, "")) & _
             "&absender=" & _
-            absender
+            Uri.EscapeDataString(If(absender, ""))
         Try
             myWebClient.DownloadString(RootUri)
             Return True
@@ -675,7 +687,7 @@ Module ModuleFunctions
 
     Private Function Php_testmail(_adresse As String) As String
         myWebClient = New WebClient()
-        Dim RootUri As String = "http://www.vendor-updates.example/phpfiles/TestMailAdresse.php?adresse=" & _adresse
+        Dim RootUri As String = "http://www.vendor-updates.example/phpfiles/TestMailAdresse.php?adresse=" & Uri.EscapeDataString(If(_adresse, ""))
         Dim strdaten As String
 
         Try
@@ -915,7 +927,7 @@ Module ModuleFunctions
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -2382,6 +2394,12 @@ Trystart:
             .Options = FbRestoreFlags.Replace
             Try
                 .Execute()
+            Catch ex As Exception
+                MsgBox("Die Rücksicherung ist fehlgeschlagen: " & ex.Message & vbNewLine & vbNewLine & _
+                       "Die Datei " & strRestorePath & datei & " bleibt erhalten.")
+                Exit Sub
+            End Try
+            Try
                 My.Computer.FileSystem.MoveFile(strRestorePath & datei, strBackupPath & datei)
             Catch ex As Exception
                 Kill(strRestorePath & datei)

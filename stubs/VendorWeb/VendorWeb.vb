@@ -73,7 +73,7 @@ Public Module Dienste
         End Try
     End Sub
 
-    ' Die Aufrufer kodieren ihre Werte nicht: jedes "&" trennt, "+" bleibt "+".
+    ' Die Aufrufer kodieren ihre Werte mit Uri.EscapeDataString; "&" trennt nur die Parameter.
     Private Function Abfrage(query As String) As Dictionary(Of String, String)
         Dim d As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         For Each teil As String In query.TrimStart("?"c).Split("&"c)
