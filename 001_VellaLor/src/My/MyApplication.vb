@@ -43,8 +43,8 @@ Namespace My
             End Try
 
             ' The connection is tried again in every case. On failure only the connection dialog
-            ' is shown, blDB_Conn is not set, and Nachinstallation and Tabellen_laden still run
-            ' afterwards.
+            ' is shown and blDB_Conn is not set. Nachinstallation runs only on a live connection,
+            ' also one the dialog made; Tabellen_laden still runs afterwards.
             If Not FB_Conn_herstellen() Then
                 MsgBox("Die Verbindung zur Datenbank konnte nicht hergestellt werden" & vbNewLine & vbNewLine & "Überprüfen Sie die Verbindungsparameter" & vbNewLine & "und/oder prüfen Sie, ob der Datenbankserver gestartet ist")
                 ConnStringTool.ShowDialog()
@@ -84,7 +84,7 @@ Namespace My
 
             ' Upgrades run before the tables are loaded, so the loaders find the added tables and
             ' columns.
-            Nachinstallation()
+            If FB_Conn_herstellen() Then Nachinstallation()
 
             Tabellen_laden()
 
