@@ -48,10 +48,11 @@ Public Class PasswortVergessen
             Try
                 FbDa.Fill(Tbl)
             Catch ex As Exception
-
+                MsgBox("Die Daten konnten nicht gelesen werden: " & ex.Message)
+                Exit Sub
             End Try
             If Tbl.Rows.Count = 0 OrElse
-               Not CbxKw.Text.ToString.Trim.Equals(Tbl.Rows(0).Item(0).ToString.Trim) Or
+               Not CbxKw.Text.ToString.Trim.Equals(Tbl.Rows(0).Item(0).ToString.Trim) OrElse
                Not TbxKw.Text.ToString.Trim.Equals(Tbl.Rows(0).Item(1).ToString.Trim) Then
                 MsgBox("Die Eingaben sind ungültig")
             Else
@@ -68,11 +69,12 @@ Public Class PasswortVergessen
 
                 End Try
 
-                If TmpPW IsNot Nothing Then
-
-                    TmpPW = Decrypt(TmpPW)
-
+                If String.IsNullOrEmpty(TmpPW) Then
+                    MsgBox("Das Passwort konnte nicht ermittelt werden. Der Vorgang wird abgebrochen")
+                    Exit Sub
                 End If
+
+                TmpPW = Decrypt(TmpPW)
 
                 Dim passwort_senden = "Die Administrator-Login-Daten sind: " & vbCrLf & vbCrLf &
                               "Nutzer: Administrator" & vbCrLf & vbCrLf &
