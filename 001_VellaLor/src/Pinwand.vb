@@ -137,6 +137,7 @@ Public Class Pinwand
 
         'Breite der Schriftart
         Dim sizeC As Size = TextRenderer.MeasureText(obTextbox.Text, f)
+        f.Dispose()
 
         'Höhe anhand der Breite und Höhe bestimmen, wo die Angabe in der MEssung steht 
         Dim intHeight As Int16 = CShort((sizeC.Width / obTextbox.Width + 2) * sizeC.Height)
@@ -183,6 +184,7 @@ Public Class Pinwand
 
     Private Sub AusgewählteZielTextbox_MouseDown(sender As Object, e As MouseEventArgs) Handles AusgewählteZielTextbox.MouseDown
         AusgewählteZielTextbox.Focus()
+        RemoveHandler AusgewählteZielTextbox.MouseDown, AddressOf Tbx_MouseDown
         AddHandler AusgewählteZielTextbox.MouseDown, AddressOf Tbx_MouseDown
         RichTextBox_Eingabe.BackColor = Color.FromArgb(234, 192, 0)
     End Sub
@@ -377,11 +379,15 @@ Public Class Pinwand
             Me.Controls.Remove(AusgewählteZielTextbox)
             ' The index is looked up by name, so pin and name leave their lists at the same
             ' position.
-            Dim position As Integer = FindIndex(AusgewählteZielTextbox.Name.ToString.Trim)
+            Dim position As Integer = zettel.IndexOf(AusgewählteZielTextbox.Name.ToString.Trim)
+            If position < 0 Then Exit Try
+            Dim entfernterPin As PictureBox = pins(position)
             Me.Controls.Remove(pins(position))
             zettel.RemoveAt(position)
             pins.RemoveAt(position)
             RichTextBox_Eingabe.Text = ""
+            entfernterPin.Dispose()
+            AusgewählteZielTextbox.Dispose()
         Catch ex As Exception
 
         End Try
@@ -441,7 +447,8 @@ Public Class Pinwand
                 Catch ex As Exception
                     GoTo Anzeige
                 End Try
-                ' The title is reset to "Notizen" only when the Try block threw.
+                ' The title is reset to "Notizen" here and also when the Try block threw.
+                Me.Text = "Notizen"
                 Exit Sub
 
 Anzeige:
