@@ -32,14 +32,17 @@ Public Class SE_FormAusrüstung
             Fbcmd = New FbCommand(sql, FbCn)
             Fbcmd.Parameters.AddWithValue("@MISSION_NR", CStr(_eNR))
             Fbcmd.Parameters.AddWithValue("@BEZEICHNUNG", TextBox1.Text.ToString().Trim)
+            Dim gespeichert As Boolean = False
             Try
                 Fbcmd.ExecuteNonQuery()
+                gespeichert = True
             Catch ex As Exception
+                MsgBox("Fehler beim Speichern: " & ex.Message)
             End Try
             ' Reloads whether or not the insert succeeded, so the grid shows what the database
             ' holds.
             DgvEinsatzleiter_Initialize()
-            TextBox1.Text = ""
+            If gespeichert Then TextBox1.Text = ""
         End If
     End Sub
 
