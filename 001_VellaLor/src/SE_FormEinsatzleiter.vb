@@ -51,7 +51,8 @@ Public Class SE_FormEinsatzleiter
                 Try
                     Fbcmd.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    MsgBox("Fehler beim Beenden des bisherigen Einsatzleiters: " & ex.Message)
+                    Exit Sub
                 End Try
 
                 sql = "INSERT INTO EINSATZLEITER (MISSION_NR,NA_ME,TIME_FROM,PROCESSED_BY,PROCESSED_AT) VALUES (" & "'" & _eNR & "'," & "@NAME," & "'" & TextBox2.Text.ToString.Trim & "'," & "@USER," & "'" & Now & "'" & ")"
@@ -63,7 +64,8 @@ Public Class SE_FormEinsatzleiter
                 Try
                     Fbcmd.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    MsgBox("Fehler beim Speichern des neuen Einsatzleiters: " & ex.Message)
+                    Exit Sub
                 End Try
 
                 Dim dtDummy As Date = CDate(Now.ToString("dd.MM.yyyy HH:mm"))
