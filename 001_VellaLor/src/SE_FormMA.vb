@@ -81,8 +81,8 @@ Public Class SE_FormMA
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
-
-
+            MsgBox("Fehler beim Speichern: " & ex.Message)
+            Exit Sub
         End Try
 
 
