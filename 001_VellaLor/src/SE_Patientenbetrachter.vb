@@ -18,6 +18,8 @@ Public Class SE_Patientenbetrachter
             frm.TopMost = True
             frm.ShowDialog()
         Catch ex As Exception
+        Finally
+            frm.Dispose()
         End Try
     End Sub
 
