@@ -32,10 +32,10 @@ Public Class TextBoxDate1
         End Get
         Set(value As DateOrTimeFormat)
             m_DateOrTimeFormat = value
-            ' MaxLength follows the culture pattern length; "dd.MM.yyyy" allows 10 characters.
+            ' MaxLength for dates is the length of a full date in the culture pattern; "dd.MM.yyyy" allows 10 characters.
             ' Other values leave MaxLength unchanged.
             If value = VellaLor.DateOrTimeFormat.DateFormat Then
-                MaxLength = DateFormat.Length
+                MaxLength = Globalization.DateTimeFormatInfo.CurrentInfo.Calendar.MaxSupportedDateTime.ToString(DateFormat).Length
             ElseIf value = VellaLor.DateOrTimeFormat.TimeFormatLong Then
                 MaxLength = TimeFormatLong.Length
             ElseIf value = VellaLor.DateOrTimeFormat.TimeFormatShort Then
@@ -225,7 +225,7 @@ Public Class TextBoxDate1
             If Not CanInsert(Text) Or Not InsertFromClipBoard Then
                 Text = m_LastText
                 Refresh()
-                Dim lsMsg = "Werte können nicht eingefügt werden"
+                Dim lsMsg = InsertErrorMsg
                 Dim lsTitle = "einfügen über Clipboard"
                 If InsertErrorShow Then
                     MessageBox.Show(lsMsg, lsTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -246,12 +246,12 @@ Public Class TextBoxDate1
             Else
                 ' Builds the text as it would be after the paste. If everything is selected, the
                 ' clipboard text replaces it all.
-                Dim lwert As String = Text.Insert(SelectionStart, Clipboard.GetText)
+                Dim lwert As String = Text.Remove(SelectionStart, SelectionLength).Insert(SelectionStart, Clipboard.GetText)
                 If SelectionLength = Text.Length Then
                     lwert = Clipboard.GetText
                 End If
                 If Not CanInsert(lwert) Then
-                    Dim lsMsg = "Werte können nicht eingefügt werden"
+                    Dim lsMsg = InsertErrorMsg
                     Dim lsTitle = "einfügen über Clipboard"
                     e.Handled = True
                     If InsertErrorShow Then
@@ -274,13 +274,13 @@ Public Class TextBoxDate1
             If Not InsertFromClipBoard Then
                 e.Handled = True
             Else
-                Dim lwert As String = Text.Insert(SelectionStart, Clipboard.GetText)
+                Dim lwert As String = Text.Remove(SelectionStart, SelectionLength).Insert(SelectionStart, Clipboard.GetText)
                 If SelectionLength = Text.Length Then
                     lwert = Clipboard.GetText
                 End If
                 If Not CanInsert(lwert) Then
                     e.Handled = True
-                    Dim lsMsg = "Werte können nicht eingefügt werden"
+                    Dim lsMsg = InsertErrorMsg
                     Dim lsTitle = "einfügen über Clipboard"
                     e.Handled = True
                     If InsertErrorShow Then
@@ -383,6 +383,9 @@ Public Class TextBoxDate1
         ' Pads to exactly three parts. Missing ones become Nothing and are filled below, so "5"
         ' becomes day 5 of the current month and year.
         ReDim Preserve als(2)
+        If String.IsNullOrEmpty(als(0)) Then
+            Return False
+        End If
         If String.IsNullOrEmpty(als(2)) Then
             als(2) = DateTime.Today.Year.ToString
         End If
@@ -446,6 +449,9 @@ Public Class TextBoxDate1
             Return False
         End If
         ReDim Preserve als(2)
+        If String.IsNullOrEmpty(als(0)) Then
+            Return False
+        End If
         If String.IsNullOrEmpty(als(1)) Then
             als(1) = "00"
         End If
