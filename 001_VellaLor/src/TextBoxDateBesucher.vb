@@ -44,12 +44,13 @@ ComponentModel.CategoryAttribute("Darstellung")> Public Property DateOrTimeForma
             Return Me.m_DateOrTimeFormat
         End Get
         Set(ByVal value As DateOrTimeFormat)
-            ' MaxLength follows the culture pattern length. For example, "dd.MM.yyyy" allows 10
+            ' MaxLength follows the length of a two-digit day and month formatted with the culture
+            ' pattern. For example, "dd.MM.yyyy" allows 10
             ' characters, so changing the culture at runtime leaves the old limit until this is
             ' set again.
             Me.m_DateOrTimeFormat = value
             If value = DateOrTimeFormat.DateFormat Then
-                Me.MaxLength = Me.DateFormat.Length
+                Me.MaxLength = New Date(2000, 12, 28).ToString(Me.DateFormat).Length
             ElseIf value = DateOrTimeFormat.TimeFormatLong Then
                 Me.MaxLength = Me.TimeFormatLong.Length
             ElseIf value = DateOrTimeFormat.TimeFormatShort Then
@@ -235,7 +236,7 @@ ComponentModel.CategoryAttribute("Verhalten")> Public Property LeaveOnEnter() As
             If Not CanInsert(Text) Or Not InsertFromClipBoard Then
                 Text = m_LastText
                 Refresh()
-                Dim mInsertMsg = "Werte können nicht eingefügt werden"
+                Dim mInsertMsg = InsertErrorMsg
                 Dim Titel = "einfügen über Clipboard"
                 If InsertErrorShow Then
                     MessageBox.Show(mInsertMsg, Titel, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -258,11 +259,11 @@ ComponentModel.CategoryAttribute("Verhalten")> Public Property LeaveOnEnter() As
             End If
 
             ' The candidate is the clipboard text inserted at the caret, e.g. "12." with caret 3
-            ' plus "05.2024" gives "12.05.2024". A full selection is replaced instead.
-            Dim mString = Text.Insert(SelectionStart, Clipboard.GetText())
+            ' plus "05.2024" gives "12.05.2024". Any selected text is replaced.
+            Dim mString = Text.Remove(SelectionStart, SelectionLength).Insert(SelectionStart, Clipboard.GetText())
             If SelectionLength = Text.Length Then mString = Clipboard.GetText()
             If Not CanInsert(mString) Then
-                Dim mInsertMsg = "Werte können nicht eingefügt werden"
+                Dim mInsertMsg = InsertErrorMsg
                 Dim Titel = "einfügen über Clipboard"
                 e.Handled = True
                 If InsertErrorShow Then
@@ -289,11 +290,11 @@ ComponentModel.CategoryAttribute("Verhalten")> Public Property LeaveOnEnter() As
                 Return
             End If
 
-            Dim mString = Text.Insert(SelectionStart, Clipboard.GetText())
+            Dim mString = Text.Remove(SelectionStart, SelectionLength).Insert(SelectionStart, Clipboard.GetText())
             If SelectionLength = Text.Length Then mString = Clipboard.GetText()
             If Not CanInsert(mString) Then
                 e.Handled = True
-                Dim mInsertMsg = "Werte können nicht eingefügt werden"
+                Dim mInsertMsg = InsertErrorMsg
                 Dim Titel = "einfügen über Clipboard"
                 e.Handled = True
                 If InsertErrorShow Then
@@ -413,6 +414,11 @@ ComponentModel.CategoryAttribute("Verhalten")> Public Property LeaveOnEnter() As
             mString(2) = Date.Today.Year.ToString()
         End If
 
+        Dim mNumber As Integer
+        For i As Integer = 0 To 2
+            If (i <> 1 OrElse Not String.IsNullOrEmpty(mString(i))) AndAlso Not Integer.TryParse(mString(i), mNumber) Then Return False
+        Next
+
         ' Patterns starting with d are read day-first; all others are read month-first.
         If Me.DateFormat.ToLower().StartsWith("d") Then
             If String.IsNullOrEmpty(mString(1)) Then
@@ -459,6 +465,7 @@ ComponentModel.CategoryAttribute("Verhalten")> Public Property LeaveOnEnter() As
         If mString.GetUpperBound(0) > 2 Then Return False
         ReDim Preserve mString(2)
 
+        If String.IsNullOrEmpty(mString(0)) Then Return False
         If String.IsNullOrEmpty(mString(1)) Then mString(1) = "00"
         If String.IsNullOrEmpty(mString(2)) Then mString(2) = "00"
 
