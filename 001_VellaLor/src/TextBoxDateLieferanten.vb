@@ -45,6 +45,8 @@ Public Class TextBoxDateLieferanten
     Private m_InsertErrorShow As Boolean = True
     Private m_MouseDownRight As Boolean = False
     Private m_LastText As String
+    Private m_LastSelStart As Integer
+    Private m_LastSelLength As Integer
     Private m_Text As String
 #End Region
 
@@ -269,10 +271,12 @@ Public Class TextBoxDateLieferanten
     End Sub
 
     Protected Overrides Sub OnMouseDown(e As System.Windows.Forms.MouseEventArgs)
-        ' A right-button press may open the context menu with Paste. The current text is kept so
-        ' that OnTextChanged can put it back.
+        ' A right-button press may open the context menu with Paste. The current text and selection
+        ' are kept so that OnTextChanged can recognise a paste and put the text back.
         m_MouseDownRight = e.Button = Windows.Forms.MouseButtons.Right
         m_LastText = Text
+        m_LastSelStart = SelectionStart
+        m_LastSelLength = SelectionLength
         MyBase.OnMouseDown(e)
     End Sub
 
@@ -282,15 +286,16 @@ Public Class TextBoxDateLieferanten
     End Sub
 
     Protected Overrides Sub OnTextChanged(e As EventArgs)
-        ' A text change while the right button is down is treated as a paste from the context
+        ' A text change while the right button is down that equals the clipboard text put in place
+        ' of the selection is treated as a paste from the context
         ' menu. The flag is cleared first, so the Text assignment below, which re-enters this
         ' method, passes straight to the base and raises TextChanged for the restored text only.
-        If m_MouseDownRight Then
+        If m_MouseDownRight AndAlso System.Windows.Forms.Clipboard.ContainsText() AndAlso Text = m_LastText.Remove(m_LastSelStart, m_LastSelLength).Insert(m_LastSelStart, System.Windows.Forms.Clipboard.GetText()) Then
             m_MouseDownRight = False
             If Not CanInsert(Text) Or Not InsertFromClipBoard Then
                 Text = m_LastText
                 Refresh()
-                Dim msg As String = "Werte können nicht eingefügt werden"
+                Dim msg As String = InsertErrorMsg
                 Dim hdr As String = "einfügen über Clipboard"
                 If InsertErrorShow Then
                     MessageBox.Show(msg, hdr, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -314,15 +319,15 @@ Public Class TextBoxDateLieferanten
                 e.Handled = True
                 Return
             End If
-            ' The candidate is the clipboard text inserted at the caret. When all the text is
-            ' selected the paste replaces everything, so the candidate is the clipboard text
-            ' alone.
-            Dim insVal As String = Text.Insert(SelectionStart, System.Windows.Forms.Clipboard.GetText())
+            ' The candidate is the clipboard text inserted at the caret in place of the selection.
+            ' When all the text is selected the paste replaces everything, so the candidate is the
+            ' clipboard text alone.
+            Dim insVal As String = Text.Remove(SelectionStart, SelectionLength).Insert(SelectionStart, System.Windows.Forms.Clipboard.GetText())
             If SelectionLength = Text.Length Then
                 insVal = System.Windows.Forms.Clipboard.GetText()
             End If
             If Not CanInsert(insVal) Then
-                Dim msg As String = "Werte können nicht eingefügt werden"
+                Dim msg As String = InsertErrorMsg
                 Dim hdr As String = "einfügen über Clipboard"
                 e.Handled = True
                 If InsertErrorShow Then
@@ -352,13 +357,13 @@ Public Class TextBoxDateLieferanten
             If Not InsertFromClipBoard Then
                 e.Handled = True
             Else
-                Dim insVal As String = Text.Insert(SelectionStart, System.Windows.Forms.Clipboard.GetText())
+                Dim insVal As String = Text.Remove(SelectionStart, SelectionLength).Insert(SelectionStart, System.Windows.Forms.Clipboard.GetText())
                 If SelectionLength = Text.Length Then
                     insVal = System.Windows.Forms.Clipboard.GetText()
                 End If
                 If Not CanInsert(insVal) Then
                     e.Handled = True
-                    Dim msg As String = "Werte können nicht eingefügt werden"
+                    Dim msg As String = InsertErrorMsg
                     Dim hdr As String = "einfügen über Clipboard"
                     e.Handled = True
                     If InsertErrorShow Then
@@ -476,6 +481,14 @@ Public Class TextBoxDateLieferanten
         ' the empty checks below catch.
         If arrDate.GetUpperBound(0) > 2 Then Return False
         ReDim Preserve arrDate(2)
+        ' A year-first pattern is reordered to month, day, year here and back again before parsing.
+        Dim yearFirst As Boolean = DateFormat.ToLower.StartsWith("y")
+        If yearFirst Then arrDate = New String() {arrDate(1), arrDate(2), arrDate(0)}
+        ' Every part present must be a number that fits an Int32.
+        Dim partValue As Integer
+        For Each part As String In arrDate
+            If Not String.IsNullOrEmpty(part) AndAlso Not Int32.TryParse(part, partValue) Then Return False
+        Next
         ' The first part must be present; only the parts after it are completed.
         If String.IsNullOrEmpty(arrDate(0)) Then Return False
         'Jahr
@@ -526,6 +539,7 @@ Public Class TextBoxDateLieferanten
         End If
         ' The parts are joined with the culture separator and parsed with the current culture. The
         ' result in m_Date is what OnValidated displays.
+        If yearFirst Then arrDate = New String() {arrDate(2), arrDate(0), arrDate(1)}
         Dim strDate As String = String.Join(DateSeparator, arrDate)
         If DateTime.TryParse(strDate, m_Date) Then
             Return True
@@ -542,6 +556,11 @@ Public Class TextBoxDateLieferanten
         Dim arrTime() As String = Text.Split(TimeSeparator)
         If arrTime.GetUpperBound(0) > 2 Then Return False
         ReDim Preserve arrTime(2)
+        ' Every part present must be a number that fits an Int32.
+        Dim partValue As Integer
+        For Each part As String In arrTime
+            If Not String.IsNullOrEmpty(part) AndAlso Not Int32.TryParse(part, partValue) Then Return False
+        Next
         ' The hour is required. Missing minutes and seconds become "00", so "7" is read as
         ' 7:00:00.
         If String.IsNullOrEmpty(arrTime(0)) Then Return False
