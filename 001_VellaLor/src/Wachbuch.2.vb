@@ -63,7 +63,7 @@ Partial Class Wachbuch
             If Me.ChBx3.Enabled = True Then Me.ChBx3.Checked = False
             ' Only the row for this device's first address gets the station number.
             ' intArbeitsplatz and the customer grid change only after the update succeeds. A
-            ' failure is silent and keeps the old number.
+            ' failure is reported, unchecks this box and keeps the old number.
             sql = "UPDATE WORK_STATION_DEF SET WORK_STAT_NB = 1 WHERE DEVICE_IP = @DEVICE_IP"
             Fbcmd = New FirebirdSql.Data.FirebirdClient.FbCommand(sql, FbCn)
             Fbcmd.Parameters.AddWithValue("@DEVICE_IP", Addresslist(0).ToString)
@@ -72,6 +72,10 @@ Partial Class Wachbuch
                 intArbeitsplatz = 1
                 Call DgvKundenBezug_Initialize(intArbeitsplatz)
             Catch ex As Exception
+                sender.Checked = False
+                If Me.ChBx2.Enabled = True Then Me.ChBx2.Checked = (intArbeitsplatz = 2)
+                If Me.ChBx3.Enabled = True Then Me.ChBx3.Checked = (intArbeitsplatz = 3)
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
@@ -87,6 +91,10 @@ Partial Class Wachbuch
                 intArbeitsplatz = 2
                 Call DgvKundenBezug_Initialize(intArbeitsplatz)
             Catch ex As Exception
+                sender.Checked = False
+                If Me.ChBx1.Enabled = True Then Me.ChBx1.Checked = (intArbeitsplatz = 1)
+                If Me.ChBx3.Enabled = True Then Me.ChBx3.Checked = (intArbeitsplatz = 3)
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
@@ -98,10 +106,13 @@ Partial Class Wachbuch
             Try
                 FbDa.Fill(dtRows)
             Catch ex As Exception
+                sender.Checked = False
+                MsgBox(ex.Message)
+                Exit Sub
             End Try
             ' Two stations without an end time means another station is still open, so taking over
-            ' all customers needs confirmation. If the query fails, the table stays empty and no
-            ' warning appears.
+            ' all customers needs confirmation. If the query fails, the error is shown and this box
+            ' is unchecked again.
             If dtRows.Rows.Count = 2 Then
                 If MessageBox.Show("Wenn Sie die Überwachung aller Arbeitsplätze übernehmen wollen," & vbNewLine _
                                    & "muss der andere Arbeitsplatz das Wachbuch schliessen" & vbNewLine _
@@ -116,8 +127,8 @@ Partial Class Wachbuch
                     ' On No, this box is unchecked again and the enabled boxes 1 and 2 are set
                     ' back before leaving, so the station number in the database is not changed.
                     sender.Checked = False
-                    If Me.ChBx1.Enabled = True Then Me.ChBx1.Checked = True
-                    If Me.ChBx2.Enabled = True Then Me.ChBx2.Checked = True
+                    If Me.ChBx1.Enabled = True Then Me.ChBx1.Checked = (intArbeitsplatz = 1)
+                    If Me.ChBx2.Enabled = True Then Me.ChBx2.Checked = (intArbeitsplatz = 2)
                     Exit Sub
                 End If
             End If
@@ -133,6 +144,10 @@ Partial Class Wachbuch
                 intArbeitsplatz = 3
                 Call DgvKundenBezug_Initialize(intArbeitsplatz)
             Catch ex As Exception
+                sender.Checked = False
+                If Me.ChBx1.Enabled = True Then Me.ChBx1.Checked = (intArbeitsplatz = 1)
+                If Me.ChBx2.Enabled = True Then Me.ChBx2.Checked = (intArbeitsplatz = 2)
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
@@ -171,6 +186,7 @@ Partial Class Wachbuch
                 ' Every row gets its cell 2 color back from cell 3. This unmarks all customers, so
                 ' the counter is set to 0 to match.
                 .Rows(i).Cells(2).Style.BackColor = .Rows(i).Cells(3).Style.BackColor
+                If .Rows(i).DefaultCellStyle.BackColor = Color.Red Then .Rows(i).DefaultCellStyle.BackColor = .Rows(i).Cells(3).Style.BackColor
             Next
             .ClearSelection()
         End With
@@ -268,6 +284,9 @@ Partial Class Wachbuch
 
         ' - - - K O N T A K T - - -
         intCountSelectedRowsKundenbezug = 0
+        For i = 0 To Me.DgvKundenBezug.Rows.Count - 1
+            If Me.DgvKundenBezug.Rows(i).Cells(2).Style.BackColor = Color.Red Then intCountSelectedRowsKundenbezug += 1
+        Next
         With Me.DgvKundenKontakt
             .DataSource = Nothing
             .BorderStyle = BorderStyle.Fixed3D
@@ -326,9 +345,9 @@ Partial Class Wachbuch
         DgvKundenBezug.ClearSelection()
         With Me.DgvKundenBezug
             If blNeuerEinsatz = True Then
-                ' For a new operation, a second pick is refused once the list already holds a
-                ' one-character entry.
-                If TbxKundenliste.Text.Length = 1 Then
+                ' For a new operation, a second pick is refused once the list already holds an
+                ' entry.
+                If TbxKundenliste.Text.Length > 0 Then
                     MsgBox("Nur ein Kundenbezug möglich")
                     Exit Sub
                 End If
@@ -403,9 +422,9 @@ Partial Class Wachbuch
 
         sender.clearselection()
 
-        ' The filter gets the cell 13 value of the clicked row, not the whole list, together with
-        ' the flag.
-        RowFilter_setzen(blFiltersetzen, DgvKundenBezug.Rows.Item(intRowKundenbezug).Cells.Item(13).Value.ToString)
+        ' With the flag set, the filter gets the single listed value; otherwise it gets the cell 13
+        ' value of the clicked row, together with the flag.
+        RowFilter_setzen(blFiltersetzen, If(blFiltersetzen And TbxKundenliste.Text.Length > 0, TbxKundenliste.Text, DgvKundenBezug.Rows.Item(intRowKundenbezug).Cells.Item(13).Value.ToString))
         RdbtnZurücksetzen_Anzeige_prüfen()
 
     End Sub
