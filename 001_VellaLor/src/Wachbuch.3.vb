@@ -98,7 +98,7 @@ Partial Friend Class Wachbuch
                 .EndEdit()
             End With
 
-            ' The object-info query below reads intKdNrWachbuch, which is updated only when
+            ' intKdNrWachbuch is updated only when
             ' contacts were shown for KdNr.
             intKdNrWachbuch = KdNr
         Catch ex As Exception
@@ -114,13 +114,12 @@ Partial Friend Class Wachbuch
                 FbDaCUST_OBJ_INFOS = New FbDataAdapter(sql, FbCn)
                 ' The number is passed as a parameter, so no quoting is needed here, unlike
                 ' strFilter.
-                FbDaCUST_OBJ_INFOS.SelectCommand.Parameters.AddWithValue("@KdNr", intKdNrWachbuch)
+                FbDaCUST_OBJ_INFOS.SelectCommand.Parameters.AddWithValue("@KdNr", KdNr)
                 Try
-                    ' A failed query leaves the table empty, which ends in the "Keine
-                    ' Objekt-Informationen" entry.
+                    ' A failed query is passed on and its message is shown in the list.
                     FbDaCUST_OBJ_INFOS.Fill(tblObjInfos)
                 Catch ex As Exception
-
+                    Throw
                 End Try
                 ' The list is filled only if some fetched row also matches KdNr. The loop then
                 ' adds every fetched row, not just RowsFound, in TXT order.
@@ -154,7 +153,8 @@ Partial Friend Class Wachbuch
                 End With
             End If
         Catch ex As Exception
-
+            LbxObjInfos.Items.Clear()
+            LbxObjInfos.Items.Add(ex.Message)
         End Try
 
         'Filter Sonderzutritt
