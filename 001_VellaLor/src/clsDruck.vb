@@ -61,6 +61,7 @@ Public Class clsDruck
 
 
             If druckOptionen.ShowDialog() <> DialogResult.OK Then
+                druckOptionen.Dispose()
                 Return ' Cancel printing if the DruckOptionen dialog is canceled
             End If
 
@@ -89,6 +90,7 @@ Public Class clsDruck
             PrintAllRows = druckOptionen.PrintAllRows
             FitToPageWidth = druckOptionen.FitToPageWidth
             SelectedColumns = druckOptionen.GetSelectedColumns()
+            druckOptionen.Dispose()
 
             RowsPerPage = 0
 
@@ -108,7 +110,9 @@ Public Class clsDruck
             PrintDoc.PrintController = Nothing
 
             ' Printing only starts if the preview dialog returns OK.
-            If printPreviewDialog.ShowDialog <> DialogResult.OK Then Return
+            Dim previewResult As DialogResult = printPreviewDialog.ShowDialog
+            printPreviewDialog.Dispose()
+            If previewResult <> DialogResult.OK Then Return
 
             ' Print document. Mono's preview leaves its preview controller on the document, so the
             ' printer's controller is set again here.
@@ -210,6 +214,7 @@ Public Class clsDruck
                         Next
                     Catch ex As Exception
                         ' Calculate total width for all columns if the index is invalid
+                        sumWidth = 0
 
                         For j = 0 To dgv.Columns.Count - 1
                             sumWidth += e.Graphics.MeasureString(dgv.Columns(j).HeaderText, dgv.Columns(j).InheritedStyle.Font).Width + 11
@@ -368,28 +373,31 @@ Public Class clsDruck
                                 e.Graphics.DrawImage(img, x)
                             Catch ex As Exception
                             End Try
+                            img.Dispose()
                         Catch ex As Exception
                         End Try
                         Try
                             img = CType(System.Drawing.Image.FromFile(strStammverzeichnis & "Bild 001.gif"), Bitmap)
-                            If img.Height <= 100 Then maxHeight = img.Height
-                            If img.Width <= 100 Then maxWidth = img.Width
+                            If img.Height <= 100 Then maxHeight = img.Height Else maxHeight = 100.0
+                            If img.Width <= 100 Then maxWidth = img.Width Else maxWidth = 100.0
                             Try
                                 x = New RectangleF(e.MarginBounds.Left + 110, e.MarginBounds.Top - 15, maxWidth, maxHeight)
                                 e.Graphics.DrawImage(img, x)
                             Catch ex As Exception
                             End Try
+                            img.Dispose()
                         Catch ex As Exception
                         End Try
                         Try
                             img = CType(System.Drawing.Image.FromFile(strStammverzeichnis & "Bild 002.gif"), Bitmap)
-                            If img.Height <= 100 Then maxHeight = img.Height
-                            If img.Width <= 100 Then maxWidth = img.Width
+                            If img.Height <= 100 Then maxHeight = img.Height Else maxHeight = 100.0
+                            If img.Width <= 100 Then maxWidth = img.Width Else maxWidth = 100.0
                             Try
                                 x = New RectangleF(e.MarginBounds.Left + 220, e.MarginBounds.Top - 15, maxWidth, maxHeight)
                                 e.Graphics.DrawImage(img, x)
                             Catch ex As Exception
                             End Try
+                            img.Dispose()
                         Catch ex As Exception
                         End Try
 
@@ -571,10 +579,12 @@ Public Class clsDruck
                     ' Comparison is by exact type, so a subclass of these column types matches no
                     ' branch and only its border is drawn.
                     If ColumnTypes(j) Is GetType(DataGridViewTextBoxColumn) OrElse ColumnTypes(j) Is GetType(DataGridViewLinkColumn) Then
-                        e.Graphics.DrawString(DBCell.Value.ToString,
-                        DBCell.InheritedStyle.Font,
-                        New SolidBrush(DBCell.InheritedStyle.ForeColor),
-                        New RectangleF(ColumnLefts(j), Top, ColumnWidths(j), CellHeight), StrFormat)
+                        Using cellBrush As New SolidBrush(DBCell.InheritedStyle.ForeColor)
+                            e.Graphics.DrawString(DBCell.Value.ToString,
+                            DBCell.InheritedStyle.Font,
+                            cellBrush,
+                            New RectangleF(ColumnLefts(j), Top, ColumnWidths(j), CellHeight), StrFormat)
+                        End Using
 
                     ElseIf ColumnTypes(j) Is GetType(DataGridViewButtonColumn) Then
                         ' One shared control is resized and drawn to a bitmap for every cell of
@@ -584,6 +594,7 @@ Public Class clsDruck
                         Dim btnBmp As New Bitmap(CellButton.Width, CellButton.Height)
                         CellButton.DrawToBitmap(btnBmp, New Rectangle(0, 0, btnBmp.Width, btnBmp.Height))
                         e.Graphics.DrawImage(btnBmp, New Point(ColumnLefts(j), Top))
+                        btnBmp.Dispose()
 
                     ElseIf ColumnTypes(j) Is GetType(DataGridViewCheckBoxColumn) Then
                         ' The checkbox is centred in the cell, for example a 60 by 30 cell gives
@@ -599,6 +610,8 @@ Public Class clsDruck
                         CInt((chkBmp.Height - CellCheckBox.Height) / 2),
                         CellCheckBox.Width, CellCheckBox.Height))
                         e.Graphics.DrawImage(chkBmp, New Point(ColumnLefts(j), Top))
+                        tmpGraphics.Dispose()
+                        chkBmp.Dispose()
 
                     ElseIf ColumnTypes(j) Is GetType(DataGridViewComboBoxColumn) Then
                         ' The text is drawn over the rendered combo box and stops 16 short of the
@@ -607,6 +620,7 @@ Public Class clsDruck
                         Dim cmbBmp As New Bitmap(CellComboBox.Width, CellComboBox.Height)
                         CellComboBox.DrawToBitmap(cmbBmp, New Rectangle(0, 0, cmbBmp.Width, cmbBmp.Height))
                         e.Graphics.DrawImage(cmbBmp, New Point(ColumnLefts(j), Top))
+                        cmbBmp.Dispose()
                         e.Graphics.DrawString(DBCell.Value.ToString,
                         DBCell.InheritedStyle.Font,
                         New SolidBrush(DBCell.InheritedStyle.ForeColor),
@@ -682,6 +696,7 @@ Public Class clsDruck
         Dim Result As SizeF = g.MeasureString(Text, f)
         g.Dispose()
         bmp.Dispose()
+        f.Dispose()
         Return Result
     End Function
 End Class
