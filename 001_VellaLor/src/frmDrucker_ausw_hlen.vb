@@ -186,11 +186,13 @@ Public Class frmDrucker_auswählen
 
         Next
 
-        ChLbxPrinter.SetItemCheckState(j, CheckState.Checked)
+        If ChLbxPrinter.Items.Count > 0 Then
+            ChLbxPrinter.SetItemCheckState(j, CheckState.Checked)
 
-        strStandardDrucker = ChLbxPrinter.Items(j).ToString
+            strStandardDrucker = ChLbxPrinter.Items(j).ToString
 
-        Tbx2.Text = ChLbxPrinter.Items(j).ToString
+            Tbx2.Text = ChLbxPrinter.Items(j).ToString
+        End If
 
         Call HintergrundFarbe_anpassen(Me)
 
