@@ -106,8 +106,8 @@ Public Class clsAufloesung
                         ctrl3.Height = r.Height / formCH
 
                         '----------- Anzeigewerte -------------------------
-                        If TypeOf ctrl2 Is GroupBox Then
-                            For Each ctrl4 In ctrl2.Controls
+                        If TypeOf ctrl3 Is Panel Then
+                            For Each ctrl4 In ctrl3.Controls
                                 r = htControls(ctrl4.Name)
                                 ctrl4.Left = r.Left / formCW
                                 ctrl4.Top = r.Top / formCH
@@ -197,8 +197,8 @@ Public Class clsAufloesung
                             '-------------------------------------------------------------
                             '>>
                             If TypeOf ctrl3 Is TabControl Then
-                                ' For a nested TabControl, its pages are scaled, then a GroupBox
-                                ' on one of those pages.
+                                ' For a nested TabControl, its pages are scaled, then the controls
+                                ' on each of those pages.
                                 For Each ctrl4 In ctrl3.Controls
                                     r = htControls(ctrl4.Name)
                                     ctrl4.Left = r.Left / formCW
@@ -206,7 +206,7 @@ Public Class clsAufloesung
                                     ctrl4.Width = r.Width / formCW
                                     ctrl4.Height = r.Height / formCH
                                     ctrl4.Refresh()
-                                    If TypeOf ctrl4 Is GroupBox Then
+                                    If TypeOf ctrl4 Is TabPage Then
                                         For Each ctrl2 In ctrl4.Controls
                                             r = htControls(ctrl2.Name)
                                             ctrl2.Left = r.Left / formCW
@@ -339,12 +339,10 @@ Public Class clsAufloesung
                         End Try
                         'In a tab there is just one control, which is groupbox or panel
                         For Each ctrl3 In ctrl2.Controls
-                            If ctrl3.Name IsNot "GbxLiter" Then
-                                Try
-                                    htControls.Add(ctrl3.Name, New Drawing.Rectangle(ctrl3.Location, ctrl3.Size))
-                                Catch ex As Exception
-                                End Try
-                            End If
+                            Try
+                                htControls.Add(ctrl3.Name, New Drawing.Rectangle(ctrl3.Location, ctrl3.Size))
+                            Catch ex As Exception
+                            End Try
                             'GroupBox
                             If TypeOf ctrl3 Is GroupBox Then
                                 For Each ctrl4 In ctrl3.Controls
