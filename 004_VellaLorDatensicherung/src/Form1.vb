@@ -67,12 +67,13 @@ Public Class Form1
             End Try
         End If
 
-        ' The "Vor" backup is taken before any rows move and the "Nach" backup after. Backup
-        ' errors are caught, so archiving still runs when this backup failed.
+        ' The "Vor" backup is taken before any rows move and the "Nach" backup after. If this
+        ' backup fails, the run ends before any rows move.
         Try
             Back_up(strStammverzeichnis, "Vor")
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            End
         End Try
 
         ' Each archive step runs on its own thread but is joined at once, so the steps run
@@ -123,7 +124,7 @@ Public Class Form1
             Try
                 .Execute()
             Catch ex As Exception
-
+                Throw
             End Try
 
         End With
@@ -236,8 +237,12 @@ Public Class Form1
         ' Creating the builder attaches it to the adapter, which gives Update its generated
         ' INSERT; the object is not used further.
         FbCb = New FbCommandBuilder(FB_da_cl_Guardbbok_a)
+        Dim FbTx As FbTransaction = Nothing
         Try
             ' DB updaten ############################################################
+            FbTx = FbCn.BeginTransaction()
+            FB_da_cl_Guardbbok_a.SelectCommand.Transaction = FbTx
+            FB_da_cl_Guardbbok.SelectCommand.Transaction = FbTx
             FB_da_cl_Guardbbok_a.Update(FB_dt_cl_Guardbbok_a)
 
             ' The archive Update runs first; if it throws, the Catch skips these deletes, so
@@ -256,13 +261,19 @@ Public Class Form1
             Try
                 FB_da_cl_Guardbbok.Update(FB_dt_cl_Guardbbok)
             Catch ex As Exception
-
+                Throw
             End Try
-
+            FbTx.Commit()
 
             '########################################################################
         Catch ex As Exception
-
+            If FbTx IsNot Nothing Then
+                Try
+                    FbTx.Rollback()
+                Catch
+                End Try
+            End If
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -330,8 +341,12 @@ Public Class Form1
             Exit Sub
         End Try
         FbCb = New FbCommandBuilder(FB_da_Email_a)
+        Dim FbTx As FbTransaction = Nothing
         Try
             ' DB updaten ############################################################
+            FbTx = FbCn.BeginTransaction()
+            FB_da_Email_a.SelectCommand.Transaction = FbTx
+            FB_da_Email.SelectCommand.Transaction = FbTx
             FB_da_Email_a.Update(FB_dt_Email_a)
 
             For i = 0 To FB_dt_Email.Rows.Count - 1
@@ -344,12 +359,20 @@ Public Class Form1
             Try
                 FB_da_Email.Update(FB_dt_Email)
             Catch ex As Exception
-
+                Throw
             End Try
+            FbTx.Commit()
 
 
             '########################################################################
         Catch ex As Exception
+            If FbTx IsNot Nothing Then
+                Try
+                    FbTx.Rollback()
+                Catch
+                End Try
+            End If
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -415,8 +438,12 @@ Public Class Form1
         End Try
 
         FbCb = New FbCommandBuilder(FB_da_CUST_NOTES_a)
+        Dim FbTx As FbTransaction = Nothing
         Try
             ' DB updaten ############################################################
+            FbTx = FbCn.BeginTransaction()
+            FB_da_CUST_NOTES_a.SelectCommand.Transaction = FbTx
+            FB_da_CUST_NOTES.SelectCommand.Transaction = FbTx
             FB_da_CUST_NOTES_a.Update(FB_dt_CUST_NOTES_a)
 
             For i = 0 To FB_dt_CUST_NOTES.Rows.Count - 1
@@ -429,12 +456,20 @@ Public Class Form1
             Try
                 FB_da_CUST_NOTES.Update(FB_dt_CUST_NOTES)
             Catch ex As Exception
-
+                Throw
             End Try
+            FbTx.Commit()
 
 
             '########################################################################
         Catch ex As Exception
+            If FbTx IsNot Nothing Then
+                Try
+                    FbTx.Rollback()
+                Catch
+                End Try
+            End If
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -495,8 +530,12 @@ Public Class Form1
         End Try
 
         FbCb = New FbCommandBuilder(FB_da_MAIL_ATTACHMENTS_a)
+        Dim FbTx As FbTransaction = Nothing
         Try
             ' DB updaten ############################################################
+            FbTx = FbCn.BeginTransaction()
+            FB_da_MAIL_ATTACHMENTS_a.SelectCommand.Transaction = FbTx
+            FB_da_MAIL_ATTACHMENTS.SelectCommand.Transaction = FbTx
             FB_da_MAIL_ATTACHMENTS_a.Update(FB_dt_MAIL_ATTACHMENTS_a)
 
             For i = 0 To FB_dt_MAIL_ATTACHMENTS.Rows.Count - 1
@@ -509,10 +548,18 @@ Public Class Form1
             Try
                 FB_da_MAIL_ATTACHMENTS.Update(FB_dt_MAIL_ATTACHMENTS)
             Catch ex As Exception
-
+                Throw
             End Try
+            FbTx.Commit()
             '########################################################################
         Catch ex As Exception
+            If FbTx IsNot Nothing Then
+                Try
+                    FbTx.Rollback()
+                Catch
+                End Try
+            End If
+            MsgBox(ex.Message)
         End Try
 
     End Sub
