@@ -89,6 +89,7 @@ Public Class TextboxDatumTests
     <InlineData(DateOrTimeFormat.Time, "24")>
     <InlineData(DateOrTimeFormat.DateFormat, ".3")>
     <InlineData(DateOrTimeFormat.Time, ":30")>
+    <InlineData(DateOrTimeFormat.DateFormat, "9999999999")>
     Public Sub Formatfehler_meldet_das_Ereignis_und_lässt_den_Text(format As DateOrTimeFormat, eingabe As String)
         Dim meldung As String = Nothing
         AddHandler tbx.FormatError, Sub(s, e) meldung = e.ErrorMessage
@@ -101,16 +102,61 @@ Public Class TextboxDatumTests
         Dim meldung As String = Nothing
         AddHandler tbx.InsertError, Sub(s, e) meldung = e.ErrorMessage
         tbx.Text = "01.01.2024"
+        tbx.SelectAll()
+        Clipboard.SetText("abc")
         tbx.Rechtsklick()
         tbx.Text = "abc"
         Assert.Equal("01.01.2024", tbx.Text)
         Assert.Equal("Werte können nicht eingefügt werden", meldung)
 
         meldung = Nothing
+        tbx.SelectAll()
+        Clipboard.SetText("15.03.2025")
         tbx.Rechtsklick()
         tbx.Text = "15.03.2025"
         Assert.Equal("15.03.2025", tbx.Text)
         Assert.Null(meldung)
+
+        ' Löschen über das Kontextmenü ist kein Einfügen.
+        tbx.SelectAll()
+        tbx.Rechtsklick()
+        tbx.SelectedText = ""
+        Assert.Equal("", tbx.Text)
+        Assert.Null(meldung)
+    End Sub
+
+    <Fact>
+    Public Sub Einfügen_ersetzt_die_Auswahl_und_meldet_den_eigenen_Text()
+        Dim meldung As String = Nothing
+        AddHandler tbx.InsertError, Sub(s, e) meldung = e.ErrorMessage
+        tbx.DateOrTimeFormat = DateOrTimeFormat.DateFormat
+        tbx.Text = "01.01.2024"
+        tbx.Select(6, 4)
+        Clipboard.SetText("2025")
+        tbx.UmschaltEinfg()
+        Assert.Null(meldung)
+
+        tbx.InsertErrorMsg = "Kein Datum"
+        Clipboard.SetText("12:30")
+        tbx.UmschaltEinfg()
+        Assert.Equal("Kein Datum", meldung)
+    End Sub
+
+    <Fact>
+    Public Sub Andere_Kulturen_geben_volle_Länge_und_das_Jahr_zuerst()
+        Dim meldung As String = Nothing
+        AddHandler tbx.FormatError, Sub(s, e) meldung = e.ErrorMessage
+        Try
+            Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
+            tbx.DateOrTimeFormat = DateOrTimeFormat.DateFormat
+            Assert.Equal(10, tbx.MaxLength)
+
+            Thread.CurrentThread.CurrentCulture = New CultureInfo("ja-JP")
+            Assert.Equal("2024/03/05", Eingeben(DateOrTimeFormat.DateFormat, "2024/3/5"))
+            Assert.Null(meldung)
+        Finally
+            Thread.CurrentThread.CurrentCulture = New CultureInfo("de-DE")
+        End Try
     End Sub
 
     <Fact>

@@ -19,11 +19,11 @@ Public Class TextBoxDate
         End Get
         Set(value As DateOrTimeFormat)
             m_DateOrTimeFormat = value
-            ' MaxLength is the length of the culture pattern, so "dd.MM.yyyy" allows 10
-            ' characters. It is read only when this property is set, so a later culture change
+            ' MaxLength is the length of a full date in the culture pattern, so "dd.MM.yyyy" allows
+            ' 10 characters. It is read only when this property is set, so a later culture change
             ' does not update it.
             If value = DateOrTimeFormat.DateFormat Then
-                MaxLength = DateFormat.Length
+                MaxLength = Globalization.DateTimeFormatInfo.CurrentInfo.Calendar.MaxSupportedDateTime.ToString(DateFormat).Length
             ElseIf value = DateOrTimeFormat.TimeFormatLong Then
                 MaxLength = TimeFormatLong.Length
             ElseIf value = DateOrTimeFormat.TimeFormatShort Then
@@ -203,7 +203,7 @@ Public Class TextBoxDate
     Private m_FormatErrorShow As Boolean = True
     Private m_FormatErrorShown As Boolean = False ' flag, ob validating schon einen Fehler ausgab
     Private m_FormatErrorMsg As String = "Ungültige Eingabe"
-    Private m_InsertErrorMsg As String = "Wert kann nicht eingefügt werden"
+    Private m_InsertErrorMsg As String = "Werte können nicht eingefügt werden"
     Private m_InsertErrorShow As Boolean = True
     Protected Overrides Sub OnEnter(e As System.EventArgs)
         ' Remembers the normal colour so OnLeave can restore it after the focus colour.
@@ -225,6 +225,7 @@ Public Class TextBoxDate
     ' Einfügung von rechts über Maus
     Private m_MouseDownRight As Boolean = False
     Private m_LastText As String
+    Private m_LastSelStart, m_LastSelLength As Integer
     Private m_Text As String
     ' mouse...
     Protected Overrides Sub OnMouseDown(e As System.Windows.Forms.MouseEventArgs)
@@ -233,6 +234,7 @@ Public Class TextBoxDate
         ' Snapshot taken before a context-menu paste can change the text, so a rejected paste can
         ' be rolled back.
         m_LastText = Text
+        m_LastSelStart = SelectionStart : m_LastSelLength = SelectionLength
         MyBase.OnMouseDown(e)
     End Sub
     Protected Overrides Sub OnMouseUp(mevent As System.Windows.Forms.MouseEventArgs)
@@ -241,8 +243,9 @@ Public Class TextBoxDate
     End Sub
     ' Einfügen über Rechtsklick und Menu
     Protected Overrides Sub OnTextChanged(e As System.EventArgs)
-        ' A text change while the right button is flagged counts as a paste from the context menu.
-        If m_MouseDownRight Then
+        ' A text change while the right button is flagged counts as a paste from the context menu
+        ' when it equals the clipboard text put in place of the selection.
+        If m_MouseDownRight AndAlso Clipboard.ContainsText() AndAlso Text = m_LastText.Remove(m_LastSelStart, m_LastSelLength).Insert(m_LastSelStart, Clipboard.GetText) Then
             ' Cleared before Text is reset, so the rollback re-enters this method without being
             ' checked again.
             m_MouseDownRight = False
@@ -251,7 +254,7 @@ Public Class TextBoxDate
                 ' wie bei Import aus Excel
                 Text = m_LastText
                 Refresh()
-                Const mText As String = "Werte können nicht eingefügt werden"
+                Dim mText As String = InsertErrorMsg
                 Const mCaption As String = "einfügen über Clipboard"
                 If InsertErrorShow Then
                     MessageBox.Show(mText, mCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -275,13 +278,13 @@ Public Class TextBoxDate
                 e.SuppressKeyPress = True
                 Exit Sub
             Else
-                ' The candidate is the current text with the clipboard inserted at the caret. Only
-                ' a selection covering the whole text is treated as replaced.
-                Dim s As String = Me.Text.Insert(Me.SelectionStart, Clipboard.GetText)
+                ' The candidate is the current text with the clipboard inserted at the caret in
+                ' place of the selection.
+                Dim s As String = Me.Text.Remove(Me.SelectionStart, Me.SelectionLength).Insert(Me.SelectionStart, Clipboard.GetText)
                 ' replace selected text
                 If Me.SelectionLength = Me.Text.Length Then s = Clipboard.GetText
                 If Not CanInsert(s) Then
-                    Const mText As String = "Werte können nicht eingefügt werden"
+                    Dim mText As String = InsertErrorMsg
                     Const mCaption As String = "einfügen über Clipboard"
                     e.SuppressKeyPress = True
                     If InsertErrorShow Then
@@ -405,10 +408,14 @@ Public Class TextBoxDate
         End If
         ' Pads the array to three elements. Missing parts are Nothing and are filled in below.
         ReDim Preserve DateArray(2)
+        ' A year-first pattern is reordered to month, day, year here and back again before parsing.
+        Dim JahrZuerst As Boolean = DateFormat.ToLower.StartsWith("y")
+        If JahrZuerst Then DateArray = {DateArray(1), DateArray(2), DateArray(0)}
         If String.IsNullOrEmpty(DateArray(0)) Then Return False
+        If Array.Exists(DateArray, Function(p) Not String.IsNullOrEmpty(p) AndAlso Not Integer.TryParse(p, Nothing)) Then Return False
         If String.IsNullOrEmpty(DateArray(2)) Then DateArray(2) = Date.Today.Year.ToString
-        ' A pattern starting with "d" is read as day first. Every other pattern is read as month
-        ' first.
+        ' A pattern starting with "d" is read as day first. Every other pattern, a reordered
+        ' year-first one too, is read as month first.
         If DateFormat.ToLower.StartsWith("d") Then ' first Day...
             If String.IsNullOrEmpty(DateArray(1)) Then DateArray(1) = Date.Today.Month.ToString
             ' This only checks the rough range 1 to 31. Whether the day exists in that month is
@@ -442,6 +449,7 @@ Public Class TextBoxDate
         End If
         ' date TryParse
 
+        If JahrZuerst Then DateArray = {DateArray(2), DateArray(0), DateArray(1)}
         Dim s As String = String.Join(DateSeparator, DateArray)
         ' Parsed with the current culture. On success m_Date holds the value that OnValidated
         ' writes back.
@@ -460,6 +468,7 @@ Public Class TextBoxDate
         End If
         ReDim Preserve DateArray(2)
         If String.IsNullOrEmpty(DateArray(0)) Then Return False
+        If Array.Exists(DateArray, Function(p) Not String.IsNullOrEmpty(p) AndAlso Not Integer.TryParse(p, Nothing)) Then Return False
         ' Missing minutes or seconds become zero, so "8" is checked as "8:00:00" when the
         ' separator is ':'.
         If String.IsNullOrEmpty(DateArray(1)) Then DateArray(1) = "00"
