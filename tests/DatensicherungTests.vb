@@ -35,6 +35,24 @@ Public Class DatensicherungTests
     End Sub
 
     <Fact>
+    Public Sub Ohne_Sicherung_davor_lagert_der_Job_nichts_aus()
+        Dim ordner As String = NeueDatenbank()
+        Using cmd As New FbCommand("EXECUTE BLOCK AS DECLARE I INTEGER = 0; BEGIN WHILE (I < 503) DO BEGIN " &
+                                   "INSERT INTO GUARD_BOOK (DISPONENT) VALUES (:I); I = I + 1; END END", FbCn)
+            cmd.ExecuteNonQuery()
+        End Using
+        ' Eine Datei, wo der Ordner der Sicherungen hin soll: die Sicherung davor scheitert.
+        IO.File.WriteAllText(ordner & "Scheduler Sicherung", "")
+        Using job = Starten(ordner, "0")
+            ' Er wartet auf die Bestätigung seiner Meldung.
+            Assert.False(job.WaitForExit(8000))
+            job.Kill()
+        End Using
+        Assert.Equal(503, CInt(Wert("SELECT COUNT(*) FROM GUARD_BOOK")))
+        Assert.Equal(0, CInt(Wert("SELECT COUNT(*) FROM GUARD_BOOK_ARCHIV")))
+    End Sub
+
+    <Fact>
     Public Sub Auf_einem_Arbeitsplatz_verweigert_der_Job_die_Arbeit()
         Dim ordner As String = NeueDatenbank()
         Using job = Starten(ordner, "1")

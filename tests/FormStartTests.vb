@@ -51,6 +51,31 @@ Public Class FormStartTests
     End Sub
 
     <Fact>
+    Public Sub Passwort_vergessen_ohne_hinterlegte_Frage_meldet_ungültige_Eingaben()
+        NeueDatenbank()
+        Dim frm = Anmelden("", "")
+        Dim link = frm.LlblPasswortVergessen
+        Dim meldungen As New List(Of String), gesendet As Boolean = False
+        MitDialogen(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))}),
+                    Sub(f)
+                        Dim pv = TryCast(f, PasswortVergessen)
+                        If pv Is Nothing Then
+                            meldungen.Add(CStr(If(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f), f.Text)))
+                            f.Close()
+                        ElseIf gesendet Then
+                            pv.Close()
+                        Else
+                            gesendet = True
+                            pv.CbxKw.Text = "Name des Hundes"
+                            pv.TbxKw.Text = "Bello"
+                            pv.BtnSenden.PerformClick()
+                        End If
+                    End Sub)
+        Assert.Equal({"Die Eingaben sind ungültig"}, meldungen)
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub Nach_dem_Verbindungsdialog_eines_gescheiterten_Starts_geht_derselbe_Start_verbunden_weiter()
         Dim ordner = NeueDatenbank()
         NetCn_speichern(New FbConnectionStringBuilder(strNetCn) With {.Password = "falsch"}.ToString)

@@ -56,4 +56,18 @@ Public Class VerbindungTests
         Assert.True(IO.File.Exists(ordner & "backups/" & datei))
         Assert.Empty(IO.Directory.GetFiles(ordner & "resources/RestoreSource"))
     End Sub
+
+    <Fact>
+    Public Sub Eine_Sicherung_die_nicht_zurückkommt_bleibt_in_RestoreSource()
+        Dim ordner As String = NeueDatenbank()
+        Using schlüssel = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(strCurrentUserKey)
+            schlüssel.SetValue("InstPath", ordner)
+        End Using
+        RegPfadeAuslesen()
+        Dim datei As String = ordner & "resources/RestoreSource/VellaLor_" & Format(Today, "yyyy_MM_dd") & ".fbk"
+        IO.Directory.CreateDirectory(ordner & "resources/RestoreSource")
+        IO.File.WriteAllText(datei, "keine Sicherung")
+        MitDialogen(Sub() Restore(), Sub(f) f.DialogResult = DialogResult.Yes)
+        Assert.True(IO.File.Exists(datei))
+    End Sub
 End Class

@@ -127,6 +127,37 @@ Public Class WachbuchTests
             Next
             Assert.False(frm.TmrErinnerung.Enabled)
             Assert.Equal("", frm.LblVerbleibendeZeit.Text)
+            Assert.Equal("Notizen", frm.Text)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub Nach_abgebrochener_Druckerwahl_ist_die_Auswertung_wieder_da()
+        NeueDatenbank()
+        Ausführen(GuardBookSql, Now, "Kontrollgang Halle 3 ohne Befund")
+        _frmLagemldgAuswertung = New frmWachbuchAuswertung("Einsatzdokumentation")
+        Dim frm As frmWachbuchAuswertung = _frmLagemldgAuswertung
+        Dim gedrückt As Boolean = False, sichtbar As Boolean = False
+        ' Zwei Zeitgeber, weil Mono keinen Tick eines Zeitgebers beginnt, solange sein voriger läuft.
+        Using tmrAuswertung As New Timer With {.Interval = 300}, tmrDrucker As New Timer With {.Interval = 300}
+            AddHandler tmrAuswertung.Tick, Sub()
+                                               tmrAuswertung.Stop()
+                                               frm.BtnPrint.PerformClick()
+                                               gedrückt = True
+                                           End Sub
+            AddHandler tmrDrucker.Tick, Sub()
+                                            If gedrückt Then
+                                                tmrDrucker.Stop()
+                                                sichtbar = frm.Visible
+                                                frm.Close()
+                                            Else
+                                                Application.OpenForms.OfType(Of frmDrucker_auswählen).FirstOrDefault(Function(f) f.Visible)?.Close()
+                                            End If
+                                        End Sub
+            tmrAuswertung.Start()
+            tmrDrucker.Start()
+            frm.ShowDialog()
+        End Using
+        Assert.True(sichtbar)
     End Sub
 End Class
