@@ -24,16 +24,16 @@ Public Class ClsAufloesung
         ' Any exception ends the whole pass without notice. Controls not yet visited keep their
         ' previous bounds.
         Try
-            Dim ctrl, wrkCtrl, tmpCtrl, ctrlGbx2, ctrlPnl2, ctrlPnl As Control, OstoerraungX, OstoerraungY As Double
+            Dim ctrl, wrkCtrl, tmpCtrl, ctrlGbx2, ctrlPnl2, ctrlPnl As Control, FaktorX, FaktorY As Double
             Dim ctrlGbx As Control, ctrlPnl1 As Panel, r As Rectangle
 
 
             ctrlGbx = Nothing
             'Calculate how much the Controls should grow/shrink.
-            OstoerraungX = meClientSize.Width / frm.ClientSize.Width
+            FaktorX = meClientSize.Width / frm.ClientSize.Width
             ' A zero current height, as with a minimized form, makes this factor infinite, so
             ' every scaled Top and Height comes out as 0.
-            OstoerraungY = meClientSize.Height / frm.ClientSize.Height
+            FaktorY = meClientSize.Height / frm.ClientSize.Height
 
 
             'Set Control location
@@ -44,11 +44,11 @@ Public Class ClsAufloesung
 
                 ' The Double result is rounded into the Integer property. Example: 50 / 0.8 = 62.5
                 ' becomes 62 because VB rounds halves to even.
-                ctrl.Left = r.Left / OstoerraungX
-                ctrl.Top = r.Top / OstoerraungY
+                ctrl.Left = r.Left / FaktorX
+                ctrl.Top = r.Top / FaktorY
 
-                ctrl.Width = r.Width / OstoerraungX
-                ctrl.Height = r.Height / OstoerraungY
+                ctrl.Width = r.Width / FaktorX
+                ctrl.Height = r.Height / FaktorY
 
                 ' Children of a GroupBox and of a GroupBox nested one level inside it are scaled.
                 ' Coordinates are relative to the parent, so every level uses the same factors.
@@ -56,11 +56,11 @@ Public Class ClsAufloesung
                     For Each ctrlGbx In ctrl.Controls
                         r = htControls.Item(ctrlGbx.Name)
 
-                        ctrlGbx.Left = r.Left / OstoerraungX
-                        ctrlGbx.Top = r.Top / OstoerraungY
+                        ctrlGbx.Left = r.Left / FaktorX
+                        ctrlGbx.Top = r.Top / FaktorY
 
-                        ctrlGbx.Width = r.Width / OstoerraungX
-                        ctrlGbx.Height = r.Height / OstoerraungY
+                        ctrlGbx.Width = r.Width / FaktorX
+                        ctrlGbx.Height = r.Height / FaktorY
 
                         If TypeOf ctrlGbx Is GroupBox Then
 
@@ -68,11 +68,11 @@ Public Class ClsAufloesung
 
                                 r = htControls.Item(tmpCtrl.Name)
 
-                                tmpCtrl.Left = r.Left / OstoerraungX
-                                tmpCtrl.Top = r.Top / OstoerraungY
+                                tmpCtrl.Left = r.Left / FaktorX
+                                tmpCtrl.Top = r.Top / FaktorY
 
-                                tmpCtrl.Width = r.Width / OstoerraungX
-                                tmpCtrl.Height = r.Height / OstoerraungY
+                                tmpCtrl.Width = r.Width / FaktorX
+                                tmpCtrl.Height = r.Height / FaktorY
                                 tmpCtrl.Refresh()
                             Next
                         End If
@@ -86,31 +86,31 @@ Public Class ClsAufloesung
                     For Each wrkCtrl In ctrl.Controls
                         r = htControls.Item(wrkCtrl.Name)
 
-                        wrkCtrl.Left = r.Left / OstoerraungX
-                        wrkCtrl.Top = r.Top / OstoerraungY
+                        wrkCtrl.Left = r.Left / FaktorX
+                        wrkCtrl.Top = r.Top / FaktorY
 
-                        wrkCtrl.Width = r.Width / OstoerraungX
-                        wrkCtrl.Height = r.Height / OstoerraungY
+                        wrkCtrl.Width = r.Width / FaktorX
+                        wrkCtrl.Height = r.Height / FaktorY
 
                         If TypeOf wrkCtrl Is Panel Then
                             For Each ctrlGbx2 In wrkCtrl.Controls
                                 r = htControls.Item(ctrlGbx2.Name)
 
-                                ctrlGbx2.Left = r.Left / OstoerraungX
-                                ctrlGbx2.Top = r.Top / OstoerraungY
+                                ctrlGbx2.Left = r.Left / FaktorX
+                                ctrlGbx2.Top = r.Top / FaktorY
 
-                                ctrlGbx2.Width = r.Width / OstoerraungX
-                                ctrlGbx2.Height = r.Height / OstoerraungY
+                                ctrlGbx2.Width = r.Width / FaktorX
+                                ctrlGbx2.Height = r.Height / FaktorY
                                 ctrlGbx2.Refresh()
 
                                 For Each ctrlPnl In ctrlGbx2.Controls
                                     r = htControls.Item(ctrlPnl.Name)
 
-                                    ctrlPnl.Left = r.Left / OstoerraungX
-                                    ctrlPnl.Top = r.Top / OstoerraungY
+                                    ctrlPnl.Left = r.Left / FaktorX
+                                    ctrlPnl.Top = r.Top / FaktorY
 
-                                    ctrlPnl.Width = r.Width / OstoerraungX
-                                    ctrlPnl.Height = r.Height / OstoerraungY
+                                    ctrlPnl.Width = r.Width / FaktorX
+                                    ctrlPnl.Height = r.Height / FaktorY
                                     ctrlPnl.Refresh()
 
                                 Next
@@ -130,11 +130,11 @@ Public Class ClsAufloesung
                         For Each tmpCtrl In wrkCtrl.Controls
                             r = htControls.Item(tmpCtrl.Name)
 
-                            tmpCtrl.Left = r.Left / OstoerraungX
-                            tmpCtrl.Top = r.Top / OstoerraungY
+                            tmpCtrl.Left = r.Left / FaktorX
+                            tmpCtrl.Top = r.Top / FaktorY
 
-                            tmpCtrl.Width = r.Width / OstoerraungX
-                            tmpCtrl.Height = r.Height / OstoerraungY
+                            tmpCtrl.Width = r.Width / FaktorX
+                            tmpCtrl.Height = r.Height / FaktorY
                             tmpCtrl.Refresh()
 
                             If TypeOf tmpCtrl Is GroupBox Then
@@ -142,22 +142,22 @@ Public Class ClsAufloesung
                                 For Each ctrlGbx2 In tmpCtrl.Controls
                                     r = htControls.Item(ctrlGbx2.Name)
 
-                                    ctrlGbx2.Left = r.Left / OstoerraungX
-                                    ctrlGbx2.Top = r.Top / OstoerraungY
+                                    ctrlGbx2.Left = r.Left / FaktorX
+                                    ctrlGbx2.Top = r.Top / FaktorY
 
-                                    ctrlGbx2.Width = r.Width / OstoerraungX
-                                    ctrlGbx2.Height = r.Height / OstoerraungY
+                                    ctrlGbx2.Width = r.Width / FaktorX
+                                    ctrlGbx2.Height = r.Height / FaktorY
                                     ctrlGbx2.Refresh()
                                     If TypeOf ctrlGbx2 Is GroupBox Then
 
                                         For Each ctrlGbx In ctrlGbx2.Controls
                                             r = htControls.Item(ctrlGbx.Name)
 
-                                            ctrlGbx.Left = r.Left / OstoerraungX
-                                            ctrlGbx.Top = r.Top / OstoerraungY
+                                            ctrlGbx.Left = r.Left / FaktorX
+                                            ctrlGbx.Top = r.Top / FaktorY
 
-                                            ctrlGbx.Width = r.Width / OstoerraungX
-                                            ctrlGbx.Height = r.Height / OstoerraungY
+                                            ctrlGbx.Width = r.Width / FaktorX
+                                            ctrlGbx.Height = r.Height / FaktorY
                                             ctrlGbx.Refresh()
 
 
@@ -175,22 +175,22 @@ Public Class ClsAufloesung
                                 For Each ctrlGbx2 In tmpCtrl.Controls
                                     r = htControls.Item(ctrlGbx2.Name)
 
-                                    ctrlGbx2.Left = r.Left / OstoerraungX
-                                    ctrlGbx2.Top = r.Top / OstoerraungY
+                                    ctrlGbx2.Left = r.Left / FaktorX
+                                    ctrlGbx2.Top = r.Top / FaktorY
 
-                                    ctrlGbx2.Width = r.Width / OstoerraungX
-                                    ctrlGbx2.Height = r.Height / OstoerraungY
+                                    ctrlGbx2.Width = r.Width / FaktorX
+                                    ctrlGbx2.Height = r.Height / FaktorY
                                     ctrlGbx2.Refresh()
                                     If TypeOf ctrlGbx2 Is GroupBox Then
 
                                         For Each ctrlGbx In ctrlGbx2.Controls
                                             r = htControls.Item(ctrlGbx.Name)
 
-                                            ctrlGbx.Left = r.Left / OstoerraungX
-                                            ctrlGbx.Top = r.Top / OstoerraungY
+                                            ctrlGbx.Left = r.Left / FaktorX
+                                            ctrlGbx.Top = r.Top / FaktorY
 
-                                            ctrlGbx.Width = r.Width / OstoerraungX
-                                            ctrlGbx.Height = r.Height / OstoerraungY
+                                            ctrlGbx.Width = r.Width / FaktorX
+                                            ctrlGbx.Height = r.Height / FaktorY
                                             ctrlGbx.Refresh()
 
 
@@ -208,22 +208,22 @@ Public Class ClsAufloesung
                                 For Each ctrlGbx2 In tmpCtrl.Controls
                                     r = htControls.Item(ctrlGbx2.Name)
 
-                                    ctrlGbx2.Left = r.Left / OstoerraungX
-                                    ctrlGbx2.Top = r.Top / OstoerraungY
+                                    ctrlGbx2.Left = r.Left / FaktorX
+                                    ctrlGbx2.Top = r.Top / FaktorY
 
-                                    ctrlGbx2.Width = r.Width / OstoerraungX
-                                    ctrlGbx2.Height = r.Height / OstoerraungY
+                                    ctrlGbx2.Width = r.Width / FaktorX
+                                    ctrlGbx2.Height = r.Height / FaktorY
                                     ctrlGbx2.Refresh()
                                     If TypeOf ctrlGbx2 Is TabPage Then
 
                                         For Each ctrlGbx In ctrlGbx2.Controls
                                             r = htControls.Item(ctrlGbx.Name)
 
-                                            ctrlGbx.Left = r.Left / OstoerraungX
-                                            ctrlGbx.Top = r.Top / OstoerraungY
+                                            ctrlGbx.Left = r.Left / FaktorX
+                                            ctrlGbx.Top = r.Top / FaktorY
 
-                                            ctrlGbx.Width = r.Width / OstoerraungX
-                                            ctrlGbx.Height = r.Height / OstoerraungY
+                                            ctrlGbx.Width = r.Width / FaktorX
+                                            ctrlGbx.Height = r.Height / FaktorY
                                             ctrlGbx.Refresh()
 
 
@@ -238,11 +238,11 @@ Public Class ClsAufloesung
 
                                 r = htControls.Item(tmpCtrl.Name)
 
-                                tmpCtrl.Left = r.Left / OstoerraungX
-                                tmpCtrl.Top = r.Top / OstoerraungY
+                                tmpCtrl.Left = r.Left / FaktorX
+                                tmpCtrl.Top = r.Top / FaktorY
 
-                                tmpCtrl.Width = r.Width / OstoerraungX
-                                tmpCtrl.Height = r.Height / OstoerraungY
+                                tmpCtrl.Width = r.Width / FaktorX
+                                tmpCtrl.Height = r.Height / FaktorY
 
                                 tmpCtrl.Refresh()
                             End If

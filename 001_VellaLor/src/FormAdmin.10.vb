@@ -370,7 +370,7 @@ Partial Public Class FormAdmin
                 End Try
 
                 CUST_OBJ_INFOS_aktualisieren()
-                CUST__Zusatz_Emails_aktualisieren(DgvKdStammdaten.CurrentRow.Cells(1).Value.ToString)
+                CUST_Zusatz_Emails_aktualisieren(DgvKdStammdaten.CurrentRow.Cells(1).Value.ToString)
                 KundenKontakte_aktualisieren(strKundenNrAusgewählt)
                 Kunden_Sonderzutritt_aktualisieren(strKundenNrAusgewählt)
 

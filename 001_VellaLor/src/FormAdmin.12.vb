@@ -200,7 +200,7 @@ Partial Public Class FormAdmin
         End Try
     End Sub
 
-    Private Sub CUST__Zusatz_Emails_aktualisieren(Optional kdNr As String = "")
+    Private Sub CUST_Zusatz_Emails_aktualisieren(Optional kdNr As String = "")
         Try
             ' As with object notes, both Nothing and "" count as no customer selected.
             If strKundenNrAusgewählt = Nothing Then

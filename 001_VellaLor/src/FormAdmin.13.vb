@@ -230,7 +230,7 @@ Partial Public Class FormAdmin
             MsgBox("Die Email-Adresse konnte nicht gespeichert werden" & vbNewLine & ex.Message)
         End Try
 
-        CUST__Zusatz_Emails_aktualisieren(DgvKdStammdaten.CurrentRow.Cells(1).Value.ToString)
+        CUST_Zusatz_Emails_aktualisieren(DgvKdStammdaten.CurrentRow.Cells(1).Value.ToString)
 
     End Sub
 
@@ -256,7 +256,7 @@ Partial Public Class FormAdmin
         Catch ex As Exception
         End Try
 
-        CUST__Zusatz_Emails_aktualisieren(strKundenNrAusgewählt)
+        CUST_Zusatz_Emails_aktualisieren(strKundenNrAusgewählt)
         BtngbxDel2.Hide()
 
     End Sub

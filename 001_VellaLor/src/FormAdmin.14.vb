@@ -228,7 +228,7 @@ Partial Public Class FormAdmin
         CUST_OBJ_INFOS_aktualisieren()
 
         'Zusatz Emailstext
-        CUST__Zusatz_Emails_aktualisieren("")
+        CUST_Zusatz_Emails_aktualisieren("")
 
         'Eingabefelder der Gruppenboxen deaktivieren
         Groupboxen_deaktivieren()
@@ -289,7 +289,7 @@ Partial Public Class FormAdmin
         End If
 
         'Vorhandene Einträge löschen
-        APPOINTM_DAILY_Dupletten_löschen()
+        APPOINTM_DAILY_Dubletten_löschen()
 
         'INSERT 
         'Anzahl der Schleifendurchlaüfe

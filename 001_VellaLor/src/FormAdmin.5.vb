@@ -289,7 +289,7 @@ Partial Public Class FormAdmin
                         Continue For
                     End If
                 Next
-                Reset_Variblen_MA()
+                Reset_Variablen_MA()
                 Me.BtnNeuerMA.PerformClick()
             Case TabEingabehilfenI.ToString
                 DgvTextbausteine.BackgroundColor = colorBackground
@@ -381,7 +381,7 @@ Partial Public Class FormAdmin
             .Refresh()
         End With
     End Sub
-    Private Sub Reset_Variblen_MA()
+    Private Sub Reset_Variablen_MA()
         strTbxVornameMA = "NULL"
         strDtpGeburtstagMA = "NULL"
         strTbxPLZMA = "NULL"

@@ -298,7 +298,7 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
 
     End Sub
 
-    Private Sub APPOINTM_DAILY_Dupletten_löschen()
+    Private Sub APPOINTM_DAILY_Dubletten_löschen()
 
         'Doppelte Records löschen, nicht ganz sauber, aber sollte DB tauglich sein
         sql = "DELETE FROM APPOINTM_DAILY WHERE EXISTS ( SELECT ID FROM APPOINTM_DAILY Dup WHERE APPOINTM_DAILY.TO_DO_WHAT = Dup.TO_DO_WHAT AND APPOINTM_DAILY.DAY_OF_WEEK = Dup.DAY_OF_WEEK AND APPOINTM_DAILY.ID < Dup.ID)"

@@ -62,7 +62,7 @@ Public Module ModuleDefinitions
     Public backUpThread As Threading.Thread
     Public lstSprachen As List(Of String)
     Public lstEmails As List(Of String)
-    Public lstCeckedItems As List(Of Integer)
+    Public lstCheckedItems As List(Of Integer)
     Public strWochentagHeute As String = ""
     Public intBildID As Integer
     Public Bytes As Byte()

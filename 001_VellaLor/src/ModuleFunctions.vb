@@ -39,9 +39,9 @@ Module ModuleFunctions
 
     Function IsAdmin() As Boolean
         Dim MyIdentity As WindowsIdentity = WindowsIdentity.GetCurrent()
-        Dim MyPrinciple As WindowsPrincipal = New WindowsPrincipal(MyIdentity)
+        Dim MyPrincipal As WindowsPrincipal = New WindowsPrincipal(MyIdentity)
 
-        If (MyPrinciple.IsInRole(WindowsBuiltInRole.Administrator) = False) Then
+        If (MyPrincipal.IsInRole(WindowsBuiltInRole.Administrator) = False) Then
             Return False
         Else
             Return True
@@ -526,7 +526,7 @@ Module ModuleFunctions
         Return lstSprachen
     End Function
 
-    Function Ist_deutsche_Sprache_istalliert() As Boolean
+    Function Ist_deutsche_Sprache_installiert() As Boolean
         Dim objInstalledVoices As ReadOnlyCollection(Of InstalledVoice) = p_objSynth.GetInstalledVoices(CultureInfo.CurrentCulture)
         If (objInstalledVoices.Count = 0) Then
             Return False
@@ -884,15 +884,15 @@ Module ModuleFunctions
     End Function
 
     Function TblUeber_laden() As DataTable
-        Dim tblVonParamter As New DataTable
+        Dim tblUeber As New DataTable
         sql = "SELECT DISTINCT UEBER FROM MELDUNGSWEGE WHERE UEBER IS NOT NULL"
         FbDaMassnahmen = New FbDataAdapter(sql, FbCn)
         Try
-            FbDaMassnahmen.Fill(tblVonParamter)
+            FbDaMassnahmen.Fill(tblUeber)
         Catch ex As Exception
 
         End Try
-        Return tblVonParamter
+        Return tblUeber
     End Function
 
     Sub Tbl_Sonderzutritt_laden()
@@ -1532,9 +1532,9 @@ Module ModuleFunctions
         End Try
 
         If tblTempToDoListeLinks.Rows.Count > 0 Then
-            lstCeckedItems = New List(Of Integer)
+            lstCheckedItems = New List(Of Integer)
             For i = 0 To tblTempToDoListeLinks.Rows.Count - 1
-                lstCeckedItems.Add(tblTempToDoListeLinks.Rows(i)(0))
+                lstCheckedItems.Add(tblTempToDoListeLinks.Rows(i)(0))
             Next
             Return tblTempToDoListeLinks
         End If
@@ -1573,7 +1573,7 @@ Module ModuleFunctions
         End Try
     End Function
 
-    Sub Wochtag_Heute_ermitteln()
+    Sub Wochentag_Heute_ermitteln()
         strWochentagHeute = ""
         Dim abc As Date = Today
         Try

@@ -83,21 +83,21 @@ Public Class PasswortVergessen
 
                 sql = "SELECT MAIL_ADDRESS FROM PW_FORGOTTEN WHERE ID = (SELECT MAX (ID) FROM PW_FORGOTTEN)"
 
-                Dim MailAdrr As String = ""
+                Dim strMailAdresse As String = ""
 
                 Fbcmd = New FbCommand(sql, FbCn)
 
                 Try
-                    MailAdrr = Fbcmd.ExecuteScalar
+                    strMailAdresse = Fbcmd.ExecuteScalar
                 Catch ex As Exception
 
                 End Try
 
-                If String.IsNullOrEmpty(MailAdrr) Then
+                If String.IsNullOrEmpty(strMailAdresse) Then
                     Exit Sub
                 End If
 
-                Dim Antw As Integer = MessageBox.Show("Soll die E_Mail jetzt an " & MailAdrr & " versendet werden", "",
+                Dim Antw As Integer = MessageBox.Show("Soll die E_Mail jetzt an " & strMailAdresse & " versendet werden", "",
                                            MessageBoxButtons.YesNo,
                                            MessageBoxIcon.Question,
                                            MessageBoxDefaultButton.Button1)
@@ -107,7 +107,7 @@ Public Class PasswortVergessen
                 Else
 
                     Try
-                        If Php_sendmail(MailAdrr, "Anforderung des Passworts", passwort_senden, "noreply@mail.example") Then
+                        If Php_sendmail(strMailAdresse, "Anforderung des Passworts", passwort_senden, "noreply@mail.example") Then
                             MsgBox("Das E-Mail wurde erfolgreich versendet")
                         Else
                             MsgBox("Ein Fehler ist beim Versenden aufgetreten. Der Vorgang wird abgebrochen")

@@ -568,17 +568,17 @@ Public Class Rapport
     End Sub
 
     'Liste zum Verlassen jeden Typs
-    Function DeleteDoublicates(Of Type)(ByVal oList As List(Of Type)) As List(Of Type)
+    Function DeleteDuplicates(Of Type)(ByVal oList As List(Of Type)) As List(Of Type)
         ' Keeps the first occurrence of each item and preserves order. Dictionary uses the default
         ' equality for Type, so strings compare case-sensitively whatever Option Compare says. A
         ' Nothing item throws.
-        DeleteDoublicates = New List(Of Type)
+        DeleteDuplicates = New List(Of Type)
         Dim oDic As New Dictionary(Of Type, Type)
         With oDic
             For Each oType As Type In oList
                 If Not .ContainsKey(oType) Then
                     .Add(oType, Nothing)
-                    DeleteDoublicates.Add(oType)
+                    DeleteDuplicates.Add(oType)
                 End If
             Next
         End With

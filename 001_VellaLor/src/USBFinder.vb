@@ -12,7 +12,7 @@ Public Class USBFinder
     ''' </summary>
     Public Sub New()
 
-        FindSerialnumb()
+        FindSerialnumber()
 
     End Sub
 
@@ -22,7 +22,7 @@ Public Class USBFinder
         End Get
     End Property
 
-    Private Sub FindSerialnumb()
+    Private Sub FindSerialnumber()
         'Serialnummer vom USB-Drive holen
         sql = "SELECT SERIAL_NR FROM CARDAS_REG WHERE ID = (SELECT MAX(ID) FROM CARDAS_REG)"
         strSeriennummer = ""

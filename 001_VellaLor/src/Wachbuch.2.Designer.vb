@@ -53,7 +53,7 @@ Partial Class Wachbuch
     Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents DgvKdÜbersicht As System.Windows.Forms.DataGridView
     Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents TmrAuftragsüberwachnung As System.Windows.Forms.Timer
+    Friend WithEvents TmrAuftragsüberwachung As System.Windows.Forms.Timer
     Friend WithEvents TSLZeit As System.Windows.Forms.ToolStripLabel
     Friend WithEvents TSBAuftragsliste As System.Windows.Forms.ToolStripButton
     Friend WithEvents TmrTageswechsel As System.Windows.Forms.Timer

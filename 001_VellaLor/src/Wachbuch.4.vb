@@ -77,7 +77,7 @@ Partial Friend Class Wachbuch
         Arbeitsplatz_anmelden()
 
         TmrTageswechsel.Interval = 60000
-        TmrAuftragsüberwachnung.Interval = 60000
+        TmrAuftragsüberwachung.Interval = 60000
         TmrStart1.Start()
     End Sub
 
@@ -135,7 +135,7 @@ Partial Friend Class Wachbuch
             End If
         End If
 
-        For Each tmr As Timer In {TmrUhr, TmrTageswechsel, TmrAuftragsüberwachnung, TmrStart1, TmrStart2, TmrStart3, TmrStart4, TmrLauschen}
+        For Each tmr As Timer In {TmrUhr, TmrTageswechsel, TmrAuftragsüberwachung, TmrStart1, TmrStart2, TmrStart3, TmrStart4, TmrLauschen}
             tmr.Stop()
         Next
 
@@ -157,7 +157,7 @@ Partial Friend Class Wachbuch
         Liste_ToDo_initialisieren()
         TmrUhr.Start()
         TmrTageswechsel.Start()
-        TmrAuftragsüberwachnung.Start()
+        TmrAuftragsüberwachung.Start()
     End Sub
 
     ''' <summary>Lädt das Wachbuch ab gestern oder vollständig und färbt die markierten Zeilen.</summary>
@@ -573,7 +573,7 @@ Partial Friend Class Wachbuch
     End Sub
 
     ''' <summary>Ein Auftrag, dessen Uhrzeit jetzt erreicht ist, lässt die Auftragsliste blinken und wird angesagt.</summary>
-    Private Sub TmrAuftragsüberwachnung_Tick(sender As Object, e As EventArgs) Handles TmrAuftragsüberwachnung.Tick
+    Private Sub TmrAuftragsüberwachung_Tick(sender As Object, e As EventArgs) Handles TmrAuftragsüberwachung.Tick
         Dim links As DataTable = To_Do_Liste_Links_laden()
         If links Is Nothing Then Exit Sub
         Dim blFällig As Boolean = False

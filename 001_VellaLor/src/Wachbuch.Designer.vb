@@ -92,7 +92,7 @@ Partial Class Wachbuch
         Me.ToolStripSeparator19 = New System.Windows.Forms.ToolStripSeparator()
         Me.TSBGoogleMaps = New System.Windows.Forms.ToolStripButton()
         Me.TSBDruck = New System.Windows.Forms.ToolStripButton()
-        Me.TmrAuftragsüberwachnung = New System.Windows.Forms.Timer(Me.components)
+        Me.TmrAuftragsüberwachung = New System.Windows.Forms.Timer(Me.components)
         Me.TmrTageswechsel = New System.Windows.Forms.Timer(Me.components)
         Me.TmrUhr = New System.Windows.Forms.Timer(Me.components)
         Me.TmrStart1 = New System.Windows.Forms.Timer(Me.components)

@@ -39,7 +39,7 @@ Public Class Form1
     Private ReadOnly intRestDS_Guardbook As Integer = 500
     Private ReadOnly intRestDS_Email As Integer = 500
     Private ReadOnly intRestDS_CUST_NOTES As Integer = 500
-    Private ReadOnly intRestDS_MAIL_ATTACHMETS As Integer = 500
+    Private ReadOnly intRestDS_MAIL_ATTACHMENTS As Integer = 500
 
     Dim FbCn As FbConnection
     Dim Fbcmd As FbCommand
@@ -181,13 +181,13 @@ Public Class Form1
             Exit Sub
         End If
 
-        Dim FB_dt_cl_Guardbbok As New DataTable
-        Dim FB_da_cl_Guardbbok As FbDataAdapter
+        Dim FB_dt_cl_Guardbook As New DataTable
+        Dim FB_da_cl_Guardbook As FbDataAdapter
 
-        FB_da_cl_Guardbbok = New FbDataAdapter(sql, FbCn)
+        FB_da_cl_Guardbook = New FbDataAdapter(sql, FbCn)
 
         Try
-            FB_da_cl_Guardbbok.Fill(FB_dt_cl_Guardbbok)
+            FB_da_cl_Guardbook.Fill(FB_dt_cl_Guardbook)
         Catch ex As Exception
 
         End Try
@@ -197,12 +197,12 @@ Public Class Form1
         ' columns, since MAX(ID) is then NULL and no row matches. The loaded row stays unchanged,
         ' so Update only inserts the added rows.
         sql = "SELECT * FROM GUARD_BOOK_ARCHIV WHERE ID = (SELECT MAX(ID) FROM GUARD_BOOK_ARCHIV)"
-        Dim FB_dt_cl_Guardbbok_a As New DataTable
-        Dim FB_da_cl_Guardbbok_a As FbDataAdapter
-        FB_da_cl_Guardbbok_a = New FbDataAdapter(sql, FbCn)
+        Dim FB_dt_cl_Guardbook_a As New DataTable
+        Dim FB_da_cl_Guardbook_a As FbDataAdapter
+        FB_da_cl_Guardbook_a = New FbDataAdapter(sql, FbCn)
 
         Try
-            FB_da_cl_Guardbbok_a.Fill(FB_dt_cl_Guardbbok_a)
+            FB_da_cl_Guardbook_a.Fill(FB_dt_cl_Guardbook_a)
         Catch ex As Exception
 
         End Try
@@ -211,20 +211,20 @@ Public Class Form1
             ' Columns are copied by position, so source and archive must keep the same column
             ' order. Column 0 is not copied, so the source ID is not carried over; positions 1 to
             ' 9 are.
-            For i = 0 To FB_dt_cl_Guardbbok.Rows.Count - 1
-                drnew = FB_dt_cl_Guardbbok_a.NewRow
+            For i = 0 To FB_dt_cl_Guardbook.Rows.Count - 1
+                drnew = FB_dt_cl_Guardbook_a.NewRow
 
-                drnew.Item(1) = FB_dt_cl_Guardbbok.Rows(i).Item(1)
-                drnew.Item(2) = FB_dt_cl_Guardbbok.Rows(i).Item(2)
-                drnew.Item(3) = FB_dt_cl_Guardbbok.Rows(i).Item(3)
-                drnew.Item(4) = FB_dt_cl_Guardbbok.Rows(i).Item(4)
-                drnew.Item(5) = FB_dt_cl_Guardbbok.Rows(i).Item(5)
-                drnew.Item(6) = FB_dt_cl_Guardbbok.Rows(i).Item(6)
-                drnew.Item(7) = FB_dt_cl_Guardbbok.Rows(i).Item(7)
-                drnew.Item(8) = FB_dt_cl_Guardbbok.Rows(i).Item(8)
-                drnew.Item(9) = FB_dt_cl_Guardbbok.Rows(i).Item(9)
+                drnew.Item(1) = FB_dt_cl_Guardbook.Rows(i).Item(1)
+                drnew.Item(2) = FB_dt_cl_Guardbook.Rows(i).Item(2)
+                drnew.Item(3) = FB_dt_cl_Guardbook.Rows(i).Item(3)
+                drnew.Item(4) = FB_dt_cl_Guardbook.Rows(i).Item(4)
+                drnew.Item(5) = FB_dt_cl_Guardbook.Rows(i).Item(5)
+                drnew.Item(6) = FB_dt_cl_Guardbook.Rows(i).Item(6)
+                drnew.Item(7) = FB_dt_cl_Guardbook.Rows(i).Item(7)
+                drnew.Item(8) = FB_dt_cl_Guardbook.Rows(i).Item(8)
+                drnew.Item(9) = FB_dt_cl_Guardbook.Rows(i).Item(9)
 
-                FB_dt_cl_Guardbbok_a.Rows.Add(drnew)
+                FB_dt_cl_Guardbook_a.Rows.Add(drnew)
 
             Next
 
@@ -236,30 +236,30 @@ Public Class Form1
 
         ' Creating the builder attaches it to the adapter, which gives Update its generated
         ' INSERT; the object is not used further.
-        FbCb = New FbCommandBuilder(FB_da_cl_Guardbbok_a)
+        FbCb = New FbCommandBuilder(FB_da_cl_Guardbook_a)
         Dim FbTx As FbTransaction = Nothing
         Try
             ' DB updaten ############################################################
             FbTx = FbCn.BeginTransaction()
-            FB_da_cl_Guardbbok_a.SelectCommand.Transaction = FbTx
-            FB_da_cl_Guardbbok.SelectCommand.Transaction = FbTx
-            FB_da_cl_Guardbbok_a.Update(FB_dt_cl_Guardbbok_a)
+            FB_da_cl_Guardbook_a.SelectCommand.Transaction = FbTx
+            FB_da_cl_Guardbook.SelectCommand.Transaction = FbTx
+            FB_da_cl_Guardbook_a.Update(FB_dt_cl_Guardbook_a)
 
             ' The archive Update runs first; if it throws, the Catch skips these deletes, so
             ' source rows are only removed after their copies were written. Delete only marks
             ' rows; the DELETE statements are sent by the Update below, whose builder needs a key
             ' column in the SELECT result to form them.
-            For i = 0 To FB_dt_cl_Guardbbok.Rows.Count - 1
-                FB_dt_cl_Guardbbok.Rows(i).Delete()
+            For i = 0 To FB_dt_cl_Guardbook.Rows.Count - 1
+                FB_dt_cl_Guardbook.Rows(i).Delete()
             Next
 
             ' FbCb_Quelle exists only to attach a builder so the source adapter can issue its
             ' DELETE statements.
             Dim FbCb_Quelle As FbCommandBuilder
-            FbCb_Quelle = New FbCommandBuilder(FB_da_cl_Guardbbok)
+            FbCb_Quelle = New FbCommandBuilder(FB_da_cl_Guardbook)
 
             Try
-                FB_da_cl_Guardbbok.Update(FB_dt_cl_Guardbbok)
+                FB_da_cl_Guardbook.Update(FB_dt_cl_Guardbook)
             Catch ex As Exception
                 Throw
             End Try
@@ -482,8 +482,8 @@ Public Class Form1
         Catch ex As Exception
         End Try
 
-        If intCount > intRestDS_MAIL_ATTACHMETS Then
-            intCount = intCount - intRestDS_MAIL_ATTACHMETS
+        If intCount > intRestDS_MAIL_ATTACHMENTS Then
+            intCount = intCount - intRestDS_MAIL_ATTACHMENTS
             sql = "SELECT FIRST " & CStr(intCount) & " * FROM MAIL_ATTACHMENTS ORDER BY ID ASC"
         Else
             MAIL_ATTACHMENT_Thread.Abort()
