@@ -72,20 +72,20 @@ Partial Public Class FormAdmin
         'Legt fest, welche Rechte der neue Nutzer
         'erhalten soll
 
-        Dim intRechtÜbersicht As Integer
-        Dim intRechtBtnKundenVerwalten As Integer
-        Dim intRechtBtnAuftragVerwalten As Integer
-        Dim intRechtBtnRechnungsschreibung As Integer
-        Dim intRechtBtnErinnerungsschreibung As Integer
-        Dim intRechtBtnKostenDurchsicht As Integer
-        Dim intRechtKostenPR As Integer
-        Dim intRechtKostenPF As Integer
-        Dim intRechtObjektStammdaten As Integer
-        Dim intRechtBerechnungen As Integer
-        Dim intRechtAdministration As Integer
-        Dim intRechtBuchung As Integer
-        Dim intRechtFibu As Integer
-        Dim intRechtAbrechnung As Integer
+        Dim intRechtAdministrator As Integer
+        Dim intRechtAlarmwächter As Integer
+        Dim intRechtWachbuch As Integer
+        Dim intRechtSondereinsatz As Integer
+        Dim intR5 As Integer
+        Dim intR6 As Integer
+        Dim intR7 As Integer
+        Dim intR8 As Integer
+        Dim intR9 As Integer
+        Dim intR10 As Integer
+        Dim intR11 As Integer
+        Dim intR12 As Integer
+        Dim intR13 As Integer
+        Dim intR14 As Integer
 
         Dim strPW As String
 
@@ -139,46 +139,46 @@ Partial Public Class FormAdmin
                 If ChLBxNutzerrechte.GetItemCheckState(i) = CheckState.Checked Then
                     Select Case i
                         Case 0
-                            intRechtÜbersicht = 1
+                            intRechtAdministrator = 1
 
                         Case 1
-                            intRechtBtnKundenVerwalten = 1
+                            intRechtAlarmwächter = 1
 
                         Case 2
-                            intRechtBtnAuftragVerwalten = 1
+                            intRechtWachbuch = 1
 
                         Case 3
-                            intRechtBtnRechnungsschreibung = 1
+                            intRechtSondereinsatz = 1
 
                         Case 4
-                            intRechtBtnErinnerungsschreibung = 1
+                            intR5 = 1
 
                         Case 5
-                            intRechtBtnKostenDurchsicht = 1
+                            intR6 = 1
 
                         Case 6
-                            intRechtKostenPR = 1
+                            intR7 = 1
 
                         Case 7
-                            intRechtKostenPF = 1
+                            intR8 = 1
 
                         Case 8
-                            intRechtObjektStammdaten = 1
+                            intR9 = 1
 
                         Case 9
-                            intRechtBerechnungen = 1
+                            intR10 = 1
 
                         Case 10
-                            intRechtAdministration = 1
+                            intR11 = 1
 
                         Case 11
-                            intRechtBuchung = 1
+                            intR12 = 1
 
                         Case 12
-                            intRechtFibu = 1
+                            intR13 = 1
 
                         Case 13
-                            intRechtAbrechnung = 1
+                            intR14 = 1
 
                     End Select
                 End If
@@ -191,20 +191,20 @@ Partial Public Class FormAdmin
             & "(NEW_USER,PW,R1,R2,R3,R4,R5,R6,R7,R8,R9,R10,R11,R12,R13,R14," _
             & "ACCOUNT_ACTIV,ACCOUNT_SET,LAST_CHANGE,PROCESSED_BY) " _
             & "VALUES (@NEW_USER,@PW," _
-            & intRechtÜbersicht & "," _
-            & intRechtBtnKundenVerwalten & "," _
-            & intRechtBtnAuftragVerwalten & "," _
-            & intRechtBtnRechnungsschreibung & "," _
-            & intRechtBtnErinnerungsschreibung & "," _
-            & intRechtBtnKostenDurchsicht & "," _
-            & intRechtKostenPR & "," _
-            & intRechtKostenPF & "," _
-            & intRechtObjektStammdaten & "," _
-            & intRechtBerechnungen & "," _
-            & intRechtAdministration & "," _
-            & intRechtBuchung & "," _
-            & intRechtFibu & "," _
-            & intRechtAbrechnung & "," _
+            & intRechtAdministrator & "," _
+            & intRechtAlarmwächter & "," _
+            & intRechtWachbuch & "," _
+            & intRechtSondereinsatz & "," _
+            & intR5 & "," _
+            & intR6 & "," _
+            & intR7 & "," _
+            & intR8 & "," _
+            & intR9 & "," _
+            & intR10 & "," _
+            & intR11 & "," _
+            & intR12 & "," _
+            & intR13 & "," _
+            & intR14 & "," _
             & "1,'" _
             & Now.ToString("dd.MM.yyyy HH:mm") & "','" _
             & Now.ToString("dd.MM.yyyy HH:mm") & "'," _

@@ -3,7 +3,7 @@ Option Compare Text
 Imports System.Globalization
 
 Public Class FormZeiteingabe
-    Private ReadOnly _strZellwert As DateTime = DateTime.MinValue
+    Private ReadOnly _dtZellwert As DateTime = DateTime.MinValue
     Private ReadOnly _blDatetimepickerDatumBegrenzen As Boolean
 
     Private strZeitstartwert As String = ""
@@ -14,11 +14,11 @@ Public Class FormZeiteingabe
         InitializeComponent()
         If strZellwert IsNot Nothing Then
             ' CDate parses with the current culture and throws if the text is not a date.
-            _strZellwert = CDate(strZellwert)
+            _dtZellwert = CDate(strZellwert)
             blWertNull = False
         Else
             ' wenn WertNull, versuchen mit datum und Zeit zu initialisieren
-            _strZellwert = DateTime.MinValue
+            _dtZellwert = DateTime.MinValue
             blWertNull = True
         End If
         _blDatetimepickerDatumBegrenzen = blDatetimepickerDatumBegrenzen
@@ -66,7 +66,7 @@ Public Class FormZeiteingabe
         Else
             Try
                 If blWertNull = False Then
-                    strEingabeDatum = CStr(_strZellwert)
+                    strEingabeDatum = CStr(_dtZellwert)
                 Else
                     strEingabeDatum = String.Empty
                 End If
@@ -95,7 +95,7 @@ Public Class FormZeiteingabe
         Dim s As String
         Try
             If blWertNull = False Then
-                s = _strZellwert.ToString("HH:mm", CultureInfo.InvariantCulture)
+                s = _dtZellwert.ToString("HH:mm", CultureInfo.InvariantCulture)
             Else
                 s = Now.ToString("HH:mm", CultureInfo.InvariantCulture)
             End If

@@ -229,7 +229,7 @@ Public Class frmWachbuchAuswertung
         Dim scontent As String = ""
         Dim stmpFont_anhalten As Boolean = False  'Merker zum Anhalten des Steigerns
 
-        frmclsDruckLagemeldungen = Nothing
+        objDruckWachbuch = Nothing
         TopMost = False
 
         '### ZELLENHÖHE berechnen ###
@@ -310,16 +310,16 @@ Druckerauswahl:
         End With
 
         If frmDrucker_auswählen.Mit_Vorschau = True Then
-            frmclsDruckLagemeldungen = New clsDruckWachbuch(Dgv, _quelle, "", False, True)
+            objDruckWachbuch = New clsDruckWachbuch(Dgv, _quelle, "", False, True)
         Else
-            frmclsDruckLagemeldungen = New clsDruckWachbuch(Dgv, _quelle, "", False, False)
+            objDruckWachbuch = New clsDruckWachbuch(Dgv, _quelle, "", False, False)
         End If
         ' The delegate holds its own reference to the print object, so clearing the field
         ' below does not stop the thread.
-        thread = New Threading.Thread(AddressOf frmclsDruckLagemeldungen.Print_DataGridView)
+        thread = New Threading.Thread(AddressOf objDruckWachbuch.Print_DataGridView)
         thread.Start()
 
-        frmclsDruckLagemeldungen = Nothing
+        objDruckWachbuch = Nothing
         Me.Close()
     End Sub
 

@@ -73,7 +73,7 @@ Public Module ModuleDefinitions
 
     ' Farben
     Public intSystemFarbeRot As Integer = SystemColors.Control.R
-    Public intSystemFarbeGelb As Integer = SystemColors.Control.G
+    Public intSystemFarbeGrün As Integer = SystemColors.Control.G
     Public intSystemFarbeBlau As Integer = SystemColors.Control.B
     Public FarbeR, FarbeG, FarbeB As Integer
     Public colorBackground As Color = SystemColors.Control
@@ -114,7 +114,7 @@ Public Module ModuleDefinitions
     Public blNeuerEinsatz As Boolean = False
     Public frmWebbrowser As FormWebbrowser
     Public _frmLagemldgAuswertung As frmWachbuchAuswertung
-    Public frmclsDruckLagemeldungen As clsDruckWachbuch
+    Public objDruckWachbuch As clsDruckWachbuch
     ''' <summary>Vorab gemessene Zeilenhöhen für den Druck des Wachbuchs.</summary>
     Public cellHeights As List(Of Int16)
     Public tmpFont As Font

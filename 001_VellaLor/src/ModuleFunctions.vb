@@ -2495,13 +2495,13 @@ Trystart:
             If Not FarbeR = intSystemFarbeRot Then
                 ' die ursprünglichen Farb's sind noch im Register
                 SaveSetting("Cynetor", "FarbeUrsprung", "FarbeR", CStr(intSystemFarbeRot))
-                SaveSetting("Cynetor", "FarbeUrsprung", "FarbeG", CStr(intSystemFarbeGelb))
+                SaveSetting("Cynetor", "FarbeUrsprung", "FarbeG", CStr(intSystemFarbeGrün))
                 SaveSetting("Cynetor", "FarbeUrsprung", "FarbeB", CStr(intSystemFarbeBlau))
             End If
         Catch ex As Exception
             ' ursprüngliche Farbe in Register eintragen
             SaveSetting("Cynetor", "FarbeUrsprung", "FarbeR", CStr(intSystemFarbeRot))
-            SaveSetting("Cynetor", "FarbeUrsprung", "FarbeG", CStr(intSystemFarbeGelb))
+            SaveSetting("Cynetor", "FarbeUrsprung", "FarbeG", CStr(intSystemFarbeGrün))
             SaveSetting("Cynetor", "FarbeUrsprung", "FarbeB", CStr(intSystemFarbeBlau))
         End Try
 
@@ -2516,22 +2516,22 @@ Trystart:
                     FarbeR = GetSetting("Cynetor", "FarbeUrsprung", "FarbeR", "")
                     FarbeG = GetSetting("Cynetor", "FarbeUrsprung", "FarbeG", "")
                     FarbeB = GetSetting("Cynetor", "FarbeUrsprung", "FarbeB", "")
-                    If FarbeR = intSystemFarbeRot And FarbeG = intSystemFarbeGelb And FarbeB = intSystemFarbeBlau Then
+                    If FarbeR = intSystemFarbeRot And FarbeG = intSystemFarbeGrün And FarbeB = intSystemFarbeBlau Then
                         ' Ursprungsfarben bereits gesetzt
                     Else
                         FarbeR = intSystemFarbeRot
-                        FarbeG = intSystemFarbeGelb
+                        FarbeG = intSystemFarbeGrün
                         FarbeB = intSystemFarbeBlau
                         ' neue Farbversion eintragen
                         SaveSetting("Cynetor", "FarbeNeu", "FarbeR", CStr(FarbeR))
                         SaveSetting("Cynetor", "FarbeNeu", "FarbeG", CStr(FarbeG))
                         SaveSetting("Cynetor", "FarbeNeu", "FarbeB", CStr(FarbeB))
                     End If
-                    ' Wenn noch gar keine vorhanden sind: RGB = rot, gelb, blau
+                    ' Wenn noch gar keine vorhanden sind: RGB = rot, grün, blau
                 Catch ex2 As Exception
                     Try
                         FarbeR = intSystemFarbeRot
-                        FarbeG = intSystemFarbeGelb
+                        FarbeG = intSystemFarbeGrün
                         FarbeB = intSystemFarbeBlau
                         SaveSetting("Cynetor", "FarbeUrsprung", "FarbeR", CStr(FarbeR))
                         SaveSetting("Cynetor", "FarbeUrsprung", "FarbeG", CStr(FarbeG))
@@ -2542,7 +2542,7 @@ Trystart:
                         SaveSetting("Cynetor", "FarbeNeu", "FarbeB", CStr(FarbeB))
                     Catch ex3 As Exception
                         FarbeR = intSystemFarbeRot
-                        FarbeG = intSystemFarbeGelb
+                        FarbeG = intSystemFarbeGrün
                         FarbeB = intSystemFarbeBlau
                     End Try
 

@@ -296,7 +296,7 @@ Partial Friend Class Wachbuch
 
     Private Sub TbxTime_TextChanged(sender As Object, e As EventArgs) Handles TbxTime.TextChanged
         Try
-            strDatetime = CDate(TbxTime.Text)
+            dtEintragszeit = CDate(TbxTime.Text)
         Catch ex As Exception
         End Try
     End Sub
@@ -380,7 +380,7 @@ Partial Friend Class Wachbuch
     Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles BtnSave.Click
         Dim text As String = TbxTEXTNeu.Text.Trim
         If text.Length = 0 Then Exit Sub
-        Dim zeit As Date = strDatetime
+        Dim zeit As Date = dtEintragszeit
         ' Die Kunden, die jetzt markiert sind (rote Zelle 2), wie die Kundenliste sie liest: jede
         ' Textänderung leert die Liste, die Markierungen bleiben.
         Dim kunden As New List(Of String)

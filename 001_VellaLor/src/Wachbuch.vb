@@ -50,10 +50,7 @@ Partial Friend Class Wachbuch
     Friend WithEvents ToolStripButton2 As ToolStripButton
 
 #Region "Declarations"
-    ''' <summary>
-    ''' Typed as DateTime, so it holds a date value, not text.
-    ''' </summary>
-    Private strDatetime As DateTime
+    Private dtEintragszeit As DateTime
     Private strDisponent As String
     Private strText As String
     ''' <summary>
