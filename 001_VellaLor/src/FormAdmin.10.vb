@@ -104,7 +104,7 @@ Partial Public Class FormAdmin
             .Focus()
         End With
     End Sub
-    Private Sub Button17_Click(sender As Object, e As EventArgs) Handles BtnSaveInternetzugriff.Click
+    Private Sub BtnSaveInternetzugriff_Click(sender As Object, e As EventArgs) Handles BtnSaveInternetzugriff.Click
 
         If TbxURL.Text.Length = 0 Then
             TbxURL.Select()
@@ -130,7 +130,7 @@ Partial Public Class FormAdmin
             BtnTestInternetzugriff.Enabled = False
         End If
     End Sub
-    Private Sub Button18_Click(sender As Object, e As EventArgs) Handles BtnTestInternetzugriff.Click
+    Private Sub BtnTestInternetzugriff_Click(sender As Object, e As EventArgs) Handles BtnTestInternetzugriff.Click
         If Not Netzwerkverbindung() Then
             MsgBox(mldgKeinNetzwerk)
             Exit Sub
@@ -206,7 +206,7 @@ Partial Public Class FormAdmin
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         MsgBox("Das Format der Telefonnummern ist zwingend 01234567 (ohne Sonderzeichen)")
     End Sub
-    Private Sub Button5_Click_1(sender As Object, e As EventArgs) Handles Button5.Click
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         MsgBox("Das Format der Telefonnummern ist zwingend 01234567 (ohne Sonderzeichen)")
     End Sub
     Private Sub RbtnWetter1_CheckedChanged(sender As Object, e As EventArgs) Handles RbtnWetter1.CheckedChanged
@@ -298,7 +298,7 @@ Partial Public Class FormAdmin
             sender.CheckState = CheckState.Unchecked
         End If
     End Sub
-    Private Sub Button8_Click_1(sender As Object, e As EventArgs) Handles Button8.Click
+    Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
         Dim text As String = "Die Datensicherung mit SYNOLIX PROTECT in zwei Schritten:" & ControlChars.NewLine & ControlChars.NewLine &
             "1. USB-Stick-Registrierung:" & ControlChars.NewLine &
             "   -KLicken Sie links unten auf (SYNOLIX PROTECT Datensicherung) einrichten" & ControlChars.NewLine &
@@ -318,7 +318,7 @@ Partial Public Class FormAdmin
 
     End Sub
 
-    Private Sub DgvKdStammdaten_Click(sender As Object, e As EventArgs) Handles DgvKdStammdaten.SelectionChanged
+    Private Sub DgvKdStammdaten_SelectionChanged(sender As Object, e As EventArgs) Handles DgvKdStammdaten.SelectionChanged
         strKundenNrAusgewählt = ""     'die Variable muss am Beginn des Klickes zur Auswahl des Kunden deklariert sein
         If (DgvKdStammdaten.SelectedRows.Count > 0) Then
             Try

@@ -457,7 +457,7 @@ Partial Public Class FormAdmin
 
     End Sub
 
-    Private Sub Button20_Click_1(sender As Object, e As EventArgs) Handles BtngbxDel3.Click
+    Private Sub BtnKontaktLöschen_Click(sender As Object, e As EventArgs) Handles BtngbxDel3.Click
         Me.Cursor = Cursors.WaitCursor
 
         If LbxKontakte.SelectedIndex = -1 Then

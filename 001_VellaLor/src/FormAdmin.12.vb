@@ -295,7 +295,7 @@ Partial Public Class FormAdmin
         End If
     End Sub
 
-    Private Sub Button21_Click(sender As Object, e As EventArgs) Handles BtnSavePostausgang.Click
+    Private Sub BtnSavePostausgang_Click(sender As Object, e As EventArgs) Handles BtnSavePostausgang.Click
         ' There is no WHERE clause, so every row of SETTINGS receives these four values.
         sql = "UPDATE SETTINGS SET STG_16 = @STG_16,STG_17 = @STG_17,STG_18 = @STG_18,STG_19 = @STG_19,PROCESSED_BY = @PROCESSED_BY,PROCESSED_AT = '" & Now.ToString("dd.MM.yyyy HH:mm") & "'"
         Fbcmd = New FbCommand(sql, FbCn)
@@ -313,7 +313,7 @@ Partial Public Class FormAdmin
 
     End Sub
 
-    Private Sub Button23_Click(sender As Object, e As EventArgs) Handles BtnDeletePostausgang.Click
+    Private Sub BtnDeletePostausgang_Click(sender As Object, e As EventArgs) Handles BtnDeletePostausgang.Click
         'NULL Werte in die Datenbank senden
         sql = "UPDATE SETTINGS SET STG_16 = NULL, STG_17 = NULL, STG_18 = NULL, STG_19 = NULL, PROCESSED_BY = @PROCESSED_BY,PROCESSED_AT = '" & Now.ToString("dd.MM.yyyy HH:mm") & "'"
         Fbcmd = New FbCommand(sql, FbCn)

@@ -94,7 +94,7 @@ Partial Public Class FormAdmin
         DgvMassnahmen.ClearSelection()
     End Sub
 
-    Private Sub Button25_Click(sender As Object, e As EventArgs) Handles BtngbxDel7.Click
+    Private Sub BtnMassnahmeLöschen_Click(sender As Object, e As EventArgs) Handles BtngbxDel7.Click
 
         If DgvMassnahmen.SelectedRows.Count > 0 Then
 

@@ -199,7 +199,7 @@ Partial Public Class FormAdmin
     ''' The customer number is cleared first, so the resets triggered below no longer act on the
     ''' previous customer.
     ''' </summary>
-    Private Sub Button31_Click_1(sender As Object, e As EventArgs) Handles Button31.Click
+    Private Sub Button31_Click(sender As Object, e As EventArgs) Handles Button31.Click
         'Neue Kundenstammdaten erfassen
         '==============================
 

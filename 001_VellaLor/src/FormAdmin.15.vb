@@ -98,10 +98,9 @@ Partial Public Class FormAdmin
     End Sub
 
     ''' <summary>
-    ''' Despite its name, this runs on SelectionChanged, including the ClearSelection during a
-    ''' reload.
+    ''' Runs on every SelectionChanged, including the ClearSelection during a reload.
     ''' </summary>
-    Private Sub DgvKennzeichen_CellMouseClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DgvKennzeichen.SelectionChanged
+    Private Sub DgvKennzeichen_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DgvKennzeichen.SelectionChanged
         If DgvKennzeichen.SelectedRows.Count > 0 Then
             BtnKennzLöschen.Show()
             ' With full-row selection, the current cell is the one visible column, so the box
@@ -266,7 +265,7 @@ Partial Public Class FormAdmin
         End If
     End Sub
 
-    Private Sub DgvFirma_CellMouseClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DgvFirma.SelectionChanged
+    Private Sub DgvFirma_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DgvFirma.SelectionChanged
         If DgvFirma.SelectedRows.Count > 0 Then
             BtnFirmaLöschen.Show()
             TbxFirma.Text = DgvFirma.CurrentCell.Value.ToString
@@ -416,7 +415,7 @@ Partial Public Class FormAdmin
         End If
     End Sub
 
-    Private Sub DgvMA_FA_CellMouseClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DgvMA_FA.SelectionChanged
+    Private Sub DgvMA_FA_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DgvMA_FA.SelectionChanged
         If DgvMA_FA.SelectedRows.Count > 0 Then
             BtnMA_FALöschen.Show()
             TbxMA_FA.Text = DgvMA_FA.CurrentCell.Value.ToString

@@ -422,10 +422,10 @@ Partial Public Class FormAdmin
 
 
     ''' <summary>
-    ''' Despite its name, this handles SelectionChanged. The selected material text is copied into
-    ''' TbxMat, and the save button stays hidden until new input.
+    ''' The selected material text is copied into TbxMat, and the save button stays hidden until
+    ''' new input.
     ''' </summary>
-    Private Sub DgvMat_CellMouseClick(sender As Object, e As EventArgs) Handles DgvMat.SelectionChanged
+    Private Sub DgvMat_SelectionChanged(sender As Object, e As EventArgs) Handles DgvMat.SelectionChanged
         If DgvMat.SelectedRows.Count > 0 Then
             BtnMatLöschen.Show()
             TbxMat.Text = DgvMat.CurrentCell.Value.ToString
@@ -483,7 +483,7 @@ Partial Public Class FormAdmin
     ''' <summary>
     ''' Handles MouseUp, not Click, so CheckedItems already includes the item just toggled.
     ''' </summary>
-    Private Sub ChLBxNutzerrechte_Click(sender As Object, e As EventArgs) Handles ChLBxNutzerrechte.MouseUp
+    Private Sub ChLBxNutzerrechte_MouseUp(sender As Object, e As EventArgs) Handles ChLBxNutzerrechte.MouseUp
         Try
             sbNeueListeCheckedItems = New StringBuilder()
             For Each item As String In ChLBxNutzerrechte.CheckedItems
@@ -504,7 +504,7 @@ Partial Public Class FormAdmin
 
 
     ''' <summary>
-    ''' Snapshots the rights checked at this moment. ChLBxNutzerrechte_Click compares against it to
+    ''' Snapshots the rights checked at this moment. ChLBxNutzerrechte_MouseUp compares against it to
     ''' decide whether the update button is needed.
     ''' </summary>
     Private Sub LbxNutzer_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles LbxNutzer.MouseUp
@@ -515,7 +515,7 @@ Partial Public Class FormAdmin
         '### Alte, aktuelle Liste der dem Nutzer zugeteilten Rechte speichern
         '#########################################################################
         If LbxNutzer.SelectedItems.Count = 0 Then
-            ' Nothing here makes the comparison in ChLBxNutzerrechte_Click throw, and that
+            ' Nothing here makes the comparison in ChLBxNutzerrechte_MouseUp throw, and that
             ' exception is swallowed.
             sbAlteListeCheckedItems = Nothing
         Else

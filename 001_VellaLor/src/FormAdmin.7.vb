@@ -462,7 +462,7 @@ Partial Public Class FormAdmin
         font.Dispose()
         Return size
     End Function
-    Private Sub DgvTel_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles DgvTel.SelectionChanged
+    Private Sub DgvTel_SelectionChanged(sender As System.Object, e As System.EventArgs) Handles DgvTel.SelectionChanged
         Dim f_name As String = "NAME"
         Dim f_vorname As String = "PRENAME"
         Dim f_Funktion As String = "FUNC_TION"

@@ -108,7 +108,7 @@ Partial Public Class FormAdmin
         BtnPreviewToDo.PerformClick()
 
     End Sub
-    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles BtnPreviewToDo.Click
+    Private Sub BtnPreviewToDo_Click(sender As Object, e As EventArgs) Handles BtnPreviewToDo.Click
         Prev1_laden()
         Prev2_laden()
         Prev3_laden()
@@ -458,14 +458,14 @@ Partial Public Class FormAdmin
         End If
     End Sub
 
-    Private Sub TbxStatusmldgWPF_KeyDown1(sender As Object, e As System.Windows.Input.KeyEventArgs) Handles TbxStatusmldgWPF.KeyDown
+    Private Sub TbxStatusmldgWPF_KeyDown(sender As Object, e As System.Windows.Input.KeyEventArgs) Handles TbxStatusmldgWPF.KeyDown
         ' Escape saves the status message.
         If e.Key = System.Windows.Input.Key.Escape Then
             Button11.PerformClick()
         End If
     End Sub
 
-    Private Sub TbxTextWPF_KeyDown1(sender As Object, e As System.Windows.Input.KeyEventArgs) Handles TbxTextWPF.KeyDown
+    Private Sub TbxTextWPF_KeyDown(sender As Object, e As System.Windows.Input.KeyEventArgs) Handles TbxTextWPF.KeyDown
         If e.Key = System.Windows.Input.Key.Escape Then
             BtnTextbausteinSpeichern.PerformClick()
         End If

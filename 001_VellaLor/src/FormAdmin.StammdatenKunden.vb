@@ -349,7 +349,7 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
         End If
     End Sub
 
-    Private Sub Button31_Click(sender As Object, e As EventArgs) Handles BtnSonderzutrittNeu.Click
+    Private Sub BtnSonderzutrittNeu_Click(sender As Object, e As EventArgs) Handles BtnSonderzutrittNeu.Click
         Admittance_reset()
     End Sub
 

@@ -79,7 +79,7 @@ Public Class FormZeiteingabe
         Me.Close()
     End Sub
 
-    Private Sub FormEingabePlausi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FormZeiteingabe_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         MTbxZeit.Select()
         MTbxZeit.Focus()
         If _blDatetimepickerDatumBegrenzen Then

@@ -57,13 +57,13 @@ Public Class frmWachbuchAuswertung
 
     '######################################
     '## Benötigt für den Multischirm Goal ##
-    Private Sub FrmLagemldgAuswertung_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmWachbuchAuswertung_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         _frmLagemldgAuswertung = Nothing
     End Sub
 
     '################################################
     '## Benötigt für die Anpassung der Auflösungen ##
-    Private Sub Form1_SizeChanged(sender As System.Object, e As System.EventArgs) Handles MyBase.SizeChanged
+    Private Sub FrmWachbuchAuswertung_SizeChanged(sender As System.Object, e As System.EventArgs) Handles MyBase.SizeChanged
         If frmgeladen = True Then
             anpassen.Anpassen(Me)
         End If
@@ -190,7 +190,7 @@ Public Class frmWachbuchAuswertung
         End Select
     End Sub
 
-    Private Sub DataGridView1_CellClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Dgv.CellClick
+    Private Sub Dgv_CellClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Dgv.CellClick
         Try
             ' When the cell has no value, the exception is swallowed and the previous text
             ' stays.
@@ -329,7 +329,7 @@ Druckerauswahl:
         End Get
     End Property
 
-    Private Sub LagemldgAuswertung_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub FrmWachbuchAuswertung_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' tmpFont is the font the print routine measures with, so it must exist before
         ' printing.
         tmpFont = New Font(strFontTahomaName, 8)
@@ -339,7 +339,7 @@ Druckerauswahl:
         GroupBox3.Location = GroupBox2.Location
     End Sub
 
-    Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles RdbtnFeldinhalt.CheckedChanged
+    Private Sub RdbtnFeldinhalt_CheckedChanged(sender As Object, e As EventArgs) Handles RdbtnFeldinhalt.CheckedChanged
         If sender.checked = True Then
             GroupBox2.Show()
         Else

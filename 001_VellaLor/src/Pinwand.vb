@@ -48,7 +48,7 @@ Public Class Pinwand
 
     '*********************************************************************************
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub Pinwand_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         'Erster Zugriff auf eine Textbox  
         AusgewählteZielTextbox = Tbx_Ergebnis
@@ -157,7 +157,7 @@ Public Class Pinwand
         End If
     End Sub
 
-    Private Sub TextBox_Ergebnis_SizeChanged(sender As Object, e As EventArgs) Handles AusgewählteZielTextbox.SizeChanged
+    Private Sub AusgewählteZielTextbox_SizeChanged(sender As Object, e As EventArgs) Handles AusgewählteZielTextbox.SizeChanged
         Try
             Abrunden(AusgewählteZielTextbox, 0, 0, sender.width, sender.height, 20)
         Catch ex As Exception
@@ -357,7 +357,7 @@ Public Class Pinwand
 
     End Sub
 
-    Private Sub Me_mousedown(sender As Object, e As MouseEventArgs) Handles Me.MouseDown
+    Private Sub Pinwand_MouseDown(sender As Object, e As MouseEventArgs) Handles Me.MouseDown
 
         'Alle Controls reset
         For Each ct As Control In Controls

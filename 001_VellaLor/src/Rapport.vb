@@ -469,7 +469,7 @@ Public Class Rapport
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub Rapport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         DgvKunden_Initialize()
 
@@ -664,7 +664,7 @@ Public Class Rapport
 
     End Sub
 
-    Private Sub Button1_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnFilterSetzen.Click
+    Private Sub BtnFilterSetzen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnFilterSetzen.Click
         'Datum und Uhrzeit abrufen
 
         Dim strBZeit = DtpBeginn.Text.ToString.Trim & " " & TbxZeitBeginn.Text.ToString.Trim

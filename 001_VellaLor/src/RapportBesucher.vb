@@ -373,7 +373,7 @@ Public Class RapportBesucher
         Close()
     End Sub
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub RapportBesucher_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         DgvBesucher_Initialize()
         strBeginnZeit = ""
         strEndeZeit = ""

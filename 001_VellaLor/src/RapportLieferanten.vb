@@ -317,7 +317,7 @@ Public Class RapportLieferanten
     End Sub
 
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub RapportLieferanten_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         sbFeldnamen = New StringBuilder
         sbFeldnamen.Append("ID,")

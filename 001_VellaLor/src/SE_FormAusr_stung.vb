@@ -16,8 +16,8 @@ Public Class SE_FormAusrüstung
         ModuleDefinitions.frmAusrüstung = Nothing
     End Sub
 
-    Private Sub FormEinsatzleiter_Load(sender As Object, e As EventArgs) Handles Me.Load
-        DgvEinsatzleiter_Initialize()
+    Private Sub SE_FormAusrüstung_Load(sender As Object, e As EventArgs) Handles Me.Load
+        DgvAusrüstung_Initialize()
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
@@ -41,12 +41,12 @@ Public Class SE_FormAusrüstung
             End Try
             ' Reloads whether or not the insert succeeded, so the grid shows what the database
             ' holds.
-            DgvEinsatzleiter_Initialize()
+            DgvAusrüstung_Initialize()
             If gespeichert Then TextBox1.Text = ""
         End If
     End Sub
 
-    Private Sub DgvEinsatzleiter_Initialize()
+    Private Sub DgvAusrüstung_Initialize()
         TblAusrüstung_laden(CStr(_eNR))
         Dim dv = New DataView(tblSE_Ausrüstung)
         With DataGridView1

@@ -27,10 +27,10 @@ Public Class SE_FormMA
     ''' <summary>
     ''' Initialization of some defaults
     ''' </summary>
-    Private Sub FormEinsatzleiter_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+    Private Sub SE_FormMA_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         ' The grid is loaded before the reset, so the selection cleared there is the one on the
         ' loaded rows.
-        DgvEinsatzleiter_Initialize()
+        DgvMA_Initialize()
         Textboxes_reset()
     End Sub
 
@@ -87,7 +87,7 @@ Public Class SE_FormMA
 
 
         'Reload grid and reset fields
-        DgvEinsatzleiter_Initialize()
+        DgvMA_Initialize()
         Textboxes_reset()
 
     End Sub
@@ -108,7 +108,7 @@ Public Class SE_FormMA
     ''' <summary>
     ''' Initialization of grid
     ''' </summary>
-    Private Sub DgvEinsatzleiter_Initialize()
+    Private Sub DgvMA_Initialize()
 
         'Load all members of the rescue team
         TblMitarbeiter_SE_laden(_eNR)

@@ -354,7 +354,7 @@ Partial Friend Class Wachbuch
         End If
     End Sub
 
-    Private Sub DGV_Farbstoff_CellMouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DgvGuardBook.CellMouseMove
+    Private Sub DgvGuardBook_CellMouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DgvGuardBook.CellMouseMove
         ' RowIndex is -1 while the mouse is over the column headers.
         intRow = e.RowIndex
     End Sub

@@ -55,7 +55,7 @@ Public Class frmDrucker_auswählen
         Tbx2.Text = pd.PrinterSettings.PrinterName
         Me.Cursor = Cursors.Default
     End Sub
-    Private Sub CheckedListBox1_ItemCheck(ByVal sender As Object, ByVal e _
+    Private Sub ChLbxPrinter_ItemCheck(ByVal sender As Object, ByVal e _
         As System.Windows.Forms.ItemCheckEventArgs) Handles ChLbxPrinter.ItemCheck
 
         Dim chklstPrinterlist As CheckedListBox = CType(sender, CheckedListBox)
@@ -73,15 +73,15 @@ Public Class frmDrucker_auswählen
         End If
     End Sub
 
-    Private Sub FrmDrucker_umstellen_FormClosed(ByVal sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FrmDrucker_auswählen_FormClosed(ByVal sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         blGeschlossen = True
     End Sub
 
-    Private Sub FrmDrucker_einrichten_GotFocus(sender As Object, e As EventArgs) Handles Me.GotFocus
+    Private Sub FrmDrucker_auswählen_GotFocus(sender As Object, e As EventArgs) Handles Me.GotFocus
         Me.Focus()
     End Sub
 
-    Private Sub Drucker_umstellen_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmDrucker_auswählen_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         If Not OS.IsWindowsXPOrHigher() Then
             Me.Close()
@@ -133,7 +133,7 @@ Public Class frmDrucker_auswählen
 
     End Sub
 
-    Private Sub BtnStandardDruckerSpeichern_Click(sender As Object, e As EventArgs) Handles BtnDrucken.Click
+    Private Sub BtnDrucken_Click(sender As Object, e As EventArgs) Handles BtnDrucken.Click
 
         TopMost = False
 
@@ -163,7 +163,7 @@ Public Class frmDrucker_auswählen
 
     End Sub
 
-    Private Sub FrmDrucker_umstellen_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub FrmDrucker_auswählen_Shown(sender As Object, e As EventArgs) Handles Me.Shown
 
         ' Clearing first keeps the Items index equal to the InstalledPrinters index, which the
         ' comparison below relies on.
