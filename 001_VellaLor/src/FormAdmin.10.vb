@@ -26,19 +26,19 @@ Partial Public Class FormAdmin
                 End If
             End If
         Next
-        Dim strKdName As String = tbxKundenName.Text.ToString.Trim.Replace("'", "_")
-        Dim strKdOrt As String = tbxKundenOrt.Text.ToString.Trim.Replace("'", "_")
-        Dim strKdStr As String = tbxKundenStrasse.Text.ToString.Trim.Replace("'", "_")
+        Dim strKdName As String = tbxKundenName.Text.Trim.Replace("'", "_")
+        Dim strKdOrt As String = tbxKundenOrt.Text.Trim.Replace("'", "_")
+        Dim strKdStr As String = tbxKundenStrasse.Text.Trim.Replace("'", "_")
         Dim strKdEmail As String = Nothing
         If TbxCustBasisEmail.Text.Length > 0 Then
             If Not Email_Adresse_ist_gültig(TbxCustBasisEmail) Then Exit Sub
-            strKdEmail = TbxCustBasisEmail.Text.ToString.Trim
+            strKdEmail = TbxCustBasisEmail.Text.Trim
         End If
         Dim objKdNr As Object = DBNull.Value
         If TbxKdNr.Text.Length > 0 Then
-            objKdNr = TbxKdNr.Text.ToString.Trim
+            objKdNr = TbxKdNr.Text.Trim
         End If
-        If Not BtnKdSave.Text.ToString.ToString.ToLower.Equals("konto anlegen") Then
+        If Not BtnKdSave.Text.ToLower.Equals("konto anlegen") Then
             sql = "UPDATE CUSTOMERS SET NAME = @NAME,ZIPCODE = @ZIPCODE" & _
                                         ",RESIDENCE = @RESIDENCE,STREET = @STREET,PROCESSED_BY = @PROCESSED_BY,PROCESSED_AT = '" & Now.ToString("dd.MM.yyyy HH:mm") & _
                                         "',E_MAIL = @E_MAIL,ALARM_ID = " & strAlarmID & " ,ALARM_VERF = " & strAlarmVerfolgung & " , WORKING_STATION = " & intArbeitsplatz & _
@@ -80,7 +80,7 @@ Partial Public Class FormAdmin
     End Sub
     Private Sub Kunden_Parameter_setzen(cmd As FbCommand, strKdName As String, strKdOrt As String, strKdStr As String, strKdEmail As String, objKdNr As Object)
         cmd.Parameters.AddWithValue("@NAME", strKdName)
-        cmd.Parameters.AddWithValue("@ZIPCODE", tbxKundenPLZ.Text.ToString.Trim)
+        cmd.Parameters.AddWithValue("@ZIPCODE", tbxKundenPLZ.Text.Trim)
         cmd.Parameters.AddWithValue("@RESIDENCE", strKdOrt)
         cmd.Parameters.AddWithValue("@STREET", strKdStr)
         cmd.Parameters.AddWithValue("@PROCESSED_BY", strAngemeldeterNutzer)
@@ -112,7 +112,7 @@ Partial Public Class FormAdmin
             Exit Sub
         End If
         sql = " INSERT INTO URL (RELEASED_URL,PROCESSED_BY,PROCESSED_AT) " &
-            "VALUES ('" & TbxURL.Text.ToString.Trim.Replace("'", "''") & "','" & strAngemeldeterNutzer & "','" & Now.ToString("dd.MM.yyyy HH:mm") & "')"
+            "VALUES ('" & TbxURL.Text.Trim.Replace("'", "''") & "','" & strAngemeldeterNutzer & "','" & Now.ToString("dd.MM.yyyy HH:mm") & "')"
         Executenonquery_ausführen(sql)
         TbxURL.Text = ""
         TbxURL.Select()
@@ -136,7 +136,7 @@ Partial Public Class FormAdmin
             Exit Sub
         End If
         Try
-            System.Diagnostics.Process.Start(TbxURL.Text.ToString.Trim)
+            System.Diagnostics.Process.Start(TbxURL.Text.Trim)
         Catch ex As Exception
         End Try
     End Sub
@@ -197,7 +197,7 @@ Partial Public Class FormAdmin
     Private Sub TbxTel1MA_TextChanged(sender As Object, e As EventArgs) Handles TbxTel1MA.TextChanged
         If sender.Text.Length > 0 Then
             Label57.Image = My.Resources.BtnGreen
-            strTbxTel1MA = ("'" & TbxTel1MA.Text.ToString.Trim & "'")
+            strTbxTel1MA = ("'" & TbxTel1MA.Text.Trim & "'")
         Else
             Label57.Image = My.Resources.BtnRed
             strTbxTel1MA = strkAString
@@ -424,7 +424,7 @@ Partial Public Class FormAdmin
     Private Sub TbxPLZMA_TextChanged(sender As Object, e As EventArgs) Handles TbxPLZMA.TextChanged
         Dim strPLZinput As String = sender.Text.ToString.Trim
         If strPLZinput.ToString.Trim.Length > 0 Then
-            strTbxPLZMA = "'" & TbxPLZMA.Text.ToString.Trim & "'"
+            strTbxPLZMA = "'" & TbxPLZMA.Text.Trim & "'"
             Try
                 If tblPLZ Is Nothing Then Exit Sub
                 foundrows = tblPLZ.Select("plz LIKE '" & strPLZinput & "%'")

@@ -151,7 +151,7 @@ Partial Public Class FormAdmin
             ' Keeps the text as a ready SQL literal: trimmed, quoted, with single quotes doubled.
             ' For example, O'Brien becomes 'O''Brien'. Empty text falls back to strkAString. The
             ' length test is on the untrimmed text, so "   " gives '' and not strkAString.
-            strTbxVornameMA = "'" & Replace(TbxVornameMA.Text.ToString.Trim, "'", "''") & "'"
+            strTbxVornameMA = "'" & Replace(TbxVornameMA.Text.Trim, "'", "''") & "'"
         Else
             strTbxVornameMA = strkAString
         End If
@@ -160,7 +160,7 @@ Partial Public Class FormAdmin
 
     Private Sub TbxStrasseMA_TextChanged(sender As Object, e As EventArgs) Handles TbxStrasseMA.TextChanged
         If TbxStrasseMA.Text.Length > 0 Then
-            strTbxStrasseMA = "'" & Replace(TbxStrasseMA.Text.ToString.Trim, "'", "''") & "'"
+            strTbxStrasseMA = "'" & Replace(TbxStrasseMA.Text.Trim, "'", "''") & "'"
         Else
             strTbxStrasseMA = strkAString
         End If
@@ -168,7 +168,7 @@ Partial Public Class FormAdmin
 
     Private Sub TbxTel2MA_TextChanged(sender As Object, e As EventArgs) Handles TbxTel2MA.TextChanged
         If TbxTel2MA.Text.Length > 0 Then
-            strTbxTel2MA = "'" & Replace(TbxTel2MA.Text.ToString.Trim, "'", "''") & "'"
+            strTbxTel2MA = "'" & Replace(TbxTel2MA.Text.Trim, "'", "''") & "'"
         Else
             strTbxTel2MA = strkAString
         End If
@@ -177,7 +177,7 @@ Partial Public Class FormAdmin
 
     Private Sub TbxTel3MA_TextChanged(sender As Object, e As EventArgs) Handles TbxTel3MA.TextChanged
         If TbxTel3MA.Text.Length > 0 Then
-            strTbxTel3MA = "'" & Replace(TbxTel3MA.Text.ToString.Trim, "'", "''") & "'"
+            strTbxTel3MA = "'" & Replace(TbxTel3MA.Text.Trim, "'", "''") & "'"
         Else
             strTbxTel3MA = strkAString
         End If
@@ -186,7 +186,7 @@ Partial Public Class FormAdmin
 
     Private Sub TbxEMailMA_TextChanged(sender As Object, e As EventArgs) Handles TbxEMailMA.TextChanged
         If TbxEMailMA.Text.Length > 0 Then
-            strTbxEMailMA = "'" & Replace(TbxEMailMA.Text.ToString.Trim, "'", "''") & "'"
+            strTbxEMailMA = "'" & Replace(TbxEMailMA.Text.Trim, "'", "''") & "'"
         Else
             strTbxEMailMA = strkAString
         End If
@@ -195,7 +195,7 @@ Partial Public Class FormAdmin
 
     Private Sub TbxVorname_TextChanged(sender As Object, e As EventArgs) Handles TbxVorname.TextChanged
         If TbxVorname.Text.Length > 0 Then
-            strTbxVorname = "'" & Replace(TbxVorname.Text.ToString.Trim, "'", "''") & "'"
+            strTbxVorname = "'" & Replace(TbxVorname.Text.Trim, "'", "''") & "'"
         Else
             strTbxVorname = strkAString
         End If
@@ -204,7 +204,7 @@ Partial Public Class FormAdmin
 
     Private Sub TbxEmail_TextChanged(sender As Object, e As EventArgs) Handles TbxEmail.TextChanged
         If TbxEmail.Text.Length > 0 Then
-            strTbxEmail = "'" & Replace(TbxEmail.Text.ToString.Trim, "'", "''") & "'"
+            strTbxEmail = "'" & Replace(TbxEmail.Text.Trim, "'", "''") & "'"
         Else
             strTbxEmail = strkAString
         End If
@@ -213,7 +213,7 @@ Partial Public Class FormAdmin
 
     Private Sub TbxTel2_TextChanged(sender As Object, e As EventArgs) Handles TbxTel2.TextChanged
         If TbxTel2.Text.Length > 0 Then
-            strTbxTel2 = "'" & Replace(TbxTel2.Text.ToString.Trim, "'", "''") & "'"
+            strTbxTel2 = "'" & Replace(TbxTel2.Text.Trim, "'", "''") & "'"
         Else
             strTbxTel2 = strkAString
         End If
@@ -222,7 +222,7 @@ Partial Public Class FormAdmin
 
     Private Sub TbxTel3_TextChanged(sender As Object, e As EventArgs) Handles TbxTel3.TextChanged
         If TbxTel3.Text.Length > 0 Then
-            strTbxTel3 = "'" & Replace(TbxTel3.Text.ToString.Trim, "'", "''") & "'"
+            strTbxTel3 = "'" & Replace(TbxTel3.Text.Trim, "'", "''") & "'"
         Else
             strTbxTel3 = strkAString
         End If
@@ -231,7 +231,7 @@ Partial Public Class FormAdmin
 
     Private Sub TbxFax_TextChanged(sender As Object, e As EventArgs) Handles TbxFax.TextChanged
         If TbxFax.Text.Length > 0 Then
-            strTbxFax = "'" & Replace(TbxFax.Text.ToString.Trim, "'", "''") & "'"
+            strTbxFax = "'" & Replace(TbxFax.Text.Trim, "'", "''") & "'"
         Else
             strTbxFax = strkAString
         End If
@@ -244,7 +244,7 @@ Partial Public Class FormAdmin
     ''' </summary>
     Private Sub TbxZusatzWPF_TextChanged(sender As Object, e As EventArgs) Handles TbxZusatzWPF.TextChanged
         If sender.Text.Length > 0 Then
-            strTbxZusatz = "'" & Replace(TbxZusatzWPF.Text.ToString.Trim, "'", "''") & "'"
+            strTbxZusatz = "'" & Replace(TbxZusatzWPF.Text.Trim, "'", "''") & "'"
         Else
             strTbxZusatz = strkAString
         End If
@@ -542,7 +542,7 @@ Partial Public Class FormAdmin
 
     Private Sub TbxFunktion_TextChanged(sender As Object, e As EventArgs) Handles TbxFunktion.TextChanged
         If sender.Text.Length > 0 Then
-            strTbxFunktion = "'" & Replace(TbxFunktion.Text.ToString.Trim, "'", "''") & "'"
+            strTbxFunktion = "'" & Replace(TbxFunktion.Text.Trim, "'", "''") & "'"
         Else
             strTbxFunktion = strkAString
         End If

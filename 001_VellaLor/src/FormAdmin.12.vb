@@ -252,7 +252,7 @@ Partial Public Class FormAdmin
     End Sub
 
     Private Sub BtnBausteinSpeichern_Click(sender As Object, e As EventArgs) Handles BtngbxSave5.Click
-        strTextTag = TbxBausteinWPF.Text.ToString().Trim()
+        strTextTag = TbxBausteinWPF.Text.Trim()
         ' New modules start active (MOD_ACTIV = 1). PROCESSED_AT is written as local time text,
         ' day.month.year hour:minute, to the minute.
         sql = "INSERT INTO CUST_MODULS (TEXT,MOD_ACTIV,PROCESSED_BY,PROCESSED_AT) VALUES (@TEXT,1,@PROCESSED_BY,'" & Now.ToString("dd.MM.yyyy HH:mm") & "')"
@@ -299,10 +299,10 @@ Partial Public Class FormAdmin
         ' There is no WHERE clause, so every row of SETTINGS receives these four values.
         sql = "UPDATE SETTINGS SET STG_16 = @STG_16,STG_17 = @STG_17,STG_18 = @STG_18,STG_19 = @STG_19,PROCESSED_BY = @PROCESSED_BY,PROCESSED_AT = '" & Now.ToString("dd.MM.yyyy HH:mm") & "'"
         Fbcmd = New FbCommand(sql, FbCn)
-        Fbcmd.Parameters.AddWithValue("@STG_16", TbxEmail16.Text.ToString().Trim())
-        Fbcmd.Parameters.AddWithValue("@STG_17", TbxEmail17.Text.ToString().Trim())
-        Fbcmd.Parameters.AddWithValue("@STG_18", TbxEmail18.Text.ToString().Trim())
-        Fbcmd.Parameters.AddWithValue("@STG_19", TbxEmail19.Text.ToString().Trim())
+        Fbcmd.Parameters.AddWithValue("@STG_16", TbxEmail16.Text.Trim())
+        Fbcmd.Parameters.AddWithValue("@STG_17", TbxEmail17.Text.Trim())
+        Fbcmd.Parameters.AddWithValue("@STG_18", TbxEmail18.Text.Trim())
+        Fbcmd.Parameters.AddWithValue("@STG_19", TbxEmail19.Text.Trim())
         Fbcmd.Parameters.AddWithValue("@PROCESSED_BY", strAngemeldeterNutzer)
         Try
             Fbcmd.ExecuteNonQuery()
@@ -341,7 +341,7 @@ Partial Public Class FormAdmin
         Else
             BtnSavePostausgang.Hide()
         End If
-        If TbxEmail16.Text.ToString().Trim().Length > 0 And TbxEmail17.Text.ToString().Trim().Length > 0 And TbxEmail18.Text.ToString().Trim().Length > 0 And TbxEmail19.Text.ToString().Trim().Length > 0 Then
+        If TbxEmail16.Text.Trim().Length > 0 And TbxEmail17.Text.Trim().Length > 0 And TbxEmail18.Text.Trim().Length > 0 And TbxEmail19.Text.Trim().Length > 0 Then
             BtnSavePostausgang.Show()
             BtnDeletePostausgang.Show()
         End If
@@ -360,7 +360,7 @@ Partial Public Class FormAdmin
         Else
             BtnSavePostausgang.Hide()
         End If
-        If TbxEmail16.Text.ToString().Trim().Length > 0 And TbxEmail17.Text.ToString().Trim().Length > 0 And TbxEmail18.Text.ToString().Trim().Length > 0 And TbxEmail19.Text.ToString().Trim().Length > 0 Then
+        If TbxEmail16.Text.Trim().Length > 0 And TbxEmail17.Text.Trim().Length > 0 And TbxEmail18.Text.Trim().Length > 0 And TbxEmail19.Text.Trim().Length > 0 Then
             BtnSavePostausgang.Show()
             BtnDeletePostausgang.Show()
         End If
@@ -379,7 +379,7 @@ Partial Public Class FormAdmin
             BtnSavePostausgang.Hide()
         End If
 
-        If TbxEmail16.Text.ToString().Trim().Length > 0 And TbxEmail17.Text.ToString().Trim().Length > 0 And TbxEmail18.Text.ToString().Trim().Length > 0 And TbxEmail19.Text.ToString().Trim().Length > 0 Then
+        If TbxEmail16.Text.Trim().Length > 0 And TbxEmail17.Text.Trim().Length > 0 And TbxEmail18.Text.Trim().Length > 0 And TbxEmail19.Text.Trim().Length > 0 Then
             BtnSavePostausgang.Show()
             BtnDeletePostausgang.Show()
         End If
@@ -397,7 +397,7 @@ Partial Public Class FormAdmin
             BtnSavePostausgang.Hide()
         End If
 
-        If TbxEmail16.Text.ToString().Trim().Length > 0 And TbxEmail17.Text.ToString().Trim().Length > 0 And TbxEmail18.Text.ToString().Trim().Length > 0 And TbxEmail19.Text.ToString().Trim().Length > 0 Then
+        If TbxEmail16.Text.Trim().Length > 0 And TbxEmail17.Text.Trim().Length > 0 And TbxEmail18.Text.Trim().Length > 0 And TbxEmail19.Text.Trim().Length > 0 Then
             BtnSavePostausgang.Show()
             BtnDeletePostausgang.Show()
         End If

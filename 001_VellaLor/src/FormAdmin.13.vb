@@ -7,7 +7,7 @@ Partial Public Class FormAdmin
 
     Private Sub BtnMassnahmeSave_Click(sender As Object, e As EventArgs) Handles BtngbxSave6.Click
 
-        strTextTag = TbxMassnahmeWPF.Text.ToString.Trim
+        strTextTag = TbxMassnahmeWPF.Text.Trim
 
         If DgvMassnahmen.SelectedRows.Count = 0 Then
 
@@ -70,7 +70,7 @@ Partial Public Class FormAdmin
 
             sql = "UPDATE AC_TIONS SET ACTION_TEXT = @ACTION_TEXT, PROCESSED_BY = @PROCESSED_BY,PROCESSED_AT = '" & Now.ToString("dd.MM.yyyy HH:mm") & "' WHERE ID = " & DgvMassnahmen.Rows(DgvMassnahmen.CurrentCell.RowIndex).Cells(0).Value & ""
             Fbcmd = New FbCommand(sql, FbCn)
-            Fbcmd.Parameters.AddWithValue("@ACTION_TEXT", TbxMassnahmeWPF.Text.ToString.Trim)
+            Fbcmd.Parameters.AddWithValue("@ACTION_TEXT", TbxMassnahmeWPF.Text.Trim)
             Fbcmd.Parameters.AddWithValue("@PROCESSED_BY", strAngemeldeterNutzer)
             Try
                 Fbcmd.ExecuteNonQuery()
@@ -142,7 +142,7 @@ Partial Public Class FormAdmin
             Exit Sub
         End If
 
-        strTextTag = TbxObjInfosWPF.Text.ToString.Trim
+        strTextTag = TbxObjInfosWPF.Text.Trim
 
         sql = "INSERT INTO OBJ_INFOS (CUSTOMER_NR,TXT, PROCESSED_BY,PROCESSED_AT) VALUES (@CUSTOMER_NR,@TXT,@PROCESSED_BY,'" & Now.ToString("dd.MM.yyyy HH:mm") & "')"
         Fbcmd = New FbCommand(sql, FbCn)
@@ -214,7 +214,7 @@ Partial Public Class FormAdmin
             Exit Sub
         End If
 
-        If TbxCustBasisZusatzemails.Text.ToString.Trim.ToLower.Equals(TbxCustBasisEmail.Text.ToString.Trim.ToLower) Then
+        If TbxCustBasisZusatzemails.Text.Trim.ToLower.Equals(TbxCustBasisEmail.Text.Trim.ToLower) Then
             MsgBox("Diese Adresse ist bereits als Basis Email-Adresse gespeichert")
             Exit Sub
         End If
@@ -222,7 +222,7 @@ Partial Public Class FormAdmin
         sql = "INSERT INTO CUSTOMERS_EMAIL (CUSTOMER_NR,E_MAIL,PROCESSED_BY,PROCESSED_AT,ACCOUNT_ACTIV,E_MAIL_RAPPORT_VERSENDEN) VALUES (@CUSTOMER_NR,@E_MAIL,@PROCESSED_BY,'" & Now.ToString("dd.MM.yyyy HH:mm") & "',1,1)"
         Fbcmd = New FbCommand(sql, FbCn)
         Fbcmd.Parameters.AddWithValue("@CUSTOMER_NR", strKundenNrAusgewählt)
-        Fbcmd.Parameters.AddWithValue("@E_MAIL", TbxCustBasisZusatzemails.Text.ToString.Trim)
+        Fbcmd.Parameters.AddWithValue("@E_MAIL", TbxCustBasisZusatzemails.Text.Trim)
         Fbcmd.Parameters.AddWithValue("@PROCESSED_BY", strAngemeldeterNutzer)
         Try
             Fbcmd.ExecuteNonQuery()

@@ -25,9 +25,9 @@ Partial Public Class FormAdmin
         Fbcmd = New FbCommand(sql, FbCn)
         ' A missing customer number is sent as "" so that the parameter never holds Nothing.
         Fbcmd.Parameters.AddWithValue("@kdnr", If(strKundenNrAusgewählt, ""))
-        Fbcmd.Parameters.AddWithValue("@name", TxtAdmittanceName.Text.ToString.Trim)
-        Fbcmd.Parameters.AddWithValue("@vorname", TxtAdmittanceVorname.Text.ToString.Trim)
-        Fbcmd.Parameters.AddWithValue("@pw", TxtAdmittancePw.Text.ToString.Trim)
+        Fbcmd.Parameters.AddWithValue("@name", TxtAdmittanceName.Text.Trim)
+        Fbcmd.Parameters.AddWithValue("@vorname", TxtAdmittanceVorname.Text.Trim)
+        Fbcmd.Parameters.AddWithValue("@pw", TxtAdmittancePw.Text.Trim)
         'Auf Fehler prüfen
         Try
             ' The list is reloaded only if the update ran without an exception. Admittance_reset
@@ -116,13 +116,13 @@ Partial Public Class FormAdmin
             ' these variables are Object.
             strVorname = DBNull.Value
         Else
-            strVorname = TbxKontaktVorname.Text.ToString.Trim()
+            strVorname = TbxKontaktVorname.Text.Trim()
         End If
         'Email
         If TbxKontaktEmail.Text.Length = 0 Then
             strEmail = DBNull.Value
         Else
-            strEmail = TbxKontaktEmail.Text.ToString.Trim()
+            strEmail = TbxKontaktEmail.Text.Trim()
         End If
 
         ' No list selection means a new contact; a selected entry means an update of that contact.
@@ -134,9 +134,9 @@ Partial Public Class FormAdmin
             ' dd.MM.yyyy HH:mm. Seconds are dropped.
             Fbcmd = New FbCommand(sql, FbCn)
             Fbcmd.Parameters.AddWithValue("@kdnr", If(strKundenNrAusgewählt, ""))
-            Fbcmd.Parameters.AddWithValue("@name", TbxKontaktName.Text.ToString.Trim)
+            Fbcmd.Parameters.AddWithValue("@name", TbxKontaktName.Text.Trim)
             Fbcmd.Parameters.AddWithValue("@vorname", strVorname)
-            Fbcmd.Parameters.AddWithValue("@tel", TbxKontaktTel.Text.ToString.Trim())
+            Fbcmd.Parameters.AddWithValue("@tel", TbxKontaktTel.Text.Trim())
             Fbcmd.Parameters.AddWithValue("@email", strEmail)
             Fbcmd.Parameters.AddWithValue("@nutzer", If(strAngemeldeterNutzer, ""))
             Try
@@ -155,12 +155,12 @@ Partial Public Class FormAdmin
             ' WHERE below; with no Tag the current text is used, so a name edited without a Tag
             ' matches no row.
             If TbxKontaktName.Tag Is Nothing Then
-                name = TbxKontaktName.Text.ToString.Trim
+                name = TbxKontaktName.Text.Trim
             Else
                 name = TbxKontaktName.Tag.ToString.Trim
             End If
             If TbxKontaktTel.Tag Is Nothing Then
-                tel = TbxKontaktTel.Text.ToString.Trim
+                tel = TbxKontaktTel.Text.Trim
             Else
                 tel = TbxKontaktTel.Tag.ToString.Trim
             End If
@@ -169,9 +169,9 @@ Partial Public Class FormAdmin
             ' Rows are found by customer, old name and old telephone; every row with that triple
             ' gets the new values.
             Fbcmd = New FbCommand(sql, FbCn)
-            Fbcmd.Parameters.AddWithValue("@name", TbxKontaktName.Text.ToString.Trim)
+            Fbcmd.Parameters.AddWithValue("@name", TbxKontaktName.Text.Trim)
             Fbcmd.Parameters.AddWithValue("@vorname", strVorname)
-            Fbcmd.Parameters.AddWithValue("@tel", TbxKontaktTel.Text.ToString.Trim)
+            Fbcmd.Parameters.AddWithValue("@tel", TbxKontaktTel.Text.Trim)
             Fbcmd.Parameters.AddWithValue("@email", strEmail)
             Fbcmd.Parameters.AddWithValue("@nutzer", If(strAngemeldeterNutzer, ""))
             Fbcmd.Parameters.AddWithValue("@kdnr", If(strKundenNrAusgewählt, ""))
@@ -242,7 +242,7 @@ Partial Public Class FormAdmin
     Private Sub TbxCustEmail_TextChanged(sender As Object, e As EventArgs) Handles TbxCustBasisEmail.TextChanged
         'Befüllung der Emailadresse
         '==========================
-        If TbxCustBasisEmail.Text.ToString.Trim.Length > 0 Then
+        If TbxCustBasisEmail.Text.Trim.Length > 0 Then
             ' A whitespace-only email counts as empty and keeps Gbx2 disabled.
             Gbx2.Enabled = True
         Else
@@ -258,11 +258,11 @@ Partial Public Class FormAdmin
         '=============================================
 
         'Was ist zu tun???
-        strTextTag = TbxArbeitWPF.Text.ToString.Trim
+        strTextTag = TbxArbeitWPF.Text.Trim
 
         ' strTextTag is assigned above this check, so it is overwritten even when the input is
         ' rejected.
-        If TbxArbeitWPF.Text.ToString.Trim.Length = 0 Then
+        If TbxArbeitWPF.Text.Trim.Length = 0 Then
             MsgBox("Was ist zu tun?")
             TbxArbeitWPF.Focus()
             TbxArbeitWPF.SelectAll()
@@ -300,7 +300,7 @@ Partial Public Class FormAdmin
             ' value. PROCESSED_AT here is Now in the current culture's default format, not the
             ' fixed format used for contacts.
             Fbcmd = New FbCommand(sql, FbCn)
-            Fbcmd.Parameters.AddWithValue("@todo", TbxArbeitWPF.Text.ToString.Trim)
+            Fbcmd.Parameters.AddWithValue("@todo", TbxArbeitWPF.Text.Trim)
             Fbcmd.Parameters.AddWithValue("@tag", colCheckboxen.Item(i).Text.ToString)
             Fbcmd.Parameters.AddWithValue("@nutzer", If(strAngemeldeterNutzer, ""))
             ' Each day has its own Try, so one failed insert does not stop the remaining days.

@@ -44,7 +44,7 @@ Partial Public Class FormAdmin
         ' becomes 0 in the Integer, so the test below depends on IDs being above zero.
         sql = "SELECT ID FROM INPUT_LIEFERANTEN WHERE KENNZEICHEN = @WERT"
         Fbcmd = New FbCommand(sql, FbCn)
-        Fbcmd.Parameters.AddWithValue("@WERT", TbxKennz.Text.ToString.Trim)
+        Fbcmd.Parameters.AddWithValue("@WERT", TbxKennz.Text.Trim)
 
         Try
             count = Fbcmd.ExecuteScalar
@@ -73,7 +73,7 @@ Partial Public Class FormAdmin
         Fbcmd = New FbCommand(sql, FbCn)
         ' This is a new command, so the lookup's parameter is not carried over. The value is
         ' trimmed the same way as in the lookup, so both statements use the same text.
-        Fbcmd.Parameters.AddWithValue("@WERT", TbxKennz.Text.ToString.Trim)
+        Fbcmd.Parameters.AddWithValue("@WERT", TbxKennz.Text.Trim)
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
@@ -221,7 +221,7 @@ Partial Public Class FormAdmin
 
         sql = "SELECT ID FROM INPUT_LIEFERANTEN WHERE FIRMA = @WERT"
         Fbcmd = New FbCommand(sql, FbCn)
-        Fbcmd.Parameters.AddWithValue("@WERT", TbxFirma.Text.ToString.Trim)
+        Fbcmd.Parameters.AddWithValue("@WERT", TbxFirma.Text.Trim)
 
         Try
             count = Fbcmd.ExecuteScalar
@@ -244,7 +244,7 @@ Partial Public Class FormAdmin
             sql = "UPDATE INPUT_LIEFERANTEN SET FIRMA = @WERT WHERE ID = " & id & ""
         End If
         Fbcmd = New FbCommand(sql, FbCn)
-        Fbcmd.Parameters.AddWithValue("@WERT", TbxFirma.Text.ToString.Trim)
+        Fbcmd.Parameters.AddWithValue("@WERT", TbxFirma.Text.Trim)
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
@@ -371,7 +371,7 @@ Partial Public Class FormAdmin
 
         sql = "SELECT ID FROM INPUT_LIEFERANTEN WHERE MA = @WERT"
         Fbcmd = New FbCommand(sql, FbCn)
-        Fbcmd.Parameters.AddWithValue("@WERT", TbxMA_FA.Text.ToString.Trim)
+        Fbcmd.Parameters.AddWithValue("@WERT", TbxMA_FA.Text.Trim)
 
         Try
             count = Fbcmd.ExecuteScalar
@@ -394,7 +394,7 @@ Partial Public Class FormAdmin
             sql = "UPDATE INPUT_LIEFERANTEN SET MA = @WERT WHERE ID = " & id & ""
         End If
         Fbcmd = New FbCommand(sql, FbCn)
-        Fbcmd.Parameters.AddWithValue("@WERT", TbxMA_FA.Text.ToString.Trim)
+        Fbcmd.Parameters.AddWithValue("@WERT", TbxMA_FA.Text.Trim)
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception
@@ -523,7 +523,7 @@ Partial Public Class FormAdmin
 
         sql = "SELECT ID FROM INPUT_LIEFERANTEN WHERE MATERIAL = @WERT"
         Fbcmd = New FbCommand(sql, FbCn)
-        Fbcmd.Parameters.AddWithValue("@WERT", TbxMat.Text.ToString.Trim)
+        Fbcmd.Parameters.AddWithValue("@WERT", TbxMat.Text.Trim)
 
         Try
             count = Fbcmd.ExecuteScalar
@@ -546,7 +546,7 @@ Partial Public Class FormAdmin
             sql = "UPDATE INPUT_LIEFERANTEN SET MATERIAL = @WERT WHERE ID = " & id & ""
         End If
         Fbcmd = New FbCommand(sql, FbCn)
-        Fbcmd.Parameters.AddWithValue("@WERT", TbxMat.Text.ToString.Trim)
+        Fbcmd.Parameters.AddWithValue("@WERT", TbxMat.Text.Trim)
         Try
             Fbcmd.ExecuteNonQuery()
         Catch ex As Exception

@@ -45,14 +45,14 @@ Partial Public Class FormAdmin
                     ' The file name shown uses a zero-padded year_month_day date, matching the
                     ' "VellaLor_" prefix and the ".fbk" extension.
                     strDt = Format(Today, "yyyy_MM_dd")
-                    MsgBox("Die Sicherung erfolgt unter... " & .SelectedPath.ToString & "\VellaLor_" & strDt & ".fbk")
+                    MsgBox("Die Sicherung erfolgt unter... " & .SelectedPath & "\VellaLor_" & strDt & ".fbk")
                     Me.Cursor = Cursors.WaitCursor
                     System.Windows.Forms.Application.DoEvents()
                     ' Back_up runs on its own thread with the chosen folder as its argument.
                     ' FormAdmin_FormClosing refuses to close while this thread is alive.
                     backUpThread = New Thread(AddressOf Back_up)
                     manuelleSicherung = backUpThread
-                    backUpThread.Start(.SelectedPath.ToString)
+                    backUpThread.Start(.SelectedPath)
                     Me.Cursor = Cursors.Default
                 End If
             End With
@@ -83,12 +83,12 @@ Partial Public Class FormAdmin
                         End If
                         If .ShowDialog = System.Windows.Forms.DialogResult.OK Then
                             strDt = Format(Today, "yyyy_MM_dd")
-                            MsgBox("Die Sicherung erfolgt unter... " & .SelectedPath.ToString & "\VellaLor_" & strDt & ".fbk")
+                            MsgBox("Die Sicherung erfolgt unter... " & .SelectedPath & "\VellaLor_" & strDt & ".fbk")
                             Me.Cursor = Cursors.WaitCursor
                             System.Windows.Forms.Application.DoEvents()
                             backUpThread = New Thread(AddressOf Back_up)
                             manuelleSicherung = backUpThread
-                            backUpThread.Start(.SelectedPath.ToString)
+                            backUpThread.Start(.SelectedPath)
                             Me.Cursor = Cursors.Default
                         End If
                     End With
@@ -157,12 +157,12 @@ Partial Public Class FormAdmin
     ''' </summary>
     Private Function Email_Adresse_ist_gültig(tbx As TextBox) As Boolean
 
-        If Not ModuleFunctions.Ist_Email_Adresse_gültig(tbx.Text.ToString.Trim) Then
+        If Not ModuleFunctions.Ist_Email_Adresse_gültig(tbx.Text.Trim) Then
             ' IsValidEmail tells the two failures apart: a well-formed address counts as
             ' undeliverable, anything else as badly formatted.
-            If ModuleFunctions.IsValidEmail(tbx.Text.ToString.Trim) Then
+            If ModuleFunctions.IsValidEmail(tbx.Text.Trim) Then
                 MsgBox("Eine E-Mail mit der Adresse '" & _
-                       tbx.Text.ToString.Trim & "' ist nicht zustellbar" & _
+                       tbx.Text.Trim & "' ist nicht zustellbar" & _
                        vbNewLine & vbNewLine & _
                        "Überprüfen Sie die Eintragungen")
                 tbx.Focus()
@@ -275,7 +275,7 @@ Partial Public Class FormAdmin
     Private Sub TbxNeuesKw1_TextChanged(sender As Object, e As EventArgs) Handles TbxNeuesKw1.TextChanged
         BtnKwÄndern.Hide()
         If sender.text.ToString.Trim.Length > 0 Then
-            If TbxNeuesKw2.Text.ToString.Trim.Length > 0 Then
+            If TbxNeuesKw2.Text.Trim.Length > 0 Then
                 BtnKwÄndern.Show()
             End If
         End If
@@ -285,7 +285,7 @@ Partial Public Class FormAdmin
     Private Sub TbxNeuesKw2_TextChanged(sender As Object, e As EventArgs) Handles TbxNeuesKw2.TextChanged
         BtnKwÄndern.Hide()
         If sender.text.ToString.Trim.Length > 0 Then
-            If TbxNeuesKw1.Text.ToString.Trim.Length > 0 Then
+            If TbxNeuesKw1.Text.Trim.Length > 0 Then
                 BtnKwÄndern.Show()
             End If
         End If
@@ -331,7 +331,7 @@ Partial Public Class FormAdmin
     Private Sub TbxKw_TextChanged(sender As Object, e As EventArgs) Handles TbxKw.TextChanged
         BtnKwSpeichern.Hide()
         If sender.text.ToString.Trim.Length > 0 Then
-            If TbxMail.Text.ToString.Trim.Length > 0 Then
+            If TbxMail.Text.Trim.Length > 0 Then
                 BtnKwSpeichern.Show()
             End If
         End If
@@ -341,7 +341,7 @@ Partial Public Class FormAdmin
     Private Sub TbxMail_TextChanged(sender As Object, e As EventArgs) Handles TbxMail.TextChanged
         BtnKwSpeichern.Hide()
         If sender.text.ToString.Trim.Length > 0 Then
-            If TbxKw.Text.ToString.Trim.Length > 0 Then
+            If TbxKw.Text.Trim.Length > 0 Then
                 BtnKwSpeichern.Show()
             End If
         End If
@@ -465,7 +465,7 @@ Partial Public Class FormAdmin
     Private Sub LbxNutzer_SelectedValueChanged(sender As Object, e As EventArgs) Handles LbxNutzer.SelectedValueChanged
         ' The "administrator" account gets no delete button. The name is trimmed and compared
         ' case-insensitively.
-        If LbxNutzer.Text.ToString.Trim.ToLower.Equals("administrator") Then
+        If LbxNutzer.Text.Trim.ToLower.Equals("administrator") Then
             BtnNutzerLöschen.Hide()
         Else
             BtnNutzerLöschen.Show()

@@ -173,7 +173,7 @@ Partial Public Class FormAdmin
 
         Fbcmd = New FbCommand(sql, FbCn)
         Fbcmd.Parameters.AddWithValue("@PROCESSED_BY", strAngemeldeterNutzer)
-        Fbcmd.Parameters.AddWithValue("@NEW_USER", LbxNutzer.Text.ToString.Trim)
+        Fbcmd.Parameters.AddWithValue("@NEW_USER", LbxNutzer.Text.Trim)
 
         Try
             Fbcmd.ExecuteNonQuery()

@@ -274,7 +274,7 @@ Partial Public Class FormAdmin
 
         End If
 
-        If Not TbxNeuesKw1.Text.ToString.Trim.Equals(TbxNeuesKw2.Text.ToString.Trim) Then
+        If Not TbxNeuesKw1.Text.Trim.Equals(TbxNeuesKw2.Text.Trim) Then
 
             MsgBox("Die Kennwörter stimmen nicht überein")
 
@@ -282,13 +282,13 @@ Partial Public Class FormAdmin
 
         End If
 
-        If TbxAltesKw.Text.ToString.Trim.Equals(TbxNeuesKw1.Text.ToString.Trim) Then
+        If TbxAltesKw.Text.Trim.Equals(TbxNeuesKw1.Text.Trim) Then
 
             Exit Sub
 
         End If
 
-        Dim pw_changed As String = Encrypt(TbxNeuesKw1.Text.ToString.Trim)
+        Dim pw_changed As String = Encrypt(TbxNeuesKw1.Text.Trim)
 
         sql = "UPDATE USER_RIGHTS SET " _
         & "PW = @PW," _
@@ -299,7 +299,7 @@ Partial Public Class FormAdmin
         Fbcmd = New FbCommand(sql, FbCn)
         Fbcmd.Parameters.AddWithValue("@PW", pw_changed)
         Fbcmd.Parameters.AddWithValue("@PROCESSED_BY", strAngemeldeterNutzer)
-        Fbcmd.Parameters.AddWithValue("@NEW_USER", LbxNutzer.Text.ToString.Trim)
+        Fbcmd.Parameters.AddWithValue("@NEW_USER", LbxNutzer.Text.Trim)
 
         Try
             Fbcmd.ExecuteNonQuery()
@@ -341,9 +341,9 @@ Partial Public Class FormAdmin
         & Now.ToString("dd.MM.yyyy HH:mm") & "')"
 
         Fbcmd = New FbCommand(sql, FbCn)
-        Fbcmd.Parameters.AddWithValue("@QUESTION", CbxKw.Text.ToString.Trim)
-        Fbcmd.Parameters.AddWithValue("@ANSWER", TbxKw.Text.ToString.Trim)
-        Fbcmd.Parameters.AddWithValue("@MAIL_ADDRESS", TbxMail.Text.ToString.Trim)
+        Fbcmd.Parameters.AddWithValue("@QUESTION", CbxKw.Text.Trim)
+        Fbcmd.Parameters.AddWithValue("@ANSWER", TbxKw.Text.Trim)
+        Fbcmd.Parameters.AddWithValue("@MAIL_ADDRESS", TbxMail.Text.Trim)
         Fbcmd.Parameters.AddWithValue("@PROCESSED_BY", strAngemeldeterNutzer)
 
         Try
@@ -372,14 +372,14 @@ Partial Public Class FormAdmin
             Exit Sub
         End If
 
-        If LbxNutzer.Text.ToString.Trim.Equals("Administrator") Then
+        If LbxNutzer.Text.Trim.Equals("Administrator") Then
 
             MsgBox("Das Administratorkonto kann nicht gelöscht werden")
             Exit Sub
         End If
 
         If MessageBox.Show("Soll das ausgewählte Konto " _
-        & "[" & Me.LbxNutzer.Text.ToString.Trim & "] " _
+        & "[" & Me.LbxNutzer.Text.Trim & "] " _
         & "wirklich gelöscht werden?", "Sicherheitsabfrage", MessageBoxButtons.YesNo, _
         MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1) = vbNo Then Exit Sub
 
@@ -388,7 +388,7 @@ Partial Public Class FormAdmin
         & "(ACCOUNT_ACTIV = 1)"
 
         Fbcmd = New FbCommand(sql, FbCn)
-        Fbcmd.Parameters.AddWithValue("@NEW_USER", LbxNutzer.Text.ToString.Trim)
+        Fbcmd.Parameters.AddWithValue("@NEW_USER", LbxNutzer.Text.Trim)
 
         Try
             intNutzerID = Fbcmd.ExecuteScalar
@@ -612,7 +612,7 @@ Partial Public Class FormAdmin
         & "AND ACCOUNT_ACTIV = 1"
 
         Fbcmd = New FbCommand(sql, FbCn)
-        Fbcmd.Parameters.AddWithValue("@NEW_USER", TbxNutzer.Text.ToString.Trim)
+        Fbcmd.Parameters.AddWithValue("@NEW_USER", TbxNutzer.Text.Trim)
 
         Try
             Dim accountid As Integer = Fbcmd.ExecuteScalar
@@ -661,7 +661,7 @@ Partial Public Class FormAdmin
 
         If sender.text.length > 0 Then
 
-            If TbxNutzerKennwort2.Text.ToString.Trim.Length > 0 Then
+            If TbxNutzerKennwort2.Text.Trim.Length > 0 Then
 
                 strKennwort1 = sender.text.ToString.Trim
                 BtnNutzerAnlegen.Show()
@@ -682,9 +682,9 @@ Partial Public Class FormAdmin
 
         If sender.text.length > 0 Then
 
-            If TbxNutzerKennwort1.Text.ToString.Trim.Length > 0 _
-            And TbxNutzerKennwort2.Text.ToString.Trim _
-            .Equals(TbxNutzerKennwort1.Text.ToString.Trim) Then
+            If TbxNutzerKennwort1.Text.Trim.Length > 0 _
+            And TbxNutzerKennwort2.Text.Trim _
+            .Equals(TbxNutzerKennwort1.Text.Trim) Then
 
                 strKennwort2 = sender.text.ToString.Trim
                 BtnNutzerAnlegen.Show()

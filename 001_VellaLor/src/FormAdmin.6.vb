@@ -364,7 +364,7 @@ Partial Public Class FormAdmin
         End If
         ' BtnE_Mail is shown only when server, user and password are all non-blank after trimming.
         ' Each TextChanged handler hides it first and repeats this test.
-        If TbxMailPasswort.Text.ToString.Trim.Length > 0 And TbxMailNutzer.Text.ToString.Trim.Length > 0 And TbxServer.Text.ToString.Trim.Length > 0 Then BtnE_Mail.Show()
+        If TbxMailPasswort.Text.Trim.Length > 0 And TbxMailNutzer.Text.Trim.Length > 0 And TbxServer.Text.Trim.Length > 0 Then BtnE_Mail.Show()
 
     End Sub
 
@@ -379,7 +379,7 @@ Partial Public Class FormAdmin
             strMailNutzer = "NULL"
         End If
 
-        If TbxMailPasswort.Text.ToString.Trim.Length > 0 And TbxMailNutzer.Text.ToString.Trim.Length > 0 And TbxServer.Text.ToString.Trim.Length > 0 Then BtnE_Mail.Show()
+        If TbxMailPasswort.Text.Trim.Length > 0 And TbxMailNutzer.Text.Trim.Length > 0 And TbxServer.Text.Trim.Length > 0 Then BtnE_Mail.Show()
 
     End Sub
 
@@ -404,7 +404,7 @@ Partial Public Class FormAdmin
             strMailPasswort = "NULL"
         End If
 
-        If TbxMailPasswort.Text.ToString.Trim.Length > 0 And TbxMailNutzer.Text.ToString.Trim.Length > 0 And TbxServer.Text.ToString.Trim.Length > 0 Then BtnE_Mail.Show()
+        If TbxMailPasswort.Text.Trim.Length > 0 And TbxMailNutzer.Text.Trim.Length > 0 And TbxServer.Text.Trim.Length > 0 Then BtnE_Mail.Show()
 
     End Sub
 
@@ -449,7 +449,7 @@ Partial Public Class FormAdmin
             Try
 
                 ' This only tests that the host accepts a connection; no login is attempted.
-                Imap.Connect(TbxServer.Text.ToString.Trim)
+                Imap.Connect(TbxServer.Text.Trim)
                 Return True
 
             Catch ex As Exception
@@ -516,7 +516,7 @@ Partial Public Class FormAdmin
             Try
 
                 Imap.SSLConfiguration.EnabledSslProtocols = SslProtocols.Tls12
-                Imap.Connect(TbxServer.Text.ToString.Trim)
+                Imap.Connect(TbxServer.Text.Trim)
 
             Catch ex As Exception
                 MsgBox("Die Verbindung zum Server konnte nicht hergestellt werden. Überprüfen Sie die Eingabe")
@@ -528,7 +528,7 @@ Partial Public Class FormAdmin
             Try
                 ' The account counts as reachable only if this login succeeds. Using disposes the
                 ' client on every Return.
-                Imap.UseBestLogin(TbxMailNutzer.Text.ToString.Trim, TbxMailPasswort.Text.ToString.Trim)
+                Imap.UseBestLogin(TbxMailNutzer.Text.Trim, TbxMailPasswort.Text.Trim)
                 Return True
 
             Catch ex As Exception
@@ -554,7 +554,7 @@ Partial Public Class FormAdmin
 
             ' Sagt den Text, der sich in der TextBox befindet, mit der ersten verfügbaren Stimme
             ' Funktion ist nicht blockierend.
-            p_objSynth.SpeakAsync(TbxAlarmtext.Text.ToString.Trim)
+            p_objSynth.SpeakAsync(TbxAlarmtext.Text.Trim)
 
             ' The empty loop spins on the UI thread until speaking ends, so the form does not
             ' respond during playback.

@@ -19,7 +19,7 @@ Partial Public Class FormAdmin
         ' time.
         sql = "UPDATE SETTINGS SET STG_13 = @TEXT,PROCESSED_BY = @USER,PROCESSED_AT = '" + Now.ToString("dd.MM.yyyy HH:mm") + "'"
         Fbcmd = New FbCommand(sql, FbCn)
-        Fbcmd.Parameters.AddWithValue("@TEXT", TbxAlarmtext.Text.ToString.Trim)
+        Fbcmd.Parameters.AddWithValue("@TEXT", TbxAlarmtext.Text.Trim)
         Fbcmd.Parameters.AddWithValue("@USER", strAngemeldeterNutzer)
         Try
             Fbcmd.ExecuteNonQuery()
@@ -124,15 +124,15 @@ Partial Public Class FormAdmin
         lng = 0
         ' With a first name, both fields are matched as substrings. Without one, the name must
         ' match exactly. Only active entries (ACCOUNT_ACTIV = 1) count as duplicates.
-        If TbxVorname.Text.ToString.Trim <> String.Empty Then
+        If TbxVorname.Text.Trim <> String.Empty Then
             sql = "SELECT ID FROM PHONE_BOOK WHERE NAME LIKE @NAME AND  PRENAME LIKE @PRENAME AND ACCOUNT_ACTIV = 1"
             Fbcmd = New FbCommand(sql, FbCn)
-            Fbcmd.Parameters.AddWithValue("@NAME", "%" + TbxName.Text.ToString.Trim + "%")
-            Fbcmd.Parameters.AddWithValue("@PRENAME", "%" + TbxVorname.Text.ToString.Trim + "%")
+            Fbcmd.Parameters.AddWithValue("@NAME", "%" + TbxName.Text.Trim + "%")
+            Fbcmd.Parameters.AddWithValue("@PRENAME", "%" + TbxVorname.Text.Trim + "%")
         Else
             sql = "SELECT ID FROM PHONE_BOOK WHERE NAME = @NAME AND ACCOUNT_ACTIV = 1"
             Fbcmd = New FbCommand(sql, FbCn)
-            Fbcmd.Parameters.AddWithValue("@NAME", TbxName.Text.ToString.Trim)
+            Fbcmd.Parameters.AddWithValue("@NAME", TbxName.Text.Trim)
         End If
         Try
             ' ExecuteScalar gives Nothing when no row matches, and CInt turns that into 0. If the
@@ -164,7 +164,7 @@ Partial Public Class FormAdmin
         Fbcmd = New FbCommand(sql, FbCn)
         ' On insert the name is stored with one trailing space appended. BtnÄndern stores it
         ' without one.
-        Fbcmd.Parameters.AddWithValue("@NAME", TbxName.Text.ToString.Trim + " ")
+        Fbcmd.Parameters.AddWithValue("@NAME", TbxName.Text.Trim + " ")
         ' Adds @PRENAME through @ADD_ON. Its parameter names must match the placeholders in both
         ' the INSERT and the UPDATE.
         Telefonfelder_binden(Fbcmd)
@@ -198,7 +198,7 @@ Partial Public Class FormAdmin
             TbxName.Text = DgvTel.CurrentRow.Cells("NAME").Value.ToString
             Exit Sub
         End If
-        strTbxName = "'" + TbxName.Text.ToString.Trim + "'"
+        strTbxName = "'" + TbxName.Text.Trim + "'"
         If TbxTel1.Text.Trim.Length = 0 And TbxTel2.Text.Trim.Length = 0 And TbxTel3.Text.Trim.Length = 0 Then
             MsgBox("Mindestens eine Telefonnummer ist Pflichteingabe !")
             Me.Cursor = Cursors.Default
@@ -214,7 +214,7 @@ Partial Public Class FormAdmin
             "PROCESSED_AT = '" + Now.ToString("dd.MM.yyyy HH:mm") + "' " +
              " WHERE ID = @ID "
         Fbcmd = New FbCommand(sql, FbCn)
-        Fbcmd.Parameters.AddWithValue("@NAME", TbxName.Text.ToString.Trim)
+        Fbcmd.Parameters.AddWithValue("@NAME", TbxName.Text.Trim)
         Telefonfelder_binden(Fbcmd)
         Fbcmd.Parameters.AddWithValue("@USER", strAngemeldeterNutzer)
         ' Cell 0 is the hidden ID column set up in DgvTel_Initialize. MultiSelect is off, so
@@ -233,14 +233,14 @@ Partial Public Class FormAdmin
     End Sub
 
     Private Sub Telefonfelder_binden(ByVal cmd As FbCommand)
-        cmd.Parameters.AddWithValue("@PRENAME", TbxVorname.Text.ToString.Trim)
-        cmd.Parameters.AddWithValue("@FUNC_TION", TbxFunktion.Text.ToString.Trim)
-        cmd.Parameters.AddWithValue("@TEL1", TbxTel1.Text.ToString.Trim)
-        cmd.Parameters.AddWithValue("@TEL2", TbxTel2.Text.ToString.Trim)
-        cmd.Parameters.AddWithValue("@TEL3", TbxTel3.Text.ToString.Trim)
-        cmd.Parameters.AddWithValue("@FAX", TbxFax.Text.ToString.Trim)
-        cmd.Parameters.AddWithValue("@EMAIL", TbxEmail.Text.ToString.Trim)
-        cmd.Parameters.AddWithValue("@ADD_ON", TbxZusatzWPF.Text.ToString.Trim)
+        cmd.Parameters.AddWithValue("@PRENAME", TbxVorname.Text.Trim)
+        cmd.Parameters.AddWithValue("@FUNC_TION", TbxFunktion.Text.Trim)
+        cmd.Parameters.AddWithValue("@TEL1", TbxTel1.Text.Trim)
+        cmd.Parameters.AddWithValue("@TEL2", TbxTel2.Text.Trim)
+        cmd.Parameters.AddWithValue("@TEL3", TbxTel3.Text.Trim)
+        cmd.Parameters.AddWithValue("@FAX", TbxFax.Text.Trim)
+        cmd.Parameters.AddWithValue("@EMAIL", TbxEmail.Text.Trim)
+        cmd.Parameters.AddWithValue("@ADD_ON", TbxZusatzWPF.Text.Trim)
     End Sub
 
     ''' <summary>

@@ -36,9 +36,9 @@ Partial Public Class FormAdmin
         Dim ID As Integer = 0
 
         If TbxVornameMA.Text.Length > 0 Then
-            sql = "SELECT ID FROM STAFF WHERE NAME LIKE '%" & TbxNameMA.Text.ToString.Trim.Replace("'", "''") & "%' AND  PRENAME LIKE '%" & TbxVornameMA.Text.ToString.Trim.Replace("'", "''") & "%' AND ACCOUNT_ACTIV = 1"
+            sql = "SELECT ID FROM STAFF WHERE NAME LIKE '%" & TbxNameMA.Text.Trim.Replace("'", "''") & "%' AND  PRENAME LIKE '%" & TbxVornameMA.Text.Trim.Replace("'", "''") & "%' AND ACCOUNT_ACTIV = 1"
         Else
-            sql = "SELECT ID FROM STAFF WHERE NAME = '" & TbxNameMA.Text.ToString.Trim.Replace("'", "''") & "' AND ACCOUNT_ACTIV = 1"
+            sql = "SELECT ID FROM STAFF WHERE NAME = '" & TbxNameMA.Text.Trim.Replace("'", "''") & "' AND ACCOUNT_ACTIV = 1"
         End If
 
         Fbcmd = New FbCommand(sql, FbCn)
@@ -87,25 +87,25 @@ Partial Public Class FormAdmin
                 TbxTel1MA.Select()
                 TbxTel1MA.Focus()
                 Exit Sub
-            ElseIf TbxTel2MA.Text.ToString.Trim = "" Then
+            ElseIf TbxTel2MA.Text.Trim = "" Then
                 TbxTel2MA.Select()
                 TbxTel2MA.Focus()
                 Exit Sub
-            ElseIf TbxTel3MA.Text.ToString.Trim = "" Then
+            ElseIf TbxTel3MA.Text.Trim = "" Then
                 TbxTel3MA.Select()
                 TbxTel3MA.Focus()
                 Exit Sub
             End If
         End If
 
-        strDtpGeburtstagMA = "'" & DtpGeburtstagMA.Text.ToString.Trim & "'"
+        strDtpGeburtstagMA = "'" & DtpGeburtstagMA.Text.Trim & "'"
 
         If strTbxPLZMA.ToString.Trim.Length = 4 Then
             strTbxPLZMA = "0" & strTbxPLZMA
         End If
 
         sql = "INSERT INTO STAFF (NAME,PRENAME,GEB_TAG,ZIPCODE,RESIDENCE,STREET,TEL1,TEL2,TEL3,E_MAIL,FUNC_TION," _
-            & "PROCESSED_BY,PROCESSED_AT,ACCOUNT_ACTIV) VALUES ('" & TbxNameMA.Text.ToString.Trim.Replace("'", "''") & "'," & strTbxVornameMA & "," & strDtpGeburtstagMA & "," & strTbxPLZMA & "," &
+            & "PROCESSED_BY,PROCESSED_AT,ACCOUNT_ACTIV) VALUES ('" & TbxNameMA.Text.Trim.Replace("'", "''") & "'," & strTbxVornameMA & "," & strDtpGeburtstagMA & "," & strTbxPLZMA & "," &
             strTbxOrtMA & "," & strTbxStrasseMA & "," & strTbxTel1MA & "," & strTbxTel2MA & "," & strTbxTel3MA & "," & strTbxEMailMA &
             "," & strTbxFunktionMA & ",'" & strAngemeldeterNutzer & "','" & Now.ToString("dd.MM.yyyy HH:mm") & "',1)"
 
@@ -245,7 +245,7 @@ Partial Public Class FormAdmin
             End If
         End With
 
-        strDtpGeburtstagMA = "'" & DtpGeburtstagMA.Text.ToString.Trim & "'"
+        strDtpGeburtstagMA = "'" & DtpGeburtstagMA.Text.Trim & "'"
         sql = "UPDATE STAFF SET NAME = " & strTbxNameMA & " , PRENAME = " & strTbxVornameMA & " , GEB_TAG = " & strDtpGeburtstagMA &
             " , ZIPCODE = " & strTbxPLZMA & " , RESIDENCE = " & strTbxOrtMA & " , STREET = " & strTbxStrasseMA &
             " , TEL1 = " & strTbxTel1MA & " , TEL2 = " & strTbxTel2MA & " , TEL3= " & strTbxTel3MA & " , E_MAIL = " & strTbxEMailMA &
@@ -324,7 +324,7 @@ Partial Public Class FormAdmin
     End Sub
 
     Private Sub BtnTextbausteinSpeichern_Click(sender As Object, e As EventArgs) Handles BtnTextbausteinSpeichern.Click
-        strTextTag = TbxTextWPF.Text.ToString.Trim()
+        strTextTag = TbxTextWPF.Text.Trim()
         If TbxTextSucheWPF.Text.Length = 0 Then
             MsgBox("Der Suchbegriff ist eine Pflichteingabe")
             TbxTextSucheWPF.Focus()
@@ -339,18 +339,18 @@ Partial Public Class FormAdmin
             Exit Sub
         End If
 
-        Dim strSuchname As String = TbxTextSucheWPF.Text.ToString.Trim
+        Dim strSuchname As String = TbxTextSucheWPF.Text.Trim
 
         If DgvTextbausteine.SelectedRows.Count = 0 Then
             Dim ID As Integer = -1
 
             If RadioButton2.Checked = True Then
-                strSuchname = "SE-" & TbxTextSucheWPF.Text.ToString.Trim
+                strSuchname = "SE-" & TbxTextSucheWPF.Text.Trim
             Else
                 Try
-                    strSuchname = TbxTextSucheWPF.Text.ToString.Trim.Replace("SE-", "")
+                    strSuchname = TbxTextSucheWPF.Text.Trim.Replace("SE-", "")
                 Catch ex As Exception
-                    strSuchname = TbxTextSucheWPF.Text.ToString.Trim()
+                    strSuchname = TbxTextSucheWPF.Text.Trim()
                 End Try
             End If
 
@@ -367,10 +367,10 @@ Partial Public Class FormAdmin
                 TbxTextSucheWPF.SelectAll()
                 Exit Sub
             End If
-            sql = "INSERT INTO TEXT_BLOCKS (SEARCH_NAME,TEXT) VALUES ('" & strSuchname.Replace("'", "''") & "','" & TbxTextWPF.Text.ToString().Trim().Replace("'", "''") & "')"
+            sql = "INSERT INTO TEXT_BLOCKS (SEARCH_NAME,TEXT) VALUES ('" & strSuchname.Replace("'", "''") & "','" & TbxTextWPF.Text.Trim().Replace("'", "''") & "')"
             Executenonquery_ausführen(sql)
         Else
-            sql = "UPDATE TEXT_BLOCKS SET SEARCH_NAME = '" & strSuchname.Replace("'", "''") & "',TEXT = '" & TbxTextWPF.Text.ToString.Trim.Replace("'", "''") & "' WHERE (SEARCH_NAME = '" & Replace(CStr(TbxTextSucheWPF.Tag), "'", "''") & "') AND (TEXT = '" & Replace(CStr(TbxTextWPF.Tag), "'", "''") & "')"
+            sql = "UPDATE TEXT_BLOCKS SET SEARCH_NAME = '" & strSuchname.Replace("'", "''") & "',TEXT = '" & TbxTextWPF.Text.Trim.Replace("'", "''") & "' WHERE (SEARCH_NAME = '" & Replace(CStr(TbxTextSucheWPF.Tag), "'", "''") & "') AND (TEXT = '" & Replace(CStr(TbxTextWPF.Tag), "'", "''") & "')"
             Executenonquery_ausführen(sql)
         End If
 

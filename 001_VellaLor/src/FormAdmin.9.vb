@@ -12,17 +12,17 @@ Partial Public Class FormAdmin
         Dim strStunde As String
         Dim strMinute As String
 
-        strTextTag = TbxArbeitWPF.Text.ToString.Trim
+        strTextTag = TbxArbeitWPF.Text.Trim
 
         ' The picker text is converted to Date with the current culture. Both times are converted
         ' before the option check, so the pickers are read even when their value is not used.
-        Jahr = DtpDate.Text.ToString.Trim
+        Jahr = DtpDate.Text.Trim
         ' Day and month are not zero-padded, e.g. day 5 and month 3 give "5.3.". This string only
         ' goes into the confirmation text, while the statement gets Jahr itself.
         DatumAuftrag = Jahr.Day & "." & Jahr.Month & "." & Jahr.Year
 
 
-        Stunde = DtpTime.Text.ToString.Trim
+        Stunde = DtpTime.Text.Trim
         ' Pads to two digits so the stored time always reads as HH:mm, e.g. hour 9 and minute 5
         ' give "09:05".
         If Stunde.Hour < 10 Then
@@ -39,7 +39,7 @@ Partial Public Class FormAdmin
         ZeitstempelAuftrag = (strStunde & ":" & strMinute)
 
         Dim tmzAusführung As Date
-        tmzAusführung = DtpDailyTime.Text.ToString.Trim
+        tmzAusführung = DtpDailyTime.Text.Trim
         ' The same two-digit padding is applied to the daily time, which is read from its own
         ' picker.
         If tmzAusführung.Hour < 10 Then
@@ -61,7 +61,7 @@ Partial Public Class FormAdmin
             Exit Sub
         End If
 
-        If TbxArbeitWPF.Text.ToString.Trim.Length = 0 Then
+        If TbxArbeitWPF.Text.Trim.Length = 0 Then
             MsgBox("Welcher Auftrag soll erledigt werden?")
             TbxArbeitWPF.Focus()
             TbxArbeitWPF.SelectAll()
@@ -74,13 +74,13 @@ Partial Public Class FormAdmin
                 ' with time, TOZ/1 daily without time and TMZ/3 daily with time. Prev1_laden to
                 ' Prev4_laden filter on these period values, so changing one means changing the
                 ' matching loader.
-                sql = "INSERT INTO APPOINTMENTS (TO_DO_WHAT,KIND_OF,TO_DO_PERIOD,TO_DO_DATE,PROCESSED_BY,PROCESSED_AT,ACTIV) VALUES ('" & TbxArbeitWPF.Text.ToString.Trim.Replace("'", "''") & "','EOZ',0,'" & Jahr & "','" & strAngemeldeterNutzer & "','" & Now.ToString("dd.MM.yyyy HH:mm") & "',1)"
+                sql = "INSERT INTO APPOINTMENTS (TO_DO_WHAT,KIND_OF,TO_DO_PERIOD,TO_DO_DATE,PROCESSED_BY,PROCESSED_AT,ACTIV) VALUES ('" & TbxArbeitWPF.Text.Trim.Replace("'", "''") & "','EOZ',0,'" & Jahr & "','" & strAngemeldeterNutzer & "','" & Now.ToString("dd.MM.yyyy HH:mm") & "',1)"
                 If MessageBox.Show("Soll der Auftrag einmalig am " & DatumAuftrag & " ohne Tageszeitvorgabe ausgeführt werden?", "Richtigkeit prüfen!", MessageBoxButtons.YesNo) = DialogResult.No Then
                     Exit Sub
                 End If
 
             Else
-                sql = "INSERT INTO APPOINTMENTS (TO_DO_WHAT,KIND_OF,TO_DO_PERIOD,TO_DO_DATE,TO_DO_TIME,PROCESSED_BY,PROCESSED_AT,ACTIV) VALUES ('" & TbxArbeitWPF.Text.ToString.Trim.Replace("'", "''") & "','EMZ',2,'" & Jahr & "','" & ZeitstempelAuftrag & "','" & strAngemeldeterNutzer & "','" & Now.ToString("dd.MM.yyyy HH:mm") & "',1)"
+                sql = "INSERT INTO APPOINTMENTS (TO_DO_WHAT,KIND_OF,TO_DO_PERIOD,TO_DO_DATE,TO_DO_TIME,PROCESSED_BY,PROCESSED_AT,ACTIV) VALUES ('" & TbxArbeitWPF.Text.Trim.Replace("'", "''") & "','EMZ',2,'" & Jahr & "','" & ZeitstempelAuftrag & "','" & strAngemeldeterNutzer & "','" & Now.ToString("dd.MM.yyyy HH:mm") & "',1)"
                 If MessageBox.Show("Soll der Auftrag einmalig am " & DatumAuftrag & " um " & ZeitstempelAuftrag & " ausgeführt werden?", "Richtigkeit prüfen!", MessageBoxButtons.YesNo) = DialogResult.No Then
                     Exit Sub
                 End If
@@ -88,12 +88,12 @@ Partial Public Class FormAdmin
 
         Else
             If DtpDailyTime.Checked = False Then
-                sql = "INSERT INTO APPOINTMENTS (TO_DO_WHAT,KIND_OF,TO_DO_PERIOD,PROCESSED_BY,PROCESSED_AT,ACTIV) VALUES ('" & TbxArbeitWPF.Text.ToString.Trim.Replace("'", "''") & "','TOZ',1,'" & strAngemeldeterNutzer & "','" & Now.ToString("dd.MM.yyyy HH:mm") & "',1)"
+                sql = "INSERT INTO APPOINTMENTS (TO_DO_WHAT,KIND_OF,TO_DO_PERIOD,PROCESSED_BY,PROCESSED_AT,ACTIV) VALUES ('" & TbxArbeitWPF.Text.Trim.Replace("'", "''") & "','TOZ',1,'" & strAngemeldeterNutzer & "','" & Now.ToString("dd.MM.yyyy HH:mm") & "',1)"
                 If MessageBox.Show("Soll der Auftrag täglich ohne Tageszeitvorgabe ausgeführt werden?", "Richtigkeit prüfen!", MessageBoxButtons.YesNo) = DialogResult.No Then
                     Exit Sub
                 End If
             Else
-                sql = "INSERT INTO APPOINTMENTS (TO_DO_WHAT,KIND_OF,TO_DO_PERIOD,TO_DO_TIME,PROCESSED_BY,PROCESSED_AT,ACTIV) VALUES ('" & TbxArbeitWPF.Text.ToString.Trim.Replace("'", "''") & "','TMZ',3,'" & ZeitstempelAutomatik & "','" & strAngemeldeterNutzer & "','" & Now.ToString("dd.MM.yyyy HH:mm") & "',1)"
+                sql = "INSERT INTO APPOINTMENTS (TO_DO_WHAT,KIND_OF,TO_DO_PERIOD,TO_DO_TIME,PROCESSED_BY,PROCESSED_AT,ACTIV) VALUES ('" & TbxArbeitWPF.Text.Trim.Replace("'", "''") & "','TMZ',3,'" & ZeitstempelAutomatik & "','" & strAngemeldeterNutzer & "','" & Now.ToString("dd.MM.yyyy HH:mm") & "',1)"
                 If MessageBox.Show("Soll der Auftrag täglich um " & ZeitstempelAutomatik & " ausgeführt werden?", "Richtigkeit prüfen!", MessageBoxButtons.YesNo) = DialogResult.No Then
                     Exit Sub
                 End If
@@ -314,7 +314,7 @@ Partial Public Class FormAdmin
     Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Button11.Click
         Dim DsetID As Integer
         'Überprüfen, ob etwas im WPF steht
-        If TbxStatusmldgWPF.Text.ToString.Trim.Length = 0 Then
+        If TbxStatusmldgWPF.Text.Trim.Length = 0 Then
             With TbxStatusmldgWPF
                 .Focus()
                 .SelectAll()
@@ -322,7 +322,7 @@ Partial Public Class FormAdmin
             Exit Sub
         End If
 
-        strTextTag = TbxStatusmldgWPF.Text.ToString.Trim
+        strTextTag = TbxStatusmldgWPF.Text.Trim
         ' -1 marks that nothing has been found yet.
         DsetID = -1
 
@@ -344,7 +344,7 @@ Partial Public Class FormAdmin
         End If
 
         'Statusmeldung speichern
-        sql = "INSERT INTO STATUS_MESSAGES (TEXT,ITEM_ACTIV,PROCESSED_BY,PROCESSED_AT) VALUES ('" & TbxStatusmldgWPF.Text.ToString.Trim.Replace("'", "''") & "',1,'" & strAngemeldeterNutzer & "','" & Now.ToString("dd.MM.yyyy HH:mm") & "')"
+        sql = "INSERT INTO STATUS_MESSAGES (TEXT,ITEM_ACTIV,PROCESSED_BY,PROCESSED_AT) VALUES ('" & TbxStatusmldgWPF.Text.Trim.Replace("'", "''") & "',1,'" & strAngemeldeterNutzer & "','" & Now.ToString("dd.MM.yyyy HH:mm") & "')"
         Executenonquery_ausführen(sql)
         ' Clears the input and reloads the grid so the new message shows.
         BtnStatMldgNeu.PerformClick()
@@ -433,7 +433,7 @@ Partial Public Class FormAdmin
             Label50.Image = My.Resources.BtnGreen
             ' Stores a ready SQL literal with single quotes doubled, or strkAString when the field
             ' is empty. Label50 shows green while the field is filled and red while it is empty.
-            strTbxTel1 = "'" & TbxTel1.Text.ToString.Trim.Replace("'", "''") & "'"
+            strTbxTel1 = "'" & TbxTel1.Text.Trim.Replace("'", "''") & "'"
         Else
             Label50.Image = My.Resources.BtnRed
             strTbxTel1 = strkAString
@@ -443,7 +443,7 @@ Partial Public Class FormAdmin
     Private Sub TxtOrtMA_TextChanged(sender As Object, e As EventArgs) Handles TbxOrtMA.TextChanged
         If sender.Text.length > 0 Then
             ' Typing a place hides the postcode suggestion list.
-            strTbxOrtMA = "'" & TbxOrtMA.Text.ToString.Trim.Replace("'", "''") & "'"
+            strTbxOrtMA = "'" & TbxOrtMA.Text.Trim.Replace("'", "''") & "'"
             'ListBox unsichtbar machen
             LbxPLZOrte.Hide()
         Else
@@ -452,7 +452,7 @@ Partial Public Class FormAdmin
     End Sub
     Private Sub TxtFunktionMA_TextChanged(sender As Object, e As EventArgs) Handles TbxFunktionMA.TextChanged
         If sender.Text.length > 0 Then
-            strTbxFunktionMA = "'" & TbxFunktionMA.Text.ToString.Trim.Replace("'", "''") & "'"
+            strTbxFunktionMA = "'" & TbxFunktionMA.Text.Trim.Replace("'", "''") & "'"
         Else
             strTbxFunktionMA = strkAString
         End If

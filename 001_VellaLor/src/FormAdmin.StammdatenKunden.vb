@@ -368,7 +368,7 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
         End If
 
         With TxtAdmittanceName
-            If TxtAdmittanceName.Text.ToString.Length = 0 Then
+            If TxtAdmittanceName.Text.Length = 0 Then
                 MsgBox("Bitte Namen eintragen")
                 .Focus()
                 .Select()
@@ -376,7 +376,7 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
             End If
         End With
         With TxtAdmittanceVorname
-            If TxtAdmittanceVorname.Text.ToString.Length = 0 Then
+            If TxtAdmittanceVorname.Text.Length = 0 Then
                 MsgBox("Bitte Vornamen eintragen")
                 .Focus()
                 .Select()
@@ -384,7 +384,7 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
             End If
         End With
         With TxtAdmittancePw
-            If TxtAdmittancePw.Text.ToString.Length = 0 Then
+            If TxtAdmittancePw.Text.Length = 0 Then
                 MsgBox("Bitte Kennwort eintragen")
                 .Focus()
                 .Select()
@@ -398,9 +398,9 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
 
                 Try
                     Call Tbl_Sonderzutritt_neuer_Eintrag(strKundenNrAusgewählt,
-                                                                   TxtAdmittanceName.Text.ToString.Trim,
-                                                                   TxtAdmittanceVorname.Text.ToString.Trim,
-                                                                   TxtAdmittancePw.Text.ToString.Trim)
+                                                                   TxtAdmittanceName.Text.Trim,
+                                                                   TxtAdmittanceVorname.Text.Trim,
+                                                                   TxtAdmittancePw.Text.Trim)
                     Call Tbl_Sonderzutritt_laden()
 
                 Catch ex As Exception
@@ -421,7 +421,7 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
             Dim Dummy As String = ""
             Dim AdmittanceNameAlt As String
             If TxtAdmittanceName.Tag Is Nothing Then
-                Dummy = TxtAdmittanceName.Text.ToString.Trim
+                Dummy = TxtAdmittanceName.Text.Trim
             Else
                 Dummy = TxtAdmittanceName.Tag.ToString.Trim
             End If
@@ -430,7 +430,7 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
             Dim AdmittanceVornameAlt As String
             Dummy = ""
             If TxtAdmittanceVorname.Tag Is Nothing Then
-                Dummy = TxtAdmittanceVorname.Text.ToString.Trim
+                Dummy = TxtAdmittanceVorname.Text.Trim
             Else
                 Dummy = TxtAdmittanceVorname.Tag.ToString.Trim
             End If
@@ -439,7 +439,7 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
             Dim AdmittancePwAlt As String
             Dummy = ""
             If TxtAdmittancePw.Tag Is Nothing Then
-                Dummy = TxtAdmittancePw.Text.ToString.Trim
+                Dummy = TxtAdmittancePw.Text.Trim
             Else
                 Dummy = TxtAdmittancePw.Tag.ToString.Trim
             End If
@@ -458,9 +458,9 @@ Partial Public Class FormAdmin ' Sonstige Funktionen u.a. Sonderzutritt mit Name
 
 
             Fbcmd = New FbCommand(sql, FbCn)
-            Fbcmd.Parameters.AddWithValue("@NAME", TxtAdmittanceName.Text.ToString.Trim)
-            Fbcmd.Parameters.AddWithValue("@PRENAME", TxtAdmittanceVorname.Text.ToString.Trim)
-            Fbcmd.Parameters.AddWithValue("@PW", TxtAdmittancePw.Text.ToString.Trim)
+            Fbcmd.Parameters.AddWithValue("@NAME", TxtAdmittanceName.Text.Trim)
+            Fbcmd.Parameters.AddWithValue("@PRENAME", TxtAdmittanceVorname.Text.Trim)
+            Fbcmd.Parameters.AddWithValue("@PW", TxtAdmittancePw.Text.Trim)
             Fbcmd.Parameters.AddWithValue("@PROCESSED_BY", strAngemeldeterNutzer & "")
             Fbcmd.Parameters.AddWithValue("@PROCESSED_AT", CStr(Now))
             Fbcmd.Parameters.AddWithValue("@CUSTOMER_NR", strKundenNrAusgewählt & "")

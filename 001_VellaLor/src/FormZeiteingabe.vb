@@ -29,13 +29,13 @@ Public Class FormZeiteingabe
         blAbbruch = True
         ' The result is written only if the entry differs from the start value; otherwise it stays
         ' empty as set in Load.
-        If strZeitstartwert <> MTbxZeit.Text.ToString.Trim Then
+        If strZeitstartwert <> MTbxZeit.Text.Trim Then
             If _blDatetimepickerDatumBegrenzen = True Then
                 ' With the date limited, cancel hands back the clock label, i.e. the current date
                 ' and time as "dd.MM.yyyy HH:mm".
-                strEingabeDatum = LblClockgroß.Text.ToString.Trim
+                strEingabeDatum = LblClockgroß.Text.Trim
             Else
-                strEingabeDatum = MTbxZeit.Text.ToString.Trim
+                strEingabeDatum = MTbxZeit.Text.Trim
             End If
         End If
         Me.Close()
@@ -60,9 +60,9 @@ Public Class FormZeiteingabe
         ' Zeitwert aus Eingabe erzeugen
         If MTbxZeit.Text.Length > 0 AndAlso _blDatetimepickerDatumBegrenzen = True Then
             ' Picker date plus time, e.g. the short date followed by " 14:05".
-            strEingabeDatum = DateTimePicker1.Text.ToString.Trim & " " & MTbxZeit.Text.ToString.Trim
+            strEingabeDatum = DateTimePicker1.Text.ToString.Trim & " " & MTbxZeit.Text.Trim
         ElseIf MTbxZeit.Text.Length > 0 AndAlso _blDatetimepickerDatumBegrenzen = False Then
-            strEingabeDatum = MTbxZeit.Text.ToString.Trim
+            strEingabeDatum = MTbxZeit.Text.Trim
         Else
             Try
                 If blWertNull = False Then
@@ -105,7 +105,7 @@ Public Class FormZeiteingabe
         End Try
         ' Reset the shared result and the cancel flag on every load.
         strEingabeDatum = String.Empty
-        strZeitstartwert = MTbxZeit.Text.ToString.Trim
+        strZeitstartwert = MTbxZeit.Text.Trim
         blAbbruch = False
         ' Timer auf Formularebene zum Laufen bringen
         Timer1.Start()

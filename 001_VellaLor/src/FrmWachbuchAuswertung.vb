@@ -134,10 +134,10 @@ Public Class frmWachbuchAuswertung
         Select Case True
             Case RdbtnFeldinhalt.Checked
                 Dim i1 As String = ""
-                If Tbx1.Text.ToString.Trim.Length > 0 Then
+                If Tbx1.Text.Trim.Length > 0 Then
                     ' Single quotes are doubled so the value can sit inside a quoted RowFilter
                     ' literal, for example O'Neil becomes 'O''Neil'.
-                    i1 = Tbx1.Text.ToString.Trim.Replace("'", "''")
+                    i1 = Tbx1.Text.Trim.Replace("'", "''")
                 Else
                     i1 = ""
                 End If
@@ -163,7 +163,7 @@ Public Class frmWachbuchAuswertung
                     MsgBox("Filtern ist nicht möglich")
                 End Try
             Case RdbtnVolltext.Checked
-                Dim i1 As String = TbxFreitext.Text.ToString.Trim.Replace("'", "''")
+                Dim i1 As String = TbxFreitext.Text.Trim.Replace("'", "''")
                 Try
                     ' LIKE with % on both sides matches the text anywhere in the field. LIKE
                     ' on a non-string column makes the DataView throw, so the Catch retries
@@ -182,7 +182,7 @@ Public Class frmWachbuchAuswertung
                 Try
                     ' Both bounds are inclusive. An empty or unparsable bound makes RowFilter
                     ' throw and shows the message.
-                    filter = "ZEIT >= '" & TbxBeginn.Text.ToString.Trim & "' AND ZEIT <= '" & TbxEnde.Text.ToString.Trim & "'"
+                    filter = "ZEIT >= '" & TbxBeginn.Text.Trim & "' AND ZEIT <= '" & TbxEnde.Text.Trim & "'"
                     dv1.RowFilter = filter
                 Catch ex As Exception
                     MsgBox("Filtern ist nicht möglich")
@@ -213,9 +213,9 @@ Public Class frmWachbuchAuswertung
     Private Sub Button4_Click(sender As System.Object, e As System.EventArgs)
         Dim i As String = TbxFreitext.SelectedText
         If i = "" Then
-            TbxFreitext.Text = TbxFreitext.Text.ToString.Trim & "*"
+            TbxFreitext.Text = TbxFreitext.Text.Trim & "*"
             TbxFreitext.Focus()
-            TbxFreitext.Select(TbxFreitext.Text.ToString.Trim.Length + 1, 1)
+            TbxFreitext.Select(TbxFreitext.Text.Trim.Length + 1, 1)
         Else
             TbxFreitext.Text = TbxFreitext.Text.Replace(i, "*")
         End If

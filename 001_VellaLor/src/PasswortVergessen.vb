@@ -52,8 +52,8 @@ Public Class PasswortVergessen
                 Exit Sub
             End Try
             If Tbl.Rows.Count = 0 OrElse
-               Not CbxKw.Text.ToString.Trim.Equals(Tbl.Rows(0).Item(0).ToString.Trim) OrElse
-               Not TbxKw.Text.ToString.Trim.Equals(Tbl.Rows(0).Item(1).ToString.Trim) Then
+               Not CbxKw.Text.Trim.Equals(Tbl.Rows(0).Item(0).ToString.Trim) OrElse
+               Not TbxKw.Text.Trim.Equals(Tbl.Rows(0).Item(1).ToString.Trim) Then
                 MsgBox("Die Eingaben sind ungültig")
             Else
 

@@ -482,7 +482,7 @@ Anzeige:
             ' The duration in minutes is turned into seconds. Example: "3" gives 180. If it cannot
             ' be parsed, the method exits with the timer already stopped.
             timeGesamt =
-            CLng(CDbl(TbxDauer.Text.ToString.Trim) * 60)
+            CLng(CDbl(TbxDauer.Text.Trim) * 60)
 
 
         Catch ex As Exception
@@ -500,7 +500,7 @@ Anzeige:
 
     Private Sub TbxDauer_TextChanged(sender As Object, e As EventArgs) Handles TbxDauer.TextChanged
         If sender.text.length > 0 Then
-            Select Case TbxDauer.Text.ToString.Trim
+            Select Case TbxDauer.Text.Trim
                 ' The trimmed text is compared numerically against 1 to 10. MaxLength 2 limits
                 ' input to two characters.
                 Case 1, 2, 3, 4, 5, 6, 7, 8, 9

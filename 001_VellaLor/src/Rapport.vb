@@ -667,12 +667,12 @@ Public Class Rapport
     Private Sub BtnFilterSetzen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnFilterSetzen.Click
         'Datum und Uhrzeit abrufen
 
-        Dim strBZeit = DtpBeginn.Text.ToString.Trim & " " & TbxZeitBeginn.Text.ToString.Trim
+        Dim strBZeit = DtpBeginn.Text.Trim & " " & TbxZeitBeginn.Text.Trim
         ' The period strings are stored before the filter is tried, so the mail subject uses them
         ' even if the filter is rejected.
         strBeginnZeit = strBZeit
 
-        Dim strEZeit = DtpEnde.Text.ToString.Trim & " " & TbxZeitEnde.Text.ToString.Trim
+        Dim strEZeit = DtpEnde.Text.Trim & " " & TbxZeitEnde.Text.Trim
         strEndeZeit = strEZeit
 
         Try
@@ -923,7 +923,7 @@ Public Class Rapport
             ' send button.
             If sender.text.ToString.Trim.Length > 0 Then
                 'Ist bereits ein Enddatum vorhanden
-                If TbxZeitEnde.Text.ToString.Trim.Length > 0 Then    'Beginn wurde bereits angeben
+                If TbxZeitEnde.Text.Trim.Length > 0 Then    'Beginn wurde bereits angeben
                     If LiegtBeginnVorEnde() = True Then
                         btn_Senden.Show()
                     Else
@@ -953,7 +953,7 @@ Public Class Rapport
         Try
             If sender.text.ToString.Trim.Length > 0 Then    'Enddatum wurde bereits angegeben
                 'Ist bereits ein Beginndatum vorhanden
-                If TbxZeitBeginn.Text.ToString.Trim.Length > 0 Then
+                If TbxZeitBeginn.Text.Trim.Length > 0 Then
                     If LiegtBeginnVorEnde() = True Then
                         btn_Senden.Show()
                     Else
@@ -977,8 +977,8 @@ Public Class Rapport
 
     Private Function LiegtBeginnVorEnde() As Boolean
 
-        Dim startB As DateTime = CDate(DtpBeginn.Value & " " & TbxZeitBeginn.Text.ToString.Trim)
-        Dim endeB As DateTime = CDate(DtpEnde.Value & " " & TbxZeitEnde.Text.ToString.Trim)
+        Dim startB As DateTime = CDate(DtpBeginn.Value & " " & TbxZeitBeginn.Text.Trim)
+        Dim endeB As DateTime = CDate(DtpEnde.Value & " " & TbxZeitEnde.Text.Trim)
 
         ' The comparison is strict, so a begin equal to the end is treated as the end lying before
         ' the begin. A parse failure throws to the caller's Try, which leaves the send button as

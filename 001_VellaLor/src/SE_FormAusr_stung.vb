@@ -23,7 +23,7 @@ Public Class SE_FormAusrüstung
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' Whitespace-only input counts as empty, and the stored text is trimmed, so "  Pumpe " is
         ' saved as "Pumpe".
-        If TextBox1.Text.ToString().Trim.Length = 0 Then
+        If TextBox1.Text.Trim.Length = 0 Then
             MsgBox("Bitte Eingabe vornehmen")
             TextBox1.Select()
             TextBox1.Focus()
@@ -31,7 +31,7 @@ Public Class SE_FormAusrüstung
             sql = "INSERT INTO AUSRUESTUNG (MISSION_NR,BEZEICHNUNG) VALUES (@MISSION_NR,@BEZEICHNUNG)"
             Fbcmd = New FbCommand(sql, FbCn)
             Fbcmd.Parameters.AddWithValue("@MISSION_NR", CStr(_eNR))
-            Fbcmd.Parameters.AddWithValue("@BEZEICHNUNG", TextBox1.Text.ToString().Trim)
+            Fbcmd.Parameters.AddWithValue("@BEZEICHNUNG", TextBox1.Text.Trim)
             Dim gespeichert As Boolean = False
             Try
                 Fbcmd.ExecuteNonQuery()

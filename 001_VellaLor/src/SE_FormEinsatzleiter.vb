@@ -18,7 +18,7 @@ Public Class SE_FormEinsatzleiter
     End Sub
 
     Private Sub BtnZeitÄndern_Click(sender As Object, e As EventArgs) Handles BtnZeitÄndern.Click
-        Dim strStartzeit As String = Now.ToString("dd.MM.yyyy HH:mm").ToString.Trim
+        Dim strStartzeit As String = Now.ToString("dd.MM.yyyy HH:mm")
 
         frmEingabe = New FormZeiteingabe(strStartzeit, True) With {
             .TopMost = True
@@ -33,19 +33,19 @@ Public Class SE_FormEinsatzleiter
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        If TextBox1.Text.ToString.Trim.Length = 0 Then
+        If TextBox1.Text.Trim.Length = 0 Then
             MsgBox("Bitte Eingabe vornehmen")
             TextBox1.Select()
             TextBox1.Focus()
         Else
-            If TextBox2.Text.ToString.Trim.Length = 0 Then
+            If TextBox2.Text.Trim.Length = 0 Then
                 MsgBox("Bitte Eingabe vornehmen")
                 TextBox2.Select()
                 TextBox2.Focus()
             Else
 
 
-                sql = "UPDATE EINSATZLEITER SET TIME_TO = '" & TextBox2.Text.ToString.Trim & "' WHERE MISSION_NR = '" & _eNR & "' AND TIME_TO IS NULL"
+                sql = "UPDATE EINSATZLEITER SET TIME_TO = '" & TextBox2.Text.Trim & "' WHERE MISSION_NR = '" & _eNR & "' AND TIME_TO IS NULL"
 
                 Fbcmd = New FbCommand(sql, FbCn)
                 Try
@@ -55,10 +55,10 @@ Public Class SE_FormEinsatzleiter
                     Exit Sub
                 End Try
 
-                sql = "INSERT INTO EINSATZLEITER (MISSION_NR,NA_ME,TIME_FROM,PROCESSED_BY,PROCESSED_AT) VALUES (" & "'" & _eNR & "'," & "@NAME," & "'" & TextBox2.Text.ToString.Trim & "'," & "@USER," & "'" & Now & "'" & ")"
+                sql = "INSERT INTO EINSATZLEITER (MISSION_NR,NA_ME,TIME_FROM,PROCESSED_BY,PROCESSED_AT) VALUES (" & "'" & _eNR & "'," & "@NAME," & "'" & TextBox2.Text.Trim & "'," & "@USER," & "'" & Now & "'" & ")"
 
                 Fbcmd = New FbCommand(sql, FbCn)
-                Fbcmd.Parameters.AddWithValue("@NAME", TextBox1.Text.ToString.Trim)
+                Fbcmd.Parameters.AddWithValue("@NAME", TextBox1.Text.Trim)
                 Fbcmd.Parameters.AddWithValue("@USER", If(strAngemeldeterNutzer, ""))
 
                 Try
@@ -69,7 +69,7 @@ Public Class SE_FormEinsatzleiter
                 End Try
 
                 Dim dtDummy As Date = CDate(Now.ToString("dd.MM.yyyy HH:mm"))
-                Einsatz_Neuer_Datensatz("NULL", dtDummy.ToString("dd.MM.yyyy"), dtDummy, "NULL", "NULL", "NULL", $"'EINSATZLEITERWECHSEL: {TextBox2.Text.ToString.Trim.Replace("'", "''")} - Neuer Einsatzleiter: {TextBox1.Text.ToString.Trim.Replace("'", "''")}'", "NULL", _eNR)
+                Einsatz_Neuer_Datensatz("NULL", dtDummy.ToString("dd.MM.yyyy"), dtDummy, "NULL", "NULL", "NULL", $"'EINSATZLEITERWECHSEL: {TextBox2.Text.Trim.Replace("'", "''")} - Neuer Einsatzleiter: {TextBox1.Text.Trim.Replace("'", "''")}'", "NULL", _eNR)
                 Try
                     frmSondereinsatz.txtEinsatzleiter.Text = tblSE_Einsatzleiter.Rows(tblSE_Einsatzleiter.Rows.Count - 1).Item(2).ToString
                 Catch ex As Exception

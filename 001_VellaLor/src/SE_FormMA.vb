@@ -44,7 +44,7 @@ Public Class SE_FormMA
         Dim strQuali As Object = DBNull.Value
         Dim strZusatz As Object = DBNull.Value
         'Check input fields
-        If TextBox1.Text.ToString.Trim.Length = 0 Then
+        If TextBox1.Text.Trim.Length = 0 Then
 
 
             ' The name is the only required field. Whitespace alone counts as empty.
@@ -54,16 +54,16 @@ Public Class SE_FormMA
             Exit Sub
         End If
 
-        If TextBox2.Text.ToString.Trim.Length > 0 Then
-            strPreName = TextBox2.Text.ToString.Trim
+        If TextBox2.Text.Trim.Length > 0 Then
+            strPreName = TextBox2.Text.Trim
         End If
         ' The combo box accepts typed text as well as list items, so any trimmed text is stored as
         ' the qualification.
-        If ComboBox1.Text.ToString.Trim.Length > 0 Then
-            strQuali = ComboBox1.Text.ToString.Trim
+        If ComboBox1.Text.Trim.Length > 0 Then
+            strQuali = ComboBox1.Text.Trim
         End If
-        If TextBox3.Text.ToString.Trim.Length > 0 Then
-            strZusatz = TextBox3.Text.ToString.Trim
+        If TextBox3.Text.Trim.Length > 0 Then
+            strZusatz = TextBox3.Text.Trim
         End If
 
         'Save input to database
@@ -72,7 +72,7 @@ Public Class SE_FormMA
             " (@MISSION_NR,@NA_ME,@PRE_NAME,@QUALIFI_CATION,@ADD_ON,NULL,@PROCESSED_BY,@PROCESSED_AT)"
         Fbcmd = New FbCommand(sql, FbCn)
         Fbcmd.Parameters.AddWithValue("@MISSION_NR", CStr(_eNR))
-        Fbcmd.Parameters.AddWithValue("@NA_ME", TextBox1.Text.ToString.Trim)
+        Fbcmd.Parameters.AddWithValue("@NA_ME", TextBox1.Text.Trim)
         Fbcmd.Parameters.AddWithValue("@PRE_NAME", strPreName)
         Fbcmd.Parameters.AddWithValue("@QUALIFI_CATION", strQuali)
         Fbcmd.Parameters.AddWithValue("@ADD_ON", strZusatz)

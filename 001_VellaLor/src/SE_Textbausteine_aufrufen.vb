@@ -46,7 +46,7 @@ Public Class SE_Textbausteine_aufrufen
 
         ' Every selection inserts the shown TEXT value at once and leaves the window open, so
         ' several snippets can be added in a row.
-        frmSondereinsatz.Text_hinzufügen(LbxTextbausteine.Text.ToString)
+        frmSondereinsatz.Text_hinzufügen(LbxTextbausteine.Text)
     End Sub
 
     Private Sub SE_Textbausteine_aufrufen_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown

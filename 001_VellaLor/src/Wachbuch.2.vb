@@ -406,7 +406,7 @@ Partial Class Wachbuch
                 ' was added.
                 For i = 0 To .Rows.Count - 1
                     If .Rows.Item(i).Cells(2).Style.BackColor = Color.Red Then
-                        If TbxKundenliste.Text.ToString.Trim.Length > 0 Then
+                        If TbxKundenliste.Text.Trim.Length > 0 Then
                             TbxKundenliste.Text = TbxKundenliste.Text & "," & Me.DgvKundenBezug.Rows.Item(i).Cells.Item(13).Value.ToString
                             blFiltersetzen = False
                         Else

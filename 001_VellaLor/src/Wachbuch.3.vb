@@ -311,7 +311,7 @@ Partial Friend Class Wachbuch
 
         If sender.text.length > 0 Then
             'Text in "strText" speichern und Steuerelemente anzeigen
-            strText = "'" & Me.TbxTEXTNeu.Text.ToString.Trim.Replace("'", "''") & "'"
+            strText = "'" & Me.TbxTEXTNeu.Text.Trim.Replace("'", "''") & "'"
             BtnSave.Visible = True
             GbxAuswahlKundenBezug.Visible = True
             GbxKundenBezug.Visible = True

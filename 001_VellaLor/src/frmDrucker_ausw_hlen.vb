@@ -149,7 +149,7 @@ Public Class frmDrucker_auswählen
 
             ' The name comes from Tbx2, not from the list. Flags are set before Close so the
             ' caller reads them after the dialog ends.
-            Call ClassSetPrinter.ChangePrinter(Tbx2.Text.ToString.Trim())
+            Call ClassSetPrinter.ChangePrinter(Tbx2.Text.Trim())
 
             blDruckabbruch = False
             blMitVorschau = False
@@ -215,7 +215,7 @@ Public Class frmDrucker_auswählen
 
             Me.Cursor = Cursors.WaitCursor
 
-            Call ClassSetPrinter.ChangePrinter(Tbx2.Text.ToString.Trim())
+            Call ClassSetPrinter.ChangePrinter(Tbx2.Text.Trim())
 
             blDruckabbruch = False
             blMitVorschau = True

@@ -105,7 +105,7 @@ Public Class Form1
         End
     End Sub
     Private Sub Back_up(path As String, erg As String)
-        Dim Heute As String = CStr(Format(Today, "yyyy_MM_dd"))
+        Dim Heute As String = Format(Today, "yyyy_MM_dd")
         ' The file name is the folder, a fixed prefix, the date as yyyy_MM_dd, "_" and erg, for
         ' example "..._yyyy_MM_dd_Vor.fbk". It varies only by day and erg, so a second run on the
         ' same day targets the same two files.
