@@ -9,15 +9,15 @@ Public Class PasswortVergessen
 
     Private Sub BtnSenden_Click(sender As Object, e As EventArgs) Handles BtnSenden.Click
         sender.focus
-        Dim On_Exist As String = "weiter"
+        Dim strWeiter As String = "weiter"
 
-        If BtnSenden.Text = On_Exist Then
+        If BtnSenden.Text = strWeiter Then
             ' Close alone, as Abbrechen does: a Dispose inside ShowDialog leaves FormStart disabled
             ' under Mono.
             Me.Close()
         Else
 
-            If Not BtnSenden.Text.ToString().Trim() = On_Exist Then
+            If Not BtnSenden.Text.ToString().Trim() = strWeiter Then
 
                 If CbxKw.Text.Length = 0 Or TbxKw.Text.Length = 0 Then
 
@@ -59,26 +59,26 @@ Public Class PasswortVergessen
 
                 sql = "SELECT PW FROM USER_RIGHTS WHERE NEW_USER LIKE 'Administrator'"
 
-                Dim TmpPW As String = ""
+                Dim strAdminPasswort As String = ""
 
                 Fbcmd = New FbCommand(sql, FbCn)
 
                 Try
-                    TmpPW = Fbcmd.ExecuteScalar
+                    strAdminPasswort = Fbcmd.ExecuteScalar
                 Catch ex As Exception
 
                 End Try
 
-                If String.IsNullOrEmpty(TmpPW) Then
+                If String.IsNullOrEmpty(strAdminPasswort) Then
                     MsgBox("Das Passwort konnte nicht ermittelt werden. Der Vorgang wird abgebrochen")
                     Exit Sub
                 End If
 
-                TmpPW = Decrypt(TmpPW)
+                strAdminPasswort = Decrypt(strAdminPasswort)
 
                 Dim passwort_senden = "Die Administrator-Login-Daten sind: " & vbCrLf & vbCrLf &
                               "Nutzer: Administrator" & vbCrLf & vbCrLf &
-                              "Passwort: " & TmpPW & vbCrLf & vbCrLf & vbCrLf &
+                              "Passwort: " & strAdminPasswort & vbCrLf & vbCrLf & vbCrLf &
                               "Dieses E-Mail wurde maschinell generiert und kann daher nicht beantwortet werden !"
 
                 sql = "SELECT MAIL_ADDRESS FROM PW_FORGOTTEN WHERE ID = (SELECT MAX (ID) FROM PW_FORGOTTEN)"
@@ -128,7 +128,7 @@ Public Class PasswortVergessen
 
                     End Try
 
-                    BtnSenden.Text = On_Exist
+                    BtnSenden.Text = strWeiter
                     Button1.Hide()
                     CbxKw.SelectedIndex = -1
                     TbxKw.Text = ""

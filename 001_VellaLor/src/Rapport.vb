@@ -99,7 +99,7 @@ Public Class Rapport
 
         Dim Fehler As Boolean = False
         Dim msg As String
-        Dim mal As New MailMessage()
+        Dim mmgMail As New MailMessage()
 
         ''new MailMessage() eine neue Instanz der MailMessage Klasse
         Dim cred As New NetworkCredential()
@@ -127,16 +127,16 @@ Public Class Rapport
 
         Try
 
-            mal.IsBodyHtml = True
+            mmgMail.IsBodyHtml = True
             ' The sender address is the SMTP user name. If it is not a valid address, MailAddress
             ' throws and the outer handler reports it.
-            mal.From = New MailAddress(cred.UserName)
+            mmgMail.From = New MailAddress(cred.UserName)
             ''Der Absender mit Email-Adresse From
 
-            mal.Subject = "Rapport für den Zeitraum: " & strBeginnZeit & " bis " & strEndeZeit
+            mmgMail.Subject = "Rapport für den Zeitraum: " & strBeginnZeit & " bis " & strEndeZeit
 
 
-            mal.Body = "<HTML><BODY><TABLE BORDER='4' style='width:100%;background-color:#FFFF00' CELLSPACING='0' CELLPADDING='3'>" + vbCrLf
+            mmgMail.Body = "<HTML><BODY><TABLE BORDER='4' style='width:100%;background-color:#FFFF00' CELLSPACING='0' CELLPADDING='3'>" + vbCrLf
 
             msg = "<TR>"
 
@@ -152,7 +152,7 @@ Public Class Rapport
             Next
             msg += "</TR>" & vbCrLf
 
-            mal.Body += msg
+            mmgMail.Body += msg
 
             Dim zelle As String = ""
 
@@ -195,39 +195,39 @@ Public Class Rapport
 
                 msg += "</TR>" & vbCrLf
 
-                mal.Body += msg
+                mmgMail.Body += msg
 
             Next
 
-            mal.Body += "</TABLE></BODY></HTML>"
+            mmgMail.Body += "</TABLE></BODY></HTML>"
 
-            mal.Body += "<p style='font-family:impact; font-size:26px; color:Black'> </p>"
-            mal.Body += "<p style='font-family:impact; font-size:22px; color:Black'>Leitstelle</p>"
-            mal.Body += "<p style='font-family:impact; font-size:26px; color:Black'> </p>"
-            mal.Body += "<p style='font-family:impact; font-size:32px; color:Black'>Beispiel Wachdienst</p>"
-            mal.Body += "<p style='font-family:impact; font-size:26px; color:Black'> </p>"
-            mal.Body += "<p style='font-family:Arial,sans-serif; font-size:14px; color:black'>Beispielweg 1</p>"
-            mal.Body += "<p style='font-family:Arial,sans-serif; font-size:14px; color:black'>00000 Beispielstadt</p>"
-            mal.Body += "<p style='font-family:Arial,sans-serif; font-size:14px; color:black'>Mobil: 0000 / 0000000</p>"
-            mal.Body += "<p style='font-family:Arial,sans-serif; font-size:14px; color:black'>Tel.: 00000 / 00 00 0</p>"
-            mal.Body += "<p style='font-family:Arial,sans-serif; font-size:14px; color:black'>Fax: 00000 / 0 00 00</p>"
-            mal.Body += "<p style='font-family:Arial,sans-serif; font-size:14px; color:black'>e-mail: <a href='mailto:leitstelle@wachdienst.example'>leitstelle@wachdienst.example</a></p>"
-            mal.Body += "<p style='font-family:Arial,sans-serif; font-size:14px; color:black'>Internet: <a href='http://www.wachdienst.example'>www.wachdienst.example</a></p>"
+            mmgMail.Body += "<p style='font-family:impact; font-size:26px; color:Black'> </p>"
+            mmgMail.Body += "<p style='font-family:impact; font-size:22px; color:Black'>Leitstelle</p>"
+            mmgMail.Body += "<p style='font-family:impact; font-size:26px; color:Black'> </p>"
+            mmgMail.Body += "<p style='font-family:impact; font-size:32px; color:Black'>Beispiel Wachdienst</p>"
+            mmgMail.Body += "<p style='font-family:impact; font-size:26px; color:Black'> </p>"
+            mmgMail.Body += "<p style='font-family:Arial,sans-serif; font-size:14px; color:black'>Beispielweg 1</p>"
+            mmgMail.Body += "<p style='font-family:Arial,sans-serif; font-size:14px; color:black'>00000 Beispielstadt</p>"
+            mmgMail.Body += "<p style='font-family:Arial,sans-serif; font-size:14px; color:black'>Mobil: 0000 / 0000000</p>"
+            mmgMail.Body += "<p style='font-family:Arial,sans-serif; font-size:14px; color:black'>Tel.: 00000 / 00 00 0</p>"
+            mmgMail.Body += "<p style='font-family:Arial,sans-serif; font-size:14px; color:black'>Fax: 00000 / 0 00 00</p>"
+            mmgMail.Body += "<p style='font-family:Arial,sans-serif; font-size:14px; color:black'>e-mail: <a href='mailto:leitstelle@wachdienst.example'>leitstelle@wachdienst.example</a></p>"
+            mmgMail.Body += "<p style='font-family:Arial,sans-serif; font-size:14px; color:black'>Internet: <a href='http://www.wachdienst.example'>www.wachdienst.example</a></p>"
 
-            mal.Body += "<p style='font-family:impact; font-size:26px; color:Black'> </p>"
-            mal.Body += "<p style='font-family:impact; font-size:26px; color:Black'> </p>"
-            mal.Body += "<p style='font-family:impact; font-size:26px; color:Black'> </p>"
+            mmgMail.Body += "<p style='font-family:impact; font-size:26px; color:Black'> </p>"
+            mmgMail.Body += "<p style='font-family:impact; font-size:26px; color:Black'> </p>"
+            mmgMail.Body += "<p style='font-family:impact; font-size:26px; color:Black'> </p>"
 
 
-            mal.Body += "<p style='font-family:Arial,sans-serif; font-size:18px; color:violet'>Software entwickelt durch <a href='http://www.entwickler.example/'>www.entwickler.example</a></p>"
+            mmgMail.Body += "<p style='font-family:Arial,sans-serif; font-size:18px; color:violet'>Software entwickelt durch <a href='http://www.entwickler.example/'>www.entwickler.example</a></p>"
 
             ''eine Nachricht erstellen
-            mal.BodyEncoding = Encoding.UTF8
+            mmgMail.BodyEncoding = Encoding.UTF8
             ' Asks the receiving client to send a read receipt to the sender address.
-            Dim dntalt = "<" & cred.UserName & ">"
-            mal.Headers.Add("Disposition-Notification-To", dntalt)
+            Dim strEmpfangsbestätigung = "<" & cred.UserName & ">"
+            mmgMail.Headers.Add("Disposition-Notification-To", strEmpfangsbestätigung)
 
-            Dim ToAstr As String = ""
+            Dim strEmpfängerAdresseAnzeige As String = ""
 
             If lstEmails Is Nothing Then
                 'Die Anzeige popt immer hinter dem Hauptfenster auf obwohl alle TopMost = True haben
@@ -241,13 +241,13 @@ Public Class Rapport
                 Catch ex As Exception
                 End Try
 
-                mal.To.Add(strBasisEmailAdresse)
-                ToAstr = strBasisEmailAdresse
+                mmgMail.To.Add(strBasisEmailAdresse)
+                strEmpfängerAdresseAnzeige = strBasisEmailAdresse
 
                 Try
                     smtp.EnableSsl = True
                     If Debugger.IsAttached = False Then
-                        smtp.Send(mal)
+                        smtp.Send(mmgMail)
                         MessageBox.Show("Der Rapport wurde erfolgreich versendet", "Information", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                     Else
                         Exit Sub
@@ -259,7 +259,7 @@ Public Class Rapport
                     Try
                         smtp.EnableSsl = True
                         If Debugger.IsAttached = False Then
-                            smtp.Send(mal)
+                            smtp.Send(mmgMail)
                             MessageBox.Show("Der Rapport wurde erfolgreich versendet", "Information", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                         Else
                             Exit Sub
@@ -273,7 +273,7 @@ Public Class Rapport
 
                 If lstEmails.Count > 0 Then
 
-                    mal.To.Add(strBasisEmailAdresse)
+                    mmgMail.To.Add(strBasisEmailAdresse)
 
                     ' Index 0 of lstEmails is the base address, added first in Load. The base
                     ' address therefore goes to To only, and the remaining entries go to BCC
@@ -288,7 +288,7 @@ Public Class Rapport
                                 ' out of the confirmation text, so the list shown matches the
                                 ' recipients added.
                                 Try
-                                    mal.Bcc.Add(lstEmails(i).ToString)
+                                    mmgMail.Bcc.Add(lstEmails(i).ToString)
                                     sb.Append(lstEmails(i).ToString & "," & vbCrLf)
                                 Catch ex As Exception
                                 End Try
@@ -299,7 +299,7 @@ Public Class Rapport
                         ' text. The base address is already in To.
                         For i As Integer = 0 To lstEmails.Count - 1
                             Try
-                                mal.Bcc.Add(lstEmails(i).ToString)
+                                mmgMail.Bcc.Add(lstEmails(i).ToString)
                                 sb.Append(lstEmails(i).ToString & " (BCC)," & vbCrLf)
                             Catch ex As Exception
                             End Try
@@ -314,8 +314,8 @@ Public Class Rapport
                         ' untrimmed text, so one more character goes: the last comma. For "a," &
                         ' vbCrLf, the untrimmed length is 4, the trimmed text is "a," and
                         ' Substring(0, 1) gives "a".
-                        ToAstr = sb.ToString.Trim.Substring(0, sb.ToString.Length - 3)
-                        Dim t = MessageBox.Show("Die Rapport-Email wurde erfolgreich erstellt!" & vbCrLf & vbCrLf & "Soll der Rapport jetzt " & vbCrLf & vbCrLf & vbCrLf & ToAstr & vbCrLf & vbCrLf & vbCrLf & "versendet werden?" & vbCrLf & vbCrLf & "Eine Dokumentation im Wachbuch erfolgt automatisch", "Adressaten", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly, False)
+                        strEmpfängerAdresseAnzeige = sb.ToString.Trim.Substring(0, sb.ToString.Length - 3)
+                        Dim t = MessageBox.Show("Die Rapport-Email wurde erfolgreich erstellt!" & vbCrLf & vbCrLf & "Soll der Rapport jetzt " & vbCrLf & vbCrLf & vbCrLf & strEmpfängerAdresseAnzeige & vbCrLf & vbCrLf & vbCrLf & "versendet werden?" & vbCrLf & vbCrLf & "Eine Dokumentation im Wachbuch erfolgt automatisch", "Adressaten", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly, False)
                         If t = Windows.Forms.DialogResult.No Then
                             ' Declining clears the list, so the next dispatch takes the
                             ' single-address path unless the list is rebuilt.
@@ -328,8 +328,8 @@ Public Class Rapport
                     Try
                         smtp.EnableSsl = True
                         If Debugger.IsAttached = False Then
-                            smtp.Send(mal)
-                            MessageBox.Show("Der Rapport wurde erfolgreich versendet an" & vbCrLf & vbCrLf & ToAstr & vbCrLf & vbCrLf & " und wird im Wachbuch eingetragen", "Information", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                            smtp.Send(mmgMail)
+                            MessageBox.Show("Der Rapport wurde erfolgreich versendet an" & vbCrLf & vbCrLf & strEmpfängerAdresseAnzeige & vbCrLf & vbCrLf & " und wird im Wachbuch eingetragen", "Information", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                         Else
                             Exit Sub
                         End If
@@ -337,8 +337,8 @@ Public Class Rapport
                         Try
                             smtp.EnableSsl = True
                             If Debugger.IsAttached = False Then
-                                smtp.Send(mal)
-                                MessageBox.Show("Der Rapport wurde erfolgreich versendet an" & vbCrLf & vbCrLf & ToAstr & vbCrLf & vbCrLf & " und wird im Wachbuch eingetragen", "Information", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                                smtp.Send(mmgMail)
+                                MessageBox.Show("Der Rapport wurde erfolgreich versendet an" & vbCrLf & vbCrLf & strEmpfängerAdresseAnzeige & vbCrLf & vbCrLf & " und wird im Wachbuch eingetragen", "Information", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                             Else
                                 Exit Sub
                             End If
@@ -364,9 +364,9 @@ Public Class Rapport
 
                     Try
                         ' Each non-empty line of the list shown in the confirmation becomes one
-                        ' journal row, heading lines included. On the single-address path ToAstr
+                        ' journal row, heading lines included. On the single-address path strEmpfängerAdresseAnzeige
                         ' is the base address, so that send is journaled too.
-                        strAddresses = ToAstr.ToString.Trim.Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+                        strAddresses = strEmpfängerAdresseAnzeige.ToString.Trim.Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
 
                         For i = 0 To strAddresses.Length - 1
                             ' Timestamps are embedded as text with minute precision, in the format
@@ -515,24 +515,24 @@ Public Class Rapport
         End If
 
 
-        Dim numFBes As Integer = 0
+        Dim intOffeneID As Integer = 0
         ' SELECT * with ExecuteScalar returns the first column of the first open row, not a row
         ' count. With no open row the result is Nothing, which converts to 0. A value that cannot
-        ' convert is swallowed and leaves numFBes at 0.
+        ' convert is swallowed and leaves intOffeneID at 0.
         sql = "SELECT * FROM CUST_OBJ_BESUCH WHERE CUSTOMER_NR = @KDNR AND RAPORT_DONE = 0"
 
         Fbcmd = New FbCommand(sql, FbCn)
         Fbcmd.Parameters.AddWithValue("@KDNR", strKundennummer)
 
         Try
-            numFBes = Fbcmd.ExecuteScalar
+            intOffeneID = Fbcmd.ExecuteScalar
         Catch ex As Exception
 
         End Try
 
         ' A pending visitor report shows its button, but the button stays disabled until the main
         ' report has been sent.
-        If numFBes > 0 Then
+        If intOffeneID > 0 Then
             Me.BtnBesucherSenden.Visible = True
             Me.BtnBesucherSenden.Enabled = False
         Else
@@ -544,12 +544,12 @@ Public Class Rapport
         Fbcmd.Parameters.AddWithValue("@KDNR", strKundennummer)
 
         Try
-            numFBes = Fbcmd.ExecuteScalar
+            intOffeneID = Fbcmd.ExecuteScalar
         Catch ex As Exception
 
         End Try
 
-        If numFBes > 0 Then
+        If intOffeneID > 0 Then
             Me.BtnLieferantenSenden.Visible = True
             Me.BtnLieferantenSenden.Enabled = False
         Else
@@ -768,13 +768,13 @@ Public Class Rapport
             Case "Beginn"
                 Try
                     ' Cell 2 holds date and time separated by a space. The first token goes to the
-                    ' date picker and the second to the time box. With no time part, slit(1)
+                    ' date picker and the second to the time box. With no time part, teile(1)
                     ' throws after the date has already been set.
-                    Dim slit() As String = DgvKunden.Rows(row).Cells(2).Value.ToString.Split(New String() {" "}, StringSplitOptions.RemoveEmptyEntries)
-                    DtpBeginn.Text = slit(0).ToString
+                    Dim teile() As String = DgvKunden.Rows(row).Cells(2).Value.ToString.Split(New String() {" "}, StringSplitOptions.RemoveEmptyEntries)
+                    DtpBeginn.Text = teile(0).ToString
                     ' Setting the text raises TbxZeitBeginn_TextChanged, which shows GbxEnde and
                     ' makes the "Ende" entry usable.
-                    TbxZeitBeginn.Text = slit(1).ToString
+                    TbxZeitBeginn.Text = teile(1).ToString
 
                     strBeginnZeit = DgvKunden.Rows(row).Cells(2).Value.ToString
 
@@ -791,10 +791,10 @@ Public Class Rapport
 
 
                 Try
-                    Dim slit() As String = DgvKunden.Rows(row).Cells(2).Value.ToString.Split(New String() {" "}, StringSplitOptions.RemoveEmptyEntries)
+                    Dim teile() As String = DgvKunden.Rows(row).Cells(2).Value.ToString.Split(New String() {" "}, StringSplitOptions.RemoveEmptyEntries)
 
-                    DtpEnde.Text = slit(0).ToString.Trim
-                    TbxZeitEnde.Text = slit(1).ToString.Trim
+                    DtpEnde.Text = teile(0).ToString.Trim
+                    TbxZeitEnde.Text = teile(1).ToString.Trim
                     strEndeZeit = DgvKunden.Rows(row).Cells(2).Value.ToString
 
                 Catch ex As Exception
@@ -865,7 +865,7 @@ Public Class Rapport
 
         'Button nach Schließen Form nur anzeigen wenn es noch unberichtete Besuche gibt
 
-        Dim numFBes As Integer = 0
+        Dim intOffeneID As Integer = 0
 
         sql = "SELECT * FROM CUST_OBJ_BESUCH WHERE CUSTOMER_NR = @KDNR AND RAPORT_DONE = 0"
 
@@ -873,14 +873,14 @@ Public Class Rapport
         Fbcmd.Parameters.AddWithValue("@KDNR", strKundennummer)
 
         Try
-            numFBes = Fbcmd.ExecuteScalar
+            intOffeneID = Fbcmd.ExecuteScalar
         Catch ex As Exception
 
         End Try
 
         ' The check repeats after the dialog closes. If reports are still pending, the button is
         ' shown again disabled.
-        If numFBes > 0 Then
+        If intOffeneID > 0 Then
             Me.BtnBesucherSenden.Visible = True
             Me.BtnBesucherSenden.Enabled = False
         Else
@@ -892,7 +892,7 @@ Public Class Rapport
         Dim rptLie As New RapportLieferanten(strKundennummer, strBasisEmailAdresse)
         rptLie.ShowDialog()
 
-        Dim numFBes As Integer = 0
+        Dim intOffeneID As Integer = 0
 
         sql = "SELECT * FROM CUST_OBJ_LIEFER WHERE CUSTOMER_NR = @KDNR AND RAPORT_DONE = 0"
 
@@ -900,14 +900,14 @@ Public Class Rapport
         Fbcmd.Parameters.AddWithValue("@KDNR", strKundennummer)
 
         Try
-            numFBes = Fbcmd.ExecuteScalar
+            intOffeneID = Fbcmd.ExecuteScalar
         Catch ex As Exception
 
         End Try
 
         ' Same rule as for visitors: the button stays visible but disabled while supplier reports
         ' are pending.
-        If numFBes > 0 Then
+        If intOffeneID > 0 Then
             Me.BtnLieferantenSenden.Visible = True
             Me.BtnLieferantenSenden.Enabled = False
         Else

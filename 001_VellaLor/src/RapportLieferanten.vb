@@ -77,7 +77,7 @@ Public Class RapportLieferanten
             Exit Sub
         End Try
 
-        Dim dtmDatumHeute0000Uhr As Date = Nothing
+        Dim dtmDatumStart As Date = Nothing
 
         Try
             mmgMail.IsBodyHtml = True
@@ -85,18 +85,18 @@ Public Class RapportLieferanten
             mmgMail.From = New MailAddress(usrNetCredentials.UserName)
 
             Try
-                dtmDatumHeute0000Uhr = tblLieferanten.Rows(0)("DA_TUM").ToShortDateString
-                Dim dtmDatumLetzterTagUhr As Date = tblLieferanten.Rows(tblLieferanten.Rows.Count - 1)("DA_TUM").ToShortDateString
-                strBeginnZeit = dtmDatumHeute0000Uhr
-                strEndeZeit = dtmDatumLetzterTagUhr
-                If dtmDatumLetzterTagUhr <> Nothing Then
-                    mmgMail.Subject = "Rapport-Lieferanten für den Zeitraum: " & dtmDatumHeute0000Uhr & " bis " & dtmDatumLetzterTagUhr
+                dtmDatumStart = tblLieferanten.Rows(0)("DA_TUM").ToShortDateString
+                Dim dtmDatumEnde As Date = tblLieferanten.Rows(tblLieferanten.Rows.Count - 1)("DA_TUM").ToShortDateString
+                strBeginnZeit = dtmDatumStart
+                strEndeZeit = dtmDatumEnde
+                If dtmDatumEnde <> Nothing Then
+                    mmgMail.Subject = "Rapport-Lieferanten für den Zeitraum: " & dtmDatumStart & " bis " & dtmDatumEnde
                 Else
-                    mmgMail.Subject = "Rapport-Lieferanten für den: " & dtmDatumHeute0000Uhr
+                    mmgMail.Subject = "Rapport-Lieferanten für den: " & dtmDatumStart
                 End If
             Catch ex As Exception
                 Try
-                    mmgMail.Subject = "Rapport-Lieferanten für den: " & dtmDatumHeute0000Uhr
+                    mmgMail.Subject = "Rapport-Lieferanten für den: " & dtmDatumStart
                 Catch ex2 As Exception
                     mmgMail.Subject = "Rapport-Lieferanten"
                 End Try
@@ -212,7 +212,7 @@ Public Class RapportLieferanten
                     End Try
                 End Try
             Else
-                Dim strAllMailadresses As String = ""
+                Dim strEmpfängerAdresseAnzeige As String = ""
                 sb = New StringBuilder
                 If lstEmails.Count > 0 Then
                     For i As Integer = 0 To lstEmails.Count - 1
@@ -229,8 +229,8 @@ Public Class RapportLieferanten
                     ' Daten an allen mails versenden
                     TopMost = False
                     Try
-                        strAllMailadresses = sb.ToString.Trim.Substring(0, sb.ToString.Length - 3)
-                        If MessageBox.Show("Der Rapport-Lieferanten wurde erstellt!" & vbCrLf & vbCrLf & "Soll jetzt an" & vbCrLf & "[" & strAllMailadresses & "]" & vbCrLf & "versendet werden?", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly, False) = Windows.Forms.DialogResult.No Then
+                        strEmpfängerAdresseAnzeige = sb.ToString.Trim.Substring(0, sb.ToString.Length - 3)
+                        If MessageBox.Show("Der Rapport-Lieferanten wurde erstellt!" & vbCrLf & vbCrLf & "Soll jetzt an" & vbCrLf & "[" & strEmpfängerAdresseAnzeige & "]" & vbCrLf & "versendet werden?", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly, False) = Windows.Forms.DialogResult.No Then
                             lstEmails = Nothing
                             Exit Sub
                         End If

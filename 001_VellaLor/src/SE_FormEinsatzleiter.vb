@@ -68,8 +68,8 @@ Public Class SE_FormEinsatzleiter
                     Exit Sub
                 End Try
 
-                Dim dtDummy As Date = CDate(Now.ToString("dd.MM.yyyy HH:mm"))
-                Einsatz_Neuer_Datensatz("NULL", dtDummy.ToString("dd.MM.yyyy"), dtDummy, "NULL", "NULL", "NULL", $"'EINSATZLEITERWECHSEL: {TextBox2.Text.Trim.Replace("'", "''")} - Neuer Einsatzleiter: {TextBox1.Text.Trim.Replace("'", "''")}'", "NULL", _eNR)
+                Dim dtJetzt As Date = CDate(Now.ToString("dd.MM.yyyy HH:mm"))
+                Einsatz_Neuer_Datensatz("NULL", dtJetzt.ToString("dd.MM.yyyy"), dtJetzt, "NULL", "NULL", "NULL", $"'EINSATZLEITERWECHSEL: {TextBox2.Text.Trim.Replace("'", "''")} - Neuer Einsatzleiter: {TextBox1.Text.Trim.Replace("'", "''")}'", "NULL", _eNR)
                 Try
                     frmSondereinsatz.txtEinsatzleiter.Text = tblSE_Einsatzleiter.Rows(tblSE_Einsatzleiter.Rows.Count - 1).Item(2).ToString
                 Catch ex As Exception

@@ -41,12 +41,12 @@ Public Class USBFinder
         Try
             Threading.Thread.Sleep(6000)
             Dim mos As New ManagementObjectSearcher("SELECT * FROM Win32_DiskDrive WHERE InterfaceType='USB'")
-            For Each strdisk As ManagementObject In mos.Get
+            For Each disk As ManagementObject In mos.Get
                 ' Equals is exact and case-sensitive despite Option Compare Text, and only the
                 ' drive's ID is trimmed.
-                If strdisk.Item("PNPDeviceID").ToString.Trim.Equals(strSeriennummer) Then
+                If disk.Item("PNPDeviceID").ToString.Trim.Equals(strSeriennummer) Then
                     'set de serialnumber
-                    mySerialnumber.Add(strdisk.Item("PNPDeviceID").ToString)
+                    mySerialnumber.Add(disk.Item("PNPDeviceID").ToString)
                 End If
             Next
         Catch ex As ManagementException

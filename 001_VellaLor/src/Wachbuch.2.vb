@@ -22,12 +22,12 @@ Partial Class Wachbuch
         Dim GMapsLand As String
         GMapsLand = String.Empty
         'Logik
-        Dim strUrl As New StringBuilder
+        Dim sbUrl As New StringBuilder
         Try
-            strUrl.Append("http://maps.google.com/maps?q=")
-            strUrl.Append(GMapsAdresse1 & ",+")
-            strUrl.Append(GMapsAdresse2 & ",+")
-            strUrl.Append(GMapsAdresse3 & ",+")
+            sbUrl.Append("http://maps.google.com/maps?q=")
+            sbUrl.Append(GMapsAdresse1 & ",+")
+            sbUrl.Append(GMapsAdresse2 & ",+")
+            sbUrl.Append(GMapsAdresse3 & ",+")
             ' The country comes from the installed UI culture. de-AT gives Österreich, and every
             ' other culture gives Deutschland.
             Select Case My.Computer.Info.InstalledUICulture.ToString
@@ -38,11 +38,11 @@ Partial Class Wachbuch
                 Case Else
                     GMapsLand = "Deutschland"
             End Select
-            strUrl.Append(GMapsLand)
-            strUrl.Append("&iwloc=pause1")
+            sbUrl.Append(GMapsLand)
+            sbUrl.Append("&iwloc=pause1")
 
             ' Process.Start with a URL opens it with the system's default handler.
-            Process.Start(strUrl.ToString)
+            Process.Start(sbUrl.ToString)
             Cursor = Cursors.Default
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -100,11 +100,11 @@ Partial Class Wachbuch
     End Sub
     Private Sub ChBx3_Click(sender As Object, e As EventArgs) Handles ChBx3.Click
         If sender.Checked = True Then
-            Dim dtRows As New DataTable
+            Dim tblArbeitsplätze As New DataTable
             sql = "SELECT WORK_STAT_NB FROM WORK_STATION_DEF WHERE ENDE IS NULL"
             FbDa = New FirebirdSql.Data.FirebirdClient.FbDataAdapter(sql, FbCn)
             Try
-                FbDa.Fill(dtRows)
+                FbDa.Fill(tblArbeitsplätze)
             Catch ex As Exception
                 sender.Checked = False
                 MsgBox(ex.Message)
@@ -113,7 +113,7 @@ Partial Class Wachbuch
             ' Two stations without an end time means another station is still open, so taking over
             ' all customers needs confirmation. If the query fails, the error is shown and this box
             ' is unchecked again.
-            If dtRows.Rows.Count = 2 Then
+            If tblArbeitsplätze.Rows.Count = 2 Then
                 If MessageBox.Show("Wenn Sie die Überwachung aller Arbeitsplätze übernehmen wollen," & vbNewLine _
                                    & "muss der andere Arbeitsplatz das Wachbuch schliessen" & vbNewLine _
                                    & vbNewLine _

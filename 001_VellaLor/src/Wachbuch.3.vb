@@ -159,20 +159,20 @@ Partial Friend Class Wachbuch
 
         'Filter Sonderzutritt
         Try
-            Dim dvWBSZ As New DataView(tblSonderzutritt)
+            Dim dvSonderzutritt As New DataView(tblSonderzutritt)
 
             If blFilter Then
                 'Filter einsetzen
-                dvWBSZ.RowFilter = strFilter
+                dvSonderzutritt.RowFilter = strFilter
             Else
                 'kein Filter
-                dvWBSZ = Nothing
+                dvSonderzutritt = Nothing
                 ' Return leaves the special-access grid with its previous data source.
                 Return
             End If
             Try
                 ' This filter is applied whatever intCountSelectedRowsKundenbezug holds.
-                If dvWBSZ.Count = 0 Then
+                If dvSonderzutritt.Count = 0 Then
                     'filter ohne Ergebnis
                     DgvSonderzutritt.DataSource = Nothing
                     Return
@@ -184,7 +184,7 @@ Partial Friend Class Wachbuch
 
             With DgvSonderzutritt
                 'DGV neu aufbauen
-                .DataSource = dvWBSZ
+                .DataSource = dvSonderzutritt
 
                 'Grunddesign des Datagrids einstellen
                 .BorderStyle = BorderStyle.Fixed3D

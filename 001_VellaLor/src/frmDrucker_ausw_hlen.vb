@@ -169,13 +169,13 @@ Public Class frmDrucker_auswählen
         ' comparison below relies on.
         ChLbxPrinter.Items.Clear()
 
-        Dim MyStr As String
+        Dim strDrucker As String
 
         For i = 0 To System.Drawing.Printing.PrinterSettings.InstalledPrinters.Count - 1
 
-            MyStr = System.Drawing.Printing.PrinterSettings.InstalledPrinters(i)
+            strDrucker = System.Drawing.Printing.PrinterSettings.InstalledPrinters(i)
 
-            ChLbxPrinter.Items.Add(MyStr)
+            ChLbxPrinter.Items.Add(strDrucker)
 
             ' Option Compare Text makes this comparison ignore case. If no name matches, j keeps
             ' its previous value (0 at first).
