@@ -555,8 +555,8 @@ Partial Public Class FormAdmin
 
         Try
             item = sender.IndexFromPoint(e.Location)
-            ' IndexFromPoint returns -1 when the pointer is below the last item.
-            If item <> -1 Then
+            ' IndexFromPoint returns NoMatches when the pointer is below the last item.
+            If item <> ListBox.NoMatches Then
                 If item < sender.Items.Count Then
                     ' Sets the tooltip only when the text differs, so moving within one item does
                     ' not reset the tooltip on each mouse event. The list index is assumed to

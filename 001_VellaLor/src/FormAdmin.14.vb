@@ -334,7 +334,7 @@ Partial Public Class FormAdmin
         Try
             'which item is the mouse over
             index = sender.IndexFromPoint(e.Location)
-            If index <> -1 AndAlso index < sender.Items.Count Then
+            If index <> ListBox.NoMatches AndAlso index < sender.Items.Count Then
                 ' The tooltip is set only when its text changes, so it is not reset on every mouse
                 ' move. Row index must match the list index in tblTempTermine3.
                 If Me.ToolTip1.GetToolTip(sender) <> tblTempTermine3.Rows(index)("TO_DO_WHAT").ToString() Then
@@ -352,7 +352,7 @@ Partial Public Class FormAdmin
         Try
             'which item is the mouse over
             index = sender.IndexFromPoint(e.Location)
-            If index <> -1 AndAlso index < sender.Items.Count Then
+            If index <> ListBox.NoMatches AndAlso index < sender.Items.Count Then
                 ' Same rule as LbxPreview3, here with tblTempTermine4.
                 If Me.ToolTip1.GetToolTip(sender) <> tblTempTermine4.Rows(index)("TO_DO_WHAT").ToString() Then
                     Me.ToolTip1.SetToolTip(sender, tblTempTermine4.Rows(index)("TO_DO_WHAT").ToString())

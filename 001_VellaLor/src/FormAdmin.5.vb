@@ -8,12 +8,8 @@ Imports System.Threading
 Partial Public Class FormAdmin
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Comparing CheckState with False works because Unchecked is 0, so this only fires when none
-    ''' of the three boxes is ticked.
-    ''' </summary>
     Private Sub BtnSoundtest3_Click(sender As Object, e As EventArgs) Handles BtnSoundtest3.Click
-        If Me.ChbxAlarmton3_1.CheckState = False And Me.ChbxAlarmton3_2.CheckState = False And Me.ChbxAlarmton3_3.CheckState = False Then
+        If Me.ChbxAlarmton3_1.CheckState = CheckState.Unchecked And Me.ChbxAlarmton3_2.CheckState = CheckState.Unchecked And Me.ChbxAlarmton3_3.CheckState = CheckState.Unchecked Then
             MsgBox("Es ist kein Alarmton ausgewählt")
             Exit Sub
         End If
@@ -173,7 +169,7 @@ Partial Public Class FormAdmin
     End Sub
 
     Private Sub BtnSoundtest4_Click(sender As Object, e As EventArgs) Handles BtnSoundtest4.Click
-        If Me.ChbxAlarmton4_1.CheckState = False And Me.ChbxAlarmton4_2.CheckState = False And Me.ChbxAlarmton4_3.CheckState = False Then
+        If Me.ChbxAlarmton4_1.CheckState = CheckState.Unchecked And Me.ChbxAlarmton4_2.CheckState = CheckState.Unchecked And Me.ChbxAlarmton4_3.CheckState = CheckState.Unchecked Then
             MsgBox("Es ist kein Alarmton ausgewählt")
             Exit Sub
         End If

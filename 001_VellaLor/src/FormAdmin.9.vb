@@ -189,10 +189,10 @@ Partial Public Class FormAdmin
     'ToolTips bei mouseover
     Private Sub LbxPreview1_MouseMove(sender As Object, e As MouseEventArgs) Handles LbxPreview1.MouseMove
         Try
-            ' IndexFromPoint returns -1 outside any item. The row index matches because the list
+            ' IndexFromPoint returns NoMatches outside any item. The row index matches because the list
             ' is bound to the table in its own order.
             Dim idx As Integer = sender.IndexFromPoint(e.Location)
-            If idx <> -1 AndAlso idx < sender.Items.Count Then
+            If idx <> ListBox.NoMatches AndAlso idx < sender.Items.Count Then
                 ' The tooltip is set only when the text differs, so moving within one entry does
                 ' not set it again.
                 If ToolTip1.GetToolTip(sender) <> tblTempTermine1.Rows(idx).Item("TO_DO_WHAT").ToString Then
@@ -217,7 +217,7 @@ Partial Public Class FormAdmin
     Private Sub LbxPreview2_MouseMove(sender As Object, e As MouseEventArgs) Handles LbxPreview2.MouseMove
         Try
             Dim idx As Integer = sender.IndexFromPoint(e.Location)
-            If idx <> -1 AndAlso idx < sender.Items.Count Then
+            If idx <> ListBox.NoMatches AndAlso idx < sender.Items.Count Then
                 If ToolTip1.GetToolTip(sender) <> tblTempTermine2.Rows(idx).Item("TO_DO_WHAT").ToString Then
                     ToolTip1.SetToolTip(sender, tblTempTermine2.Rows(idx).Item("TO_DO_WHAT").ToString)
                 End If
@@ -472,14 +472,13 @@ Partial Public Class FormAdmin
     End Sub
 
     Private Sub TbxNeuesKw2_KeyDown(sender As Object, e As KeyEventArgs) Handles TbxNeuesKw2.KeyDown
-        ' Key code 13 is Enter.
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             BtnKwÄndern.PerformClick()
         End If
     End Sub
 
     Private Sub TbxMail_KeyDown(sender As Object, e As KeyEventArgs) Handles TbxMail.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             BtnKwSpeichern.PerformClick()
         End If
     End Sub
