@@ -125,17 +125,17 @@ Partial Public Class FormAdmin
 
     Private Sub DgvMA_SelectionChanged(sender As Object, e As EventArgs) Handles DgvMA.SelectionChanged
         Txt_reset(TabMA)
-        Dim strNAME As String = "NAME"
-        Dim strPrename As String = "PRENAME"
-        Dim strDtpGeburtstagMA = "GEB_TAG"
-        Dim strTbxPLZMA As String = "ZIPCODE"
-        Dim strTbxOrtMA As String = "RESIDENCE"
-        Dim strTbxStrasseMA As String = "STREET"
-        Dim strTbxTel1MA As String = "TEL1"
-        Dim strTbxTel2MA As String = "TEL2"
-        Dim strTbxTel3MA As String = "TEL3"
-        Dim strTbxEMailMA As String = "E_MAIL"
-        Dim strTbxFunktionMA As String = "FUNC_TION"
+        Dim f_Name As String = "NAME"
+        Dim f_Vorname As String = "PRENAME"
+        Dim f_GebTag = "GEB_TAG"
+        Dim f_PLZ As String = "ZIPCODE"
+        Dim f_Ort As String = "RESIDENCE"
+        Dim f_Strasse As String = "STREET"
+        Dim f_Tel1 As String = "TEL1"
+        Dim f_Tel2 As String = "TEL2"
+        Dim f_Tel3 As String = "TEL3"
+        Dim f_Email As String = "E_MAIL"
+        Dim f_Funktion As String = "FUNC_TION"
 
         If DgvMA.SelectedRows.Count = 0 Then
             BtnÄndernMA.Hide()
@@ -149,22 +149,22 @@ Partial Public Class FormAdmin
 
             foundrows = tblMA.Select("ID = '" & DgvMA.CurrentRow.Cells(0).Value.ToString & "'")
             Dim datensatz As DataRow = foundrows(0)
-            TbxNameMA.Text = datensatz(strNAME).ToString.Trim()
-            TbxVornameMA.Text = datensatz(strPrename).ToString.Trim()
-            DtpGeburtstagMA.Text = datensatz(strDtpGeburtstagMA).ToString.Trim()
-            TbxPLZMA.Text = datensatz(strTbxPLZMA).ToString.Trim()
-            TbxOrtMA.Text = datensatz(strTbxOrtMA).ToString.Trim()
-            TbxStrasseMA.Text = datensatz(strTbxStrasseMA).ToString.Trim()
-            If datensatz(strTbxTel1MA).ToString.Trim() = "" Then
+            TbxNameMA.Text = datensatz(f_Name).ToString.Trim()
+            TbxVornameMA.Text = datensatz(f_Vorname).ToString.Trim()
+            DtpGeburtstagMA.Text = datensatz(f_GebTag).ToString.Trim()
+            TbxPLZMA.Text = datensatz(f_PLZ).ToString.Trim()
+            TbxOrtMA.Text = datensatz(f_Ort).ToString.Trim()
+            TbxStrasseMA.Text = datensatz(f_Strasse).ToString.Trim()
+            If datensatz(f_Tel1).ToString.Trim() = "" Then
                 TbxTel1MA.Text = strPflichteingabeDefault
                 TbxTel1MA.ForeColor = Color.FromArgb(117, 117, 116)
             Else
-                TbxTel1MA.Text = datensatz(strTbxTel1MA).ToString.Trim()
+                TbxTel1MA.Text = datensatz(f_Tel1).ToString.Trim()
             End If
-            TbxTel2MA.Text = datensatz(strTbxTel2MA).ToString.Trim()
-            TbxTel3MA.Text = datensatz(strTbxTel3MA).ToString.Trim()
-            TbxEMailMA.Text = datensatz(strTbxEMailMA).ToString.Trim()
-            TbxFunktionMA.Text = datensatz(strTbxFunktionMA).ToString.Trim()
+            TbxTel2MA.Text = datensatz(f_Tel2).ToString.Trim()
+            TbxTel3MA.Text = datensatz(f_Tel3).ToString.Trim()
+            TbxEMailMA.Text = datensatz(f_Email).ToString.Trim()
+            TbxFunktionMA.Text = datensatz(f_Funktion).ToString.Trim()
         Catch ex As Exception
 
         End Try
