@@ -293,7 +293,7 @@ Partial Public Class FormAdmin
         End Try
 
         Dim intAnzahlDS As Integer
-        Dim intAnzahlDatensätze As Integer = 0
+        Dim intAnzahlTabellen As Integer = 0
         sb = New System.Text.StringBuilder
 
         Try
@@ -320,7 +320,7 @@ Partial Public Class FormAdmin
                                 Case Else
                                     sb.Append(tblSuche.Rows(i).Item(0).ToString.Trim & " (" & intAnzahlDS & ") - Auslagerung empfohlen" & vbNewLine)
                             End Select
-                            intAnzahlDatensätze += 1
+                            intAnzahlTabellen += 1
                         Case "IMAP_MAIL"
                             Select Case intAnzahlDS
                                 Case Is > 10000
@@ -330,7 +330,7 @@ Partial Public Class FormAdmin
                                 Case Else
                                     sb.Append(tblSuche.Rows(i).Item(0).ToString.Trim & " (" & intAnzahlDS & ") - Auslagerung empfohlen" & vbNewLine)
                             End Select
-                            intAnzahlDatensätze += 1
+                            intAnzahlTabellen += 1
                         Case "CUST_NOTES"
                             Select Case intAnzahlDS
                                 Case Is > 10000
@@ -340,7 +340,7 @@ Partial Public Class FormAdmin
                                 Case Else
                                     sb.Append(tblSuche.Rows(i).Item(0).ToString.Trim & " (" & intAnzahlDS & ") - Auslagerung empfohlen" & vbNewLine)
                             End Select
-                            intAnzahlDatensätze += 1
+                            intAnzahlTabellen += 1
                         Case "MAIL_ATTACHMENTS"
                             Select Case intAnzahlDS
                                 Case Is > 10000
@@ -350,7 +350,7 @@ Partial Public Class FormAdmin
                                 Case Else
                                     sb.Append(tblSuche.Rows(i).Item(0).ToString.Trim & " (" & intAnzahlDS & ") - Auslagerung empfohlen" & vbNewLine)
                             End Select
-                            intAnzahlDatensätze += 1
+                            intAnzahlTabellen += 1
                     End Select
                 End If
             Next
@@ -358,7 +358,7 @@ Partial Public Class FormAdmin
         Catch ex As Exception
         End Try
 
-        If intAnzahlDatensätze > 0 Then
+        If intAnzahlTabellen > 0 Then
             MsgBox(sb.ToString)
         Else
             sb.Append("- keine Tabelle hat mehr als 500 Datensätze")

@@ -1730,10 +1730,10 @@ Trystart:
     Sub Textdatei_schreiben(text As String)
         '################################
         ' Datei auflisten
-        Dim aktuellerordner As String = "Nachspeicherung.txt"
+        Dim strDateiname As String = "Nachspeicherung.txt"
 
 
-        Dim dateipfad As String = strStammverzeichnis & aktuellerordner
+        Dim dateipfad As String = strStammverzeichnis & strDateiname
 
         Dim fi As New FileInfo(dateipfad)
         If fi.Exists = False Then
@@ -1765,10 +1765,10 @@ Trystart:
     End Sub
 
     Function Textdatei_lesen() As List(Of String)
-        Dim aktuellerordner As String = "Nachspeicherung.txt"
+        Dim strDateiname As String = "Nachspeicherung.txt"
 
 
-        Dim dateipfad As String = strStammverzeichnis & aktuellerordner
+        Dim dateipfad As String = strStammverzeichnis & strDateiname
         Dim drive As New IO.FileInfo(dateipfad)
         Dim line As String
         Dim lst As New List(Of String)
@@ -2410,8 +2410,8 @@ Trystart:
     End Sub
 
 
-    ' Backup-Funktion in separatem Thread
-    Private Sub Backup_in_eigenem_Thread()
+    ' Restore-Funktion in separatem Thread
+    Private Sub Restore_in_eigenem_Thread()
         Dim restoreService As FbRestore = New FbRestore
         ' Server und Datenbank der gespeicherten Verbindung, wie BackUp_CARDAS sie nimmt
         Dim strConn As FbConnectionStringBuilder = New FbConnectionStringBuilder(FB_Connstring_auslesen())

@@ -103,7 +103,7 @@ Namespace My
                 ' A readable LOG_IN table sends every later start straight to Nachinstallation2.
                 ' LOG_IN is only created at the very end of this method, so any upgrade step added
                 ' before that point runs only on databases that still lack LOG_IN.
-                GoTo JumpToTelefonbuch
+                GoTo JumpToNachinstallation2
             Catch
             End Try
 
@@ -111,10 +111,10 @@ Namespace My
             Fbcmd = New FirebirdSql.Data.FirebirdClient.FbCommand(sql, FbCn)
             Try
                 Fbcmd.ExecuteNonQuery()
-                ' When CUSTOMERS already has E_MAIL, everything up to JumpToNachinstall2 is
+                ' When CUSTOMERS already has E_MAIL, everything up to JumpToTeil2 is
                 ' skipped. This includes the SMS_TEXTE, CUST_NOTES, CUST_MODULS, IMG_DATA and
                 ' LINE_COLOR steps, so a database with E_MAIL never passes through them here.
-                GoTo JumpToNachinstall2
+                GoTo JumpToTeil2
             Catch ex As Exception
             End Try
 
@@ -229,7 +229,7 @@ Namespace My
                 End Try
             End Try
 
-JumpToNachinstall2:
+JumpToTeil2:
 
             sql = "SELECT MA FROM GUARD_BOOK"
             Fbcmd = New FirebirdSql.Data.FirebirdClient.FbCommand(sql, FbCn)
@@ -550,7 +550,7 @@ JumpToNachinstall2:
                 FbCreate_Table_LOGIN()
             End Try
 
-JumpToTelefonbuch:
+JumpToNachinstallation2:
             Nachinstallation2()
 
         End Sub
