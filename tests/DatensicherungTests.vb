@@ -16,13 +16,17 @@ Public Class DatensicherungTests
         Return Process.Start(New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False})
     End Function
 
-    <Fact>
-    Public Sub Auf_dem_Server_sichert_und_lagert_der_Job_aus()
-        Dim ordner As String = NeueDatenbank()
+    Private Shared Sub Wachbuch_mit_503_Einträgen()
         Using cmd As New FbCommand("EXECUTE BLOCK AS DECLARE I INTEGER = 0; BEGIN WHILE (I < 503) DO BEGIN " &
                                    "INSERT INTO GUARD_BOOK (DISPONENT) VALUES (:I); I = I + 1; END END", FbCn)
             cmd.ExecuteNonQuery()
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub Auf_dem_Server_sichert_und_lagert_der_Job_aus()
+        Dim ordner As String = NeueDatenbank()
+        Wachbuch_mit_503_Einträgen()
         Using job = Starten(ordner, "0")
             Assert.True(job.WaitForExit(120000))
         End Using
@@ -37,10 +41,7 @@ Public Class DatensicherungTests
     <Fact>
     Public Sub Ohne_Sicherung_davor_lagert_der_Job_nichts_aus()
         Dim ordner As String = NeueDatenbank()
-        Using cmd As New FbCommand("EXECUTE BLOCK AS DECLARE I INTEGER = 0; BEGIN WHILE (I < 503) DO BEGIN " &
-                                   "INSERT INTO GUARD_BOOK (DISPONENT) VALUES (:I); I = I + 1; END END", FbCn)
-            cmd.ExecuteNonQuery()
-        End Using
+        Wachbuch_mit_503_Einträgen()
         ' Eine Datei, wo der Ordner der Sicherungen hin soll: die Sicherung davor scheitert.
         IO.File.WriteAllText(ordner & "Scheduler Sicherung", "")
         Using job = Starten(ordner, "0")
