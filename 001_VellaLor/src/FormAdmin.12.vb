@@ -146,7 +146,7 @@ Partial Public Class FormAdmin
             TblCUST_Obj_Infos_laden()
             ' This local KdFilter hides the form field of the same name, so refreshing object
             ' notes leaves the right-hand customer filter untouched.
-            Dim KdFilter = "TRIM(CUSTOMER_NR) = '" & strKundenNrAusgewählt & "'"
+            Dim KdFilter = "CUSTOMER_NR = '" & strKundenNrAusgewählt & "'"
             ' Only rows whose CUSTOMER_NR equals the selected number are selected.
             foundrowsObj_infos = tblCUST_OBJ_INFOS.Select(KdFilter)
             If foundrowsObj_infos.Length > 0 Then
@@ -223,7 +223,7 @@ Partial Public Class FormAdmin
 
             ' This local KdFilter hides the form field of the same name, so the right-hand
             ' customer filter is left untouched.
-            Dim KdFilter = "TRIM(CUSTOMER_NR) = '" & strKundenNrAusgewählt & "'"
+            Dim KdFilter = "CUSTOMER_NR = '" & strKundenNrAusgewählt & "'"
             foundrowsZusatzEmail = tblCUST_Zusatz_Emails.Select(KdFilter)
             If foundrowsZusatzEmail.Length > 0 Then
                 With LbxEmail

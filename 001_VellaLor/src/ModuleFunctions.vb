@@ -924,11 +924,7 @@ Module ModuleFunctions
         Fbcmd.Parameters.AddWithValue("@PRENAME", If(newPRENAME, ""))
         Fbcmd.Parameters.AddWithValue("@PW", If(newPW, ""))
         Fbcmd.Parameters.AddWithValue("@PROCESSED_BY", If(strAngemeldeterNutzer, ""))
-        Try
-            Fbcmd.ExecuteNonQuery()
-        Catch ex As Exception
-            Throw
-        End Try
+        Fbcmd.ExecuteNonQuery()
     End Sub
 
     Sub TblCUST_Zusatz_Emails_laden(Optional KdNr As String = "")

@@ -32,17 +32,15 @@ Public Class SE_FormAusrüstung
             Fbcmd = New FbCommand(sql, FbCn)
             Fbcmd.Parameters.AddWithValue("@MISSION_NR", CStr(_eNR))
             Fbcmd.Parameters.AddWithValue("@BEZEICHNUNG", TextBox1.Text.Trim)
-            Dim gespeichert As Boolean = False
             Try
                 Fbcmd.ExecuteNonQuery()
-                gespeichert = True
             Catch ex As Exception
                 MsgBox("Fehler beim Speichern: " & ex.Message)
+                Exit Sub
             End Try
-            ' Reloads whether or not the insert succeeded, so the grid shows what the database
-            ' holds.
+            ' Reloads after the insert, so the grid shows what the database holds.
             DgvAusrüstung_Initialize()
-            If gespeichert Then TextBox1.Text = ""
+            TextBox1.Text = ""
         End If
     End Sub
 

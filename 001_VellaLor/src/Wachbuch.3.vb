@@ -115,12 +115,8 @@ Partial Friend Class Wachbuch
                 ' The number is passed as a parameter, so no quoting is needed here, unlike
                 ' strFilter.
                 FbDaCUST_OBJ_INFOS.SelectCommand.Parameters.AddWithValue("@KdNr", KdNr)
-                Try
-                    ' A failed query is passed on and its message is shown in the list.
-                    FbDaCUST_OBJ_INFOS.Fill(tblObjInfos)
-                Catch ex As Exception
-                    Throw
-                End Try
+                ' A failed query is passed on and its message is shown in the list.
+                FbDaCUST_OBJ_INFOS.Fill(tblObjInfos)
                 ' The list is filled only if some fetched row also matches KdNr. The loop then
                 ' adds every fetched row, not just RowsFound, in TXT order.
                 RowsFound = tblObjInfos.Select(strFilter)

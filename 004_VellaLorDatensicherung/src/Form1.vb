@@ -121,11 +121,7 @@ Public Class Form1
             ' stopping on them.
             .Options = FbBackupFlags.IgnoreLimbo
             .ConnectionString = Verbindungsstring_feststellen()
-            Try
-                .Execute()
-            Catch ex As Exception
-                Throw
-            End Try
+            .Execute()
 
         End With
         backupSvc = Nothing
@@ -258,11 +254,7 @@ Public Class Form1
             Dim FbCb_Quelle As FbCommandBuilder
             FbCb_Quelle = New FbCommandBuilder(FB_da_cl_Guardbook)
 
-            Try
-                FB_da_cl_Guardbook.Update(FB_dt_cl_Guardbook)
-            Catch ex As Exception
-                Throw
-            End Try
+            FB_da_cl_Guardbook.Update(FB_dt_cl_Guardbook)
             FbTx.Commit()
 
             '########################################################################
@@ -356,11 +348,7 @@ Public Class Form1
             Dim FbCb_Quelle As FbCommandBuilder
             FbCb_Quelle = New FbCommandBuilder(FB_da_Email)
 
-            Try
-                FB_da_Email.Update(FB_dt_Email)
-            Catch ex As Exception
-                Throw
-            End Try
+            FB_da_Email.Update(FB_dt_Email)
             FbTx.Commit()
 
 
@@ -453,11 +441,7 @@ Public Class Form1
             Dim FbCb_Quelle As FbCommandBuilder
             FbCb_Quelle = New FbCommandBuilder(FB_da_CUST_NOTES)
 
-            Try
-                FB_da_CUST_NOTES.Update(FB_dt_CUST_NOTES)
-            Catch ex As Exception
-                Throw
-            End Try
+            FB_da_CUST_NOTES.Update(FB_dt_CUST_NOTES)
             FbTx.Commit()
 
 
@@ -545,11 +529,7 @@ Public Class Form1
             Dim FbCb_Quelle As FbCommandBuilder
             FbCb_Quelle = New FbCommandBuilder(FB_da_MAIL_ATTACHMENTS)
 
-            Try
-                FB_da_MAIL_ATTACHMENTS.Update(FB_dt_MAIL_ATTACHMENTS)
-            Catch ex As Exception
-                Throw
-            End Try
+            FB_da_MAIL_ATTACHMENTS.Update(FB_dt_MAIL_ATTACHMENTS)
             FbTx.Commit()
             '########################################################################
         Catch ex As Exception
