@@ -101,6 +101,7 @@ Public Class RapportTests
         Assert.Contains("<TH>Datum</TH><TH>Name</TH><TH>Firma</TH><TH>Ausweis-Nr.</TH><TH>Kontakt</TH><TH>Ein</TH><TH>Aus</TH>", mails(0).HtmlBody)
         Assert.Contains("Besucher " & Marke, mails(0).HtmlBody)
         Assert.Contains("Noch da " & Marke, mails(0).HtmlBody)
+        Assert.Contains("ESMTPS", mails(0).Headers("Received"))
 
         Assert.Equal({"Rapport-Besucher erfolgreich versendet (14.12.2026-15.12.2026)"}, Journal("SELECT TEXT FROM GUARD_BOOK WHERE KD_RELATION = @p0"))
         Assert.Contains("Rapport-Besucher erfolgreich versendet (14.12.2026-15.12.2026)", Journal("SELECT MSG_TXT FROM CUST_NOTES WHERE CUSTOMER_NR = @p0"))
@@ -128,6 +129,32 @@ Public Class RapportTests
         Assert.Equal({"Rapport-Lieferanten erfolgreich versendet (12.12.2026-14.12.2026)"}, Journal("SELECT TEXT FROM GUARD_BOOK WHERE KD_RELATION = @p0"))
         Assert.Empty(Journal("SELECT KENNZ FROM CUST_OBJ_LIEFER WHERE CUSTOMER_NR = @p0 AND RAPORT_DONE = 0"))
         Wächter_neu_gestartet()
+    End Sub
+
+    <Fact>
+    Public Sub Ein_Sendefehler_markiert_nichts_und_der_Rapport_bleibt_offen()
+        Ausführen("UPDATE SETTINGS SET STG_19 = '1'")   ' dort hört kein Server
+        TblSettings_laden()
+        For Each bericht As Form In {New RapportBesucher(KdNr, Kunde), New RapportLieferanten(KdNr, Kunde)}
+            Using frm As Form = bericht, dlg As New Dialoge
+                frm.Show()
+                DirectCast(frm.Controls.Find("btn_Senden", True)(0), Button).PerformClick()
+            End Using
+        Next
+        Assert.Equal(2, Journal("SELECT NA_ME FROM CUST_OBJ_BESUCH WHERE CUSTOMER_NR = @p0 AND RAPORT_DONE = 0").Count)
+        Assert.Equal(2, Journal("SELECT KENNZ FROM CUST_OBJ_LIEFER WHERE CUSTOMER_NR = @p0 AND RAPORT_DONE = 0").Count)
+
+        Using frm As New Rapport(KdNr, Kunde), dlg As New Dialoge
+            frm.Show()
+            frm.TbxZeitBeginn.Text = "08:00"
+            frm.TbxZeitEnde.Text = "18:00"
+            frm.BtnFilterSetzen.PerformClick()
+            frm.btn_Senden.PerformClick()
+            Assert.Contains(dlg.Meldungen, Function(m) m.StartsWith("Beim Versenden ist ein Fehler aufgetreten"))
+            Assert.False(frm.IsDisposed)
+            Assert.True(frm.btn_Senden.Enabled)
+        End Using
+        Assert.Empty(Post(0))
     End Sub
 
     <Fact>

@@ -14,6 +14,7 @@ Public Class Rapport
     Private ReadOnly strBasisEmailAdresse As String
     Private strBeginnZeit, strEndeZeit As String
     Private sbEmailListe As StringBuilder
+    Private blVersendet As Boolean
 
     Sub New(ByVal KdNr As String, ByVal strEmailZieladresse As String)
         InitializeComponent()
@@ -37,7 +38,8 @@ Public Class Rapport
         End If
 
         ' Disabling the button prevents a second send while this one runs. It stays disabled if
-        ' the form remains open for visitor or supplier reports.
+        ' the form remains open for visitor or supplier reports, and is enabled again if the
+        ' report did not go out.
         sender.enabled = False
         ' The watcher process is stopped before sending and restarted afterwards with
         ' Alarmwächter_starten(False).
@@ -46,6 +48,10 @@ Public Class Rapport
 
 
         FormStart.Alarmwächter_starten(False)
+        If Not blVersendet Then
+            sender.enabled = True
+            Exit Sub
+        End If
         ' Visitor and supplier buttons are created disabled in Load and are enabled only here,
         ' after the main report has gone out. The form closes only when neither kind of report is
         ' pending.
@@ -265,6 +271,7 @@ Public Class Rapport
                             Exit Sub
                         End If
                     Catch exx As Exception
+                        MsgBox("Beim Versenden ist ein Fehler aufgetreten" & vbCrLf & vbCrLf & "Fehlertext: " & exx.Message)
                         Fehler = True
                     End Try
                 End Try
@@ -358,6 +365,7 @@ Public Class Rapport
             ' mailed or journaled.
             If Debugger.IsAttached = False Then
                 If Fehler = False Then
+                    blVersendet = True
 
 
                     Dim strAddresses() As String = Nothing
@@ -846,6 +854,7 @@ Public Class Rapport
         Versenden()
 
         FormStart.Alarmwächter_starten(False)
+        If Not blVersendet Then Exit Sub
         If BtnBesucherSenden.Visible = False And BtnLieferantenSenden.Visible = False Then
             Me.Dispose()
         Else

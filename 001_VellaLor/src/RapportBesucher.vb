@@ -16,6 +16,7 @@ Public Class RapportBesucher
     Private ReadOnly column, row As Integer
     Private ReadOnly _strEmailZieladresse As String
     Private strBeginnZeit, strEndeZeit As String
+    Private blVersendet As Boolean
     Private tblBesucher As DataTable
     Private FbDaBesucher As FbDataAdapter
 
@@ -34,7 +35,7 @@ Public Class RapportBesucher
 
     ''' <summary>
     ''' The order matters. The alarm watcher is stopped before sending and restarted afterwards,
-    ''' then the reported rows are flagged and the form is disposed.
+    ''' then the reported rows are flagged if the report went out, and the form is disposed.
     ''' </summary>
     Private Sub Btn_Senden_Click(sender As Object, e As EventArgs) Handles btn_Senden.Click
         ' AllowUserToAddRows is off, so the count holds only data rows.
@@ -47,7 +48,7 @@ Public Class RapportBesucher
         Alarmwächter_stoppen()
         Versenden()
         FormStart.Alarmwächter_starten(False)
-        Rows_als_gesendet_markieren()
+        If blVersendet Then Rows_als_gesendet_markieren()
         Dispose()
     End Sub
 
@@ -73,7 +74,7 @@ Public Class RapportBesucher
 
     ''' <summary>
     ''' Builds the HTML report from the visible grid cells, asks for confirmation and sends it.
-    ''' Sending is tried first without SSL and once more with SSL. The outcome is written to
+    ''' Sending is tried twice, both times with SSL. The outcome is written to
     ''' GUARD_BOOK and CUST_NOTES, and the form is then closed.
     ''' </summary>
     Private Sub Versenden()
@@ -226,9 +227,9 @@ Public Class RapportBesucher
                 End Try
                 message.To.Add(_strEmailZieladresse)
                 Try
-                    ' Any exception on the plain connection leads to one retry with SSL. Only if
-                    ' that also fails is the send recorded as failed below.
-                    smtpClient.EnableSsl = False
+                    ' Any exception leads to one retry. Only if that also fails is the send
+                    ' recorded as failed below.
+                    smtpClient.EnableSsl = True
                     smtpClient.Send(message)
                     MessageBox.Show("Rapport-Besucher wurde erfolgreich versendet", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Catch boehserFehler As Exception
@@ -275,7 +276,7 @@ Public Class RapportBesucher
                     Catch ex As Exception
                     End Try
                     Try
-                        smtpClient.EnableSsl = False
+                        smtpClient.EnableSsl = True
                         smtpClient.Send(message)
                         MessageBox.Show("Rapport-Besucher wurde erfolgreich versendet", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Catch boehserFehler As Exception
@@ -293,6 +294,7 @@ Public Class RapportBesucher
             ' The same text goes into GUARD_BOOK and CUST_NOTES. Errors from these inserts are
             ' ignored, so a failed log entry does not stop the form from closing.
             If blEmailFail = False Then
+                blVersendet = True
                 sql = "INSERT INTO GUARD_BOOK (ZEIT,DISPONENT,TEXT,ANLASS,KD_RELATION,PROCESSED_BY,PROCESSED_AT) VALUES (" &
                     "'" & DateTime.Now.ToString("dd.MM.yyyy HH:mm") & "'" &
                     ",@Disponent" &
@@ -476,7 +478,7 @@ Public Class RapportBesucher
         Alarmwächter_stoppen()
         Versenden()
         FormStart.Alarmwächter_starten(False)
-        Rows_als_gesendet_markieren()
+        If blVersendet Then Rows_als_gesendet_markieren()
         Dispose()
     End Sub
 

@@ -16,6 +16,7 @@ Public Class RapportLieferanten
 
     Dim FbDaLieferanten As FirebirdSql.Data.FirebirdClient.FbDataAdapter
     Dim sbFeldnamen As StringBuilder
+    Dim blVersendet As Boolean
 
 #End Region
     Sub New(KdNr As String, strEmailZieladresse As String)
@@ -37,7 +38,7 @@ Public Class RapportLieferanten
             Alarmwächter_stoppen()
             Versenden()
             FormStart.Alarmwächter_starten(False)
-            Rows_als_gesendet_markieren()
+            If blVersendet Then Rows_als_gesendet_markieren()
             Dispose()
         End If
     End Sub
@@ -204,7 +205,7 @@ Public Class RapportLieferanten
                     MessageBox.Show("Rapport-Lieferanten wurde erfolgreich versendet", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Catch ex As Exception
                     Try
-                        SmtpClient.EnableSsl = False
+                        SmtpClient.EnableSsl = True
                         SmtpClient.Send(mmgMail)
                         MessageBox.Show("Rapport-Lieferanten wurde erfolgreich versendet", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Catch ex2 As Exception
@@ -243,7 +244,7 @@ Public Class RapportLieferanten
                         MessageBox.Show("Rapport-Lieferanten wurde erfolgreich versendet", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Catch ex As Exception
                         Try
-                            SmtpClient.EnableSsl = False
+                            SmtpClient.EnableSsl = True
                             SmtpClient.Send(mmgMail)
                             MessageBox.Show("Rapport-Lieferanten wurde erfolgreich versendet", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Catch ex2 As Exception
@@ -254,6 +255,7 @@ Public Class RapportLieferanten
             End If
 
             If blnFailedSend = False Then
+                blVersendet = True
                 'guard book
                 sql = "INSERT INTO GUARD_BOOK (ZEIT,DISPONENT,TEXT,ANLASS,KD_RELATION,PROCESSED_BY,PROCESSED_AT) VALUES ('" & Now.ToString("dd.MM.yyyy HH:mm") & "',@Disponent,@Text,NULL,@KdNr,@Bearbeiter,'" & Now.ToString("dd.MM.yyyy HH:mm") & "')"
 
@@ -442,7 +444,7 @@ Public Class RapportLieferanten
             Alarmwächter_stoppen()
             Versenden()
             FormStart.Alarmwächter_starten(False)
-            Rows_als_gesendet_markieren()
+            If blVersendet Then Rows_als_gesendet_markieren()
             Dispose()
         End If
     End Sub
