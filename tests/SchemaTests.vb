@@ -112,6 +112,24 @@ Public Class SchemaTests
     End Sub
 
     <Fact>
+    Public Sub Eine_eigene_Nummer_gleich_der_ID_eines_anderen_Kunden_behält_ihre_Zeilen()
+        NeueDatenbank()
+        Ausführen("INSERT INTO CUSTOMERS (NAME, ACCOUNT_ACTIV) VALUES ('Alpha', 1)")
+        Ausführen("INSERT INTO CUSTOMERS (NAME, ACCOUNT_ACTIV) VALUES ('Beta', 1)")
+        ' Alpha trägt Betas ID als eigene Nummer, Beta eine andere; die Notiz gehört zu Alpha
+        Ausführen("UPDATE CUSTOMERS SET KD_NR_EIGENE = (SELECT ID FROM CUSTOMERS WHERE NAME = 'Beta') WHERE NAME = 'Alpha'")
+        Ausführen("UPDATE CUSTOMERS SET KD_NR_EIGENE = '900' WHERE NAME = 'Beta'")
+        Ausführen("INSERT INTO CUST_NOTES (CUSTOMER_NR, MSG_TXT) SELECT KD_NR_EIGENE, 'Alphas Notiz' FROM CUSTOMERS WHERE NAME = 'Alpha'")
+
+        Schritt("Nachinstallation")
+        Schritt("Nachinstallation")
+
+        Using cmd As New FbCommand("SELECT C.NAME FROM CUST_NOTES N JOIN CUSTOMERS C ON C.KD_NR_EIGENE = N.CUSTOMER_NR WHERE N.MSG_TXT = 'Alphas Notiz'", FbCn)
+            Assert.Equal("Alpha", cmd.ExecuteScalar())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Fehlende_Spalte_wird_ergänzt_und_die_Zeilen_bleiben()
         NeueDatenbank()
         ' Die Proben von Startup halten LOG_IN noch offen

@@ -688,6 +688,11 @@ JumpToNachinstallation2:
             Catch ex As Exception
 
             End Try
+            Dim EigeneNummern As New HashSet(Of Long)
+            For Each Zeile As DataRow In SuchResultat.Rows
+                Dim Nr As Long
+                If Long.TryParse(Zeile.Item(1).ToString, Nr) Then EigeneNummern.Add(Nr)
+            Next
             For i As Integer = 0 To SuchResultat.Rows.Count - 1
                 Dim Row As DataRow = SuchResultat.Rows(i)
                 Dim NeueNr As Long
@@ -695,6 +700,9 @@ JumpToNachinstallation2:
                 ' the SELECT. Rows whose own number is empty, NULL or not a whole number are
                 ' skipped, so only numeric text is put unquoted into the statements below.
                 If Not Long.TryParse(Row.Item(1).ToString, NeueNr) Then Continue For
+                ' An ID that is also an own number is skipped: rows under that number may belong
+                ' to the customer who carries it, or were moved there on an earlier start.
+                If EigeneNummern.Contains(CLng(Row.Item(0))) Then Continue For
 
                 ' Every related table has CUSTOMER_NR rewritten from the customer's ID to its own
                 ' number. For example, a customer with ID 42 and KD_NR_EIGENE "10042" turns
