@@ -759,6 +759,7 @@ Partial Class FormAdmin
         Me.TbxAltesKw.ReadOnly = True
         Me.TbxAltesKw.Size = New System.Drawing.Size(215, 20)
         Me.TbxAltesKw.TabIndex = 8
+        Me.TbxAltesKw.UseSystemPasswordChar = True
         '
         'TbxNeuesKw2
         '
